@@ -1,0 +1,129 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Membership
+    Inherits Melralin.Solutions.swfrmStandard.swfrmStandard
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.pbEdit = New Melralin.Solutions.swWindowControls.swButtonGeneric
+        Me.pbNew = New Melralin.Solutions.swWindowControls.swButtonGeneric
+        Me.lvMembership = New Melralin.Solutions.swWindowControls.swListView
+        Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader
+        Me.ColumnHeader2 = New System.Windows.Forms.ColumnHeader
+        Me.amount = New System.Windows.Forms.ColumnHeader
+        Me.cpt_code = New System.Windows.Forms.ColumnHeader
+        Me.status = New System.Windows.Forms.ColumnHeader
+        Me.pnlStandard.SuspendLayout()
+        CType(Me.myDataset, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'pnlStandard
+        '
+        Me.pnlStandard.Controls.Add(Me.pbEdit)
+        Me.pnlStandard.Controls.Add(Me.pbNew)
+        Me.pnlStandard.Controls.SetChildIndex(Me.swButtonClose, 0)
+        Me.pnlStandard.Controls.SetChildIndex(Me.pbNew, 0)
+        Me.pnlStandard.Controls.SetChildIndex(Me.pbEdit, 0)
+        '
+        'pbEdit
+        '
+        Me.pbEdit.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.pbEdit.Location = New System.Drawing.Point(8, 175)
+        Me.pbEdit.Name = "pbEdit"
+        Me.pbEdit.Size = New System.Drawing.Size(64, 64)
+        Me.pbEdit.TabIndex = 4
+        Me.pbEdit.Text = "Edit"
+        Me.pbEdit.ZControlId = 0
+        '
+        'pbNew
+        '
+        Me.pbNew.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.pbNew.Location = New System.Drawing.Point(8, 103)
+        Me.pbNew.Name = "pbNew"
+        Me.pbNew.Size = New System.Drawing.Size(64, 64)
+        Me.pbNew.TabIndex = 3
+        Me.pbNew.Text = "New"
+        Me.pbNew.ZControlId = 0
+        '
+        'lvMembership
+        '
+        Me.lvMembership.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.amount, Me.cpt_code, Me.status})
+        Me.lvMembership.FullRowSelect = True
+        Me.lvMembership.GridLines = True
+        Me.lvMembership.HideSelection = False
+        Me.lvMembership.Location = New System.Drawing.Point(88, 7)
+        Me.lvMembership.MultiSelect = False
+        Me.lvMembership.Name = "lvMembership"
+        Me.lvMembership.Size = New System.Drawing.Size(612, 328)
+        Me.lvMembership.TabIndex = 2
+        Me.lvMembership.UseCompatibleStateImageBehavior = False
+        Me.lvMembership.View = System.Windows.Forms.View.Details
+        Me.lvMembership.ZAllowDelete = False
+        '
+        'ColumnHeader1
+        '
+        Me.ColumnHeader1.Width = 0
+        '
+        'ColumnHeader2
+        '
+        Me.ColumnHeader2.Text = "Name"
+        Me.ColumnHeader2.Width = 320
+        '
+        'amount
+        '
+        Me.amount.Text = "Amount"
+        Me.amount.Width = 81
+        '
+        'cpt_code
+        '
+        Me.cpt_code.Text = "CPT Code"
+        Me.cpt_code.Width = 105
+        '
+        'status
+        '
+        Me.status.Text = "Status"
+        Me.status.Width = 90
+        '
+        'Membership
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(7, 17)
+        Me.CancelButton = Nothing
+        Me.ClientSize = New System.Drawing.Size(712, 342)
+        Me.Controls.Add(Me.lvMembership)
+        Me.Name = "Membership"
+        Me.Text = "Memberships"
+        Me.Controls.SetChildIndex(Me.pnlStandard, 0)
+        Me.Controls.SetChildIndex(Me.lvMembership, 0)
+        Me.pnlStandard.ResumeLayout(False)
+        CType(Me.myDataset, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents pbEdit As Melralin.Solutions.swWindowControls.swButtonGeneric
+    Friend WithEvents pbNew As Melralin.Solutions.swWindowControls.swButtonGeneric
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lvMembership As Melralin.Solutions.swWindowControls.swListView
+    Friend WithEvents status As System.Windows.Forms.ColumnHeader
+    Friend WithEvents amount As System.Windows.Forms.ColumnHeader
+    Friend WithEvents cpt_code As System.Windows.Forms.ColumnHeader
+
+End Class
