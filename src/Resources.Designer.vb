@@ -1,6 +1,8 @@
 Option Strict On
 Option Explicit On
 
+Namespace My.Resources
+
 '''<summary>
 '''  A strongly-typed resource class, for looking up localized strings, etc.
 '''</summary>
@@ -64,3 +66,4 @@ Friend Class Resources
         End Get
     End Property
 End Class
+End Namespace

@@ -1,0 +1,4 @@
+Namespace Global.C1.C1Report
+    Public Class C1Report
+    End Class
+End Namespace

@@ -1,0 +1,121 @@
+Namespace Global.Melralin.Solutions.globals
+    Public Module swglobals
+        Public gDBConnection1 As System.Data.SqlClient.SqlConnection
+        Public gDBConnection2 As System.Data.SqlClient.SqlConnection
+        Public gDBConnection3 As System.Data.SqlClient.SqlConnection
+        Public gDBConnection4 As System.Data.SqlClient.SqlConnection
+        Public gnCurrentPatientId As Integer
+        Public gnCurrentPatientName As String
+        Public gnCurrentCaseId As Integer
+        Public gnEmployeeId As Integer
+        Public gnMiscPatientId As Integer
+        Public gTimeOffset As Integer
+        Public gSystemOfficeId As Integer
+        Public gSystemDebugLevel As Integer
+        Public gSecurityId As Integer
+        Public gSecurityAllowAdmin As Boolean
+        Public gSecurityAllowEditPatient As Boolean
+        Public gSecurityAllowNewPatient As Boolean
+        Public gSecurityAllowEditTransactionsFromAppointment As Boolean
+        Public gEnableGoogleSync As Boolean
+        Public gEnableMultiOffice As Boolean
+        Public gGoogleSyncMachine As Boolean
+        Public gTwilioEnabled As Boolean
+        Public gMdiMainTab As C1.Win.C1Command.C1DockingTab
+        Public gMdiWindowHandle As System.Windows.Forms.Form
+        Public gbLicensed As Boolean
+        Public gbLicensedSinger As Boolean
+        Public gPMPVersion As Boolean
+        Public gLicenseExpired As Boolean
+        Public gDefaultChargesCategoryId As Integer
+        Public gRunStandAlone As Boolean
+        Public gChirowriteHandle As Integer
+        Public gUsePostMsgOpenPatCW As Boolean
+        Public gDBNameOverride As String
+        Public gsDBServer As String
+        Public gbLogonOk As Boolean
+        Public gEnableAuditing As Boolean
+        Public gApplicationExeDirectory As String
+        Public gLogAllErrors As Boolean
+        Public gSystemReadOnly As Boolean
+        Public gAutoFormCloseOnSave As Boolean
+        Public gEnablePostProcedureSigning As Boolean
+        Public gNickNameRule As String
+        Public gUseUNCPaths As Boolean
+        Public gDisplayPhrasesOnDoubleClick As Boolean
+        Public gEnableCanadianSettings As Boolean
+        Public gSearchByDOB As Boolean
+        Public gShowReceiptOnPayment As Boolean
+        Public gShowPaymentReceiptOnly As Boolean
+        Public gHideInkEditFields As Boolean
+        Public gMelralinApiURL As String
+        Public gTouchSMSEnabled As Boolean
+        Public gTwilioAccountSID As String
+        Public gTwilioAuthToken As String
+        Public gTwilioNumber As String
+        Public gDontAllowBillingCodesAccess As Boolean
+        Public gDontAllowEmployeeScreenAccess As Boolean
+        Public gDontAllowSecurityScreenAccess As Boolean
+        Public gStartPatientWithEditScreen As Boolean
+        Public gPriorAuthAlertAmt As Decimal
+        Public gObdatorPhrase As administration2.ObdatorPhrase
+        Public gWebServiceProviderId As Integer
+        Public gCertified As Boolean
+        Public gICD10Enabled As Boolean
+        Public gInsuranceBillingEnabled As Boolean
+        Public gPromptTabClosing As Boolean
+        Public gDontAskToCloseTab As Boolean
+        Public Function sNullToEmpty(ByVal value As Object) As String
+            Return Nothing
+        End Function
+        Public Function intNullToEmpty(ByVal value As Object) As Integer
+            Return Nothing
+        End Function
+        Public Function dtNullToEmpty(ByVal value As Object) As Date
+            Return Nothing
+        End Function
+        Public Function decNullToZero(ByVal value As Object) As Decimal
+            Return Nothing
+        End Function
+        Public Function smallintNullToEmpty(ByVal value As Object) As Short
+            Return Nothing
+        End Function
+        Public Function GetKey(ByVal tableName As String, ByVal columnName As String) As Integer
+            Return Nothing
+        End Function
+        Public Sub CenterMdiWindow(ByVal frm As System.Windows.Forms.Form)
+        End Sub
+        Public Sub GlobalErrorHandler(ByVal ex As System.Exception)
+        End Sub
+        Public Sub LogErrorToFile(ByVal message As String)
+        End Sub
+        Public Function PostMessage(ByVal hWnd As Integer, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As Object) As Integer
+            Return Nothing
+        End Function
+        Public Function SendMessage(ByVal hWnd As Integer, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As Object) As Integer
+            Return Nothing
+        End Function
+        Public Function CalcAge(ByVal birthDate As Date, ByVal asOf As Date) As Integer
+            Return Nothing
+        End Function
+        Public Sub CalculatePatientCharges(ByVal patientId As Integer, ByRef amount As Decimal, ByVal caseId As Integer, ByVal startDt As String, ByVal endDt As String, ByVal includeVoided As Boolean)
+        End Sub
+        Public Sub CalculateCurrentBalance(ByVal patientId As Integer, ByRef balance As Decimal)
+        End Sub
+        Public Function FixQuotesForSql(ByVal value As String) As String
+            Return Nothing
+        End Function
+        Public Sub AuditInsert(ByVal a As Integer, ByVal patientId As Integer, ByVal caseId As Integer, ByVal d As Integer, ByVal oldValues As String, ByVal newValues As String, ByVal tableName As String, ByVal description As String, ByVal action As String)
+        End Sub
+        Public Sub CreateChiroWriteCheckin(ByVal patientId As Integer, ByVal caseId As Integer, ByVal providerId As Integer, ByVal visitTypeId As Integer, ByVal appointmentId As Object, ByVal f As Integer, ByVal mode As String, ByVal checkIn As Object, ByVal checkOut As Object)
+        End Sub
+        Public Sub SetSecurity(ByVal securityId As Integer)
+        End Sub
+        Public Function CalculateDeductible(ByVal patientId As Integer, ByVal caseId As Integer, ByVal startDt As Date, ByVal endDt As Date, ByVal e As Integer) As Decimal
+            Return Nothing
+        End Function
+        Public Function CreateHash(ByVal value As String) As String
+            Return Nothing
+        End Function
+    End Module
+End Namespace
