@@ -66,28 +66,50 @@ Namespace Global.Melralin.Solutions.globals
         Public gPromptTabClosing As Boolean
         Public gDontAskToCloseTab As Boolean
         Public Function sNullToEmpty(ByVal value As Object) As String
-            Return Nothing
+            If value Is Nothing OrElse IsDBNull(value) Then Return ""
+            Return CStr(value)
         End Function
         Public Function intNullToEmpty(ByVal value As Object) As Integer
-            Return Nothing
+            If value Is Nothing OrElse IsDBNull(value) OrElse CStr(value).Trim = "" Then Return 0
+            Return CInt(value)
         End Function
         Public Function dtNullToEmpty(ByVal value As Object) As Date
-            Return Nothing
+            If value Is Nothing OrElse IsDBNull(value) OrElse CStr(value).Trim = "" Then Return Date.MinValue
+            Return CDate(value)
         End Function
         Public Function decNullToZero(ByVal value As Object) As Decimal
-            Return Nothing
+            If value Is Nothing OrElse IsDBNull(value) OrElse CStr(value).Trim = "" Then Return 0D
+            Return CDec(value)
         End Function
         Public Function smallintNullToEmpty(ByVal value As Object) As Short
-            Return Nothing
+            If value Is Nothing OrElse IsDBNull(value) OrElse CStr(value).Trim = "" Then Return 0S
+            Return CShort(value)
         End Function
+        ''' <summary>A new open connection to the program's database (the shared ones may be busy with a reader).</summary>
+        Public Function NewConnection() As System.Data.SqlClient.SqlConnection
+            Dim conn As New System.Data.SqlClient.SqlConnection(gDBConnection1.ConnectionString & ";Password=YOUR_DB_PASSWORD")
+            conn.Open()
+            Return conn
+        End Function
+        ''' <summary>The next free key of a table's key column: one above the highest in use.</summary>
         Public Function GetKey(ByVal tableName As String, ByVal columnName As String) As Integer
-            Return Nothing
+            Using conn = NewConnection(), cmd As New System.Data.SqlClient.SqlCommand("select isnull(max(" & columnName & "), 0) + 1 from " & tableName, conn)
+                Return CInt(cmd.ExecuteScalar())
+            End Using
         End Function
         Public Sub CenterMdiWindow(ByVal frm As System.Windows.Forms.Form)
+            frm.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         End Sub
         Public Sub GlobalErrorHandler(ByVal ex As System.Exception)
+            LogErrorToFile(ex.ToString)
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Sub
+        ''' <summary>Appends a dated line to errors.log in the program's folder.</summary>
         Public Sub LogErrorToFile(ByVal message As String)
+            Try
+                System.IO.File.AppendAllText(System.IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "errors.log"), Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & message & Environment.NewLine)
+            Catch
+            End Try
         End Sub
         Public Function PostMessage(ByVal hWnd As Integer, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As Object) As Integer
             Return Nothing
@@ -96,14 +118,17 @@ Namespace Global.Melralin.Solutions.globals
             Return Nothing
         End Function
         Public Function CalcAge(ByVal birthDate As Date, ByVal asOf As Date) As Integer
-            Return Nothing
+            Dim age As Integer = asOf.Year - birthDate.Year
+            If asOf < birthDate.AddYears(age) Then age -= 1
+            Return age
         End Function
         Public Sub CalculatePatientCharges(ByVal patientId As Integer, ByRef amount As Decimal, ByVal caseId As Integer, ByVal startDt As String, ByVal endDt As String, ByVal includeVoided As Boolean)
         End Sub
         Public Sub CalculateCurrentBalance(ByVal patientId As Integer, ByRef balance As Decimal)
         End Sub
         Public Function FixQuotesForSql(ByVal value As String) As String
-            Return Nothing
+            If value Is Nothing Then Return ""
+            Return value.Replace("'", "''")
         End Function
         Public Sub AuditInsert(ByVal a As Integer, ByVal patientId As Integer, ByVal caseId As Integer, ByVal d As Integer, ByVal oldValues As String, ByVal newValues As String, ByVal tableName As String, ByVal description As String, ByVal action As String)
         End Sub
@@ -115,7 +140,9 @@ Namespace Global.Melralin.Solutions.globals
             Return Nothing
         End Function
         Public Function CreateHash(ByVal value As String) As String
-            Return Nothing
+            Using sha As System.Security.Cryptography.SHA256 = System.Security.Cryptography.SHA256.Create()
+                Return Convert.ToBase64String(sha.ComputeHash(System.Text.Encoding.UTF8.GetBytes(value)))
+            End Using
         End Function
     End Module
 End Namespace
