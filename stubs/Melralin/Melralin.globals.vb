@@ -134,7 +134,24 @@ Namespace Global.Melralin.Solutions.globals
         End Sub
         Public Sub CreateChiroWriteCheckin(ByVal patientId As Integer, ByVal caseId As Integer, ByVal providerId As Integer, ByVal visitTypeId As Integer, ByVal appointmentId As Object, ByVal f As Integer, ByVal mode As String, ByVal checkIn As Object, ByVal checkOut As Object)
         End Sub
+        ''' <summary>Sets the permission flags from the employee's security group (security_groups); an unknown group is allowed nothing.</summary>
         Public Sub SetSecurity(ByVal securityId As Integer)
+            gSecurityAllowAdmin = False : gSecurityAllowEditPatient = False : gSecurityAllowNewPatient = False
+            gSecurityAllowEditTransactionsFromAppointment = False
+            gDontAllowBillingCodesAccess = True : gDontAllowEmployeeScreenAccess = True : gDontAllowSecurityScreenAccess = True
+            Using rdr = Melralin.Solutions.swdbhelper.dbHelper.ExecuteReader(gDBConnection1, System.Data.CommandType.Text,
+                    "select allow_admin, allow_edit_patient, allow_new_patient, allow_edit_trans_from_appt, deny_billing_codes, deny_employees, deny_security from security_groups where security_id = @id",
+                    New System.Data.SqlClient.SqlParameter("@id", securityId))
+                If rdr.Read() Then
+                    gSecurityAllowAdmin = sNullToEmpty(rdr("allow_admin")) = "Y"
+                    gSecurityAllowEditPatient = sNullToEmpty(rdr("allow_edit_patient")) = "Y"
+                    gSecurityAllowNewPatient = sNullToEmpty(rdr("allow_new_patient")) = "Y"
+                    gSecurityAllowEditTransactionsFromAppointment = sNullToEmpty(rdr("allow_edit_trans_from_appt")) = "Y"
+                    gDontAllowBillingCodesAccess = sNullToEmpty(rdr("deny_billing_codes")) = "Y"
+                    gDontAllowEmployeeScreenAccess = sNullToEmpty(rdr("deny_employees")) = "Y"
+                    gDontAllowSecurityScreenAccess = sNullToEmpty(rdr("deny_security")) = "Y"
+                End If
+            End Using
         End Sub
         Public Function CalculateDeductible(ByVal patientId As Integer, ByVal caseId As Integer, ByVal startDt As Date, ByVal endDt As Date, ByVal e As Integer) As Decimal
             Return Nothing

@@ -1,5 +1,6 @@
+' Stand-in for the maker's scheduler library globals (SchedulerGlobals.globals): the scheduler's shared state.
 Namespace Global.SchedulerGlobals
-    Public Module globals
+    Partial Public Module globals
         Public Structure StructAppointmentDetails
             Public PatientId As Integer
             Public CaseId As Integer
@@ -90,15 +91,15 @@ Namespace Global.SchedulerGlobals
         Public gRefreshingSchedule As Boolean
         Public gAppointmentFormOpen As Boolean
         Public gAllowApptDuringBreak As Boolean
-        Public gCalendarHolidays As System.Collections.Generic.List(Of Date)
+        Public gCalendarHolidays As New System.Collections.Generic.List(Of Date)
         Public gCalendarHolidayColor As System.Drawing.Color
         Public gNoNWorkTimeColor As System.Drawing.Color
         Public gNonWorkDayColor As System.Drawing.Color
-        Public gProviderWorkingDays As System.Collections.Generic.Dictionary(Of Integer, StructProviderWorkDays)
-        Public gSchedulerTimeBlocks As System.Collections.Generic.Dictionary(Of String, StructCustomTimeBlock)
-        Public gSyncProviders As System.Collections.Generic.List(Of SyncProvider)
-        Public gInActiveProviderList As System.Collections.Generic.List(Of String)
-        Public gVisitTypesIgnored As System.Collections.Generic.List(Of Integer)
+        Public gProviderWorkingDays As New System.Collections.Generic.Dictionary(Of Integer, StructProviderWorkDays)
+        Public gSchedulerTimeBlocks As New System.Collections.Generic.Dictionary(Of String, StructCustomTimeBlock)
+        Public gSyncProviders As New System.Collections.Generic.List(Of SyncProvider)
+        Public gInActiveProviderList As New System.Collections.Generic.List(Of String)
+        Public gVisitTypesIgnored As New System.Collections.Generic.List(Of Integer)
         Public gAccessTokenPath As String
         Public gShowNotesInToolTip As String
         Public gEnablePatientCareTime As Boolean
@@ -206,18 +207,7 @@ Namespace Global.SchedulerGlobals
         Public gPrevAppointmentSearchPatientID As String
         Public gPrevAppointmentSearchStartDate As String
         Public gPrevAppointmentSearchEndDate As String
-        Public Sub AddNewTabPage(ByVal frm As System.Windows.Forms.Form, ByVal title As String, ByVal patientId As Integer, ByVal flag As Boolean)
-        End Sub
         Public Function GetPatientSchedulerAlerts(ByVal patientId As Integer, ByVal alertType As Integer) As String
-            Return Nothing
-        End Function
-        Public Function GetStatusCollectionItem(ByVal id As Integer, ByVal statuses As C1.C1Schedule.StatusCollection) As C1.C1Schedule.Status
-            Return Nothing
-        End Function
-        Public Function GetLabelCollectionItem(ByVal id As Integer, ByVal labels As C1.C1Schedule.LabelCollection) As C1.C1Schedule.Label
-            Return Nothing
-        End Function
-        Public Function GetCollectionItem(ByVal id As Integer, ByVal collection As Object) As Object
             Return Nothing
         End Function
         Public Function HasExistingAppointments(ByVal patientId As Integer, ByVal startDt As Date, ByVal endDt As Date) As Boolean
@@ -245,8 +235,6 @@ Namespace Global.SchedulerGlobals
         Public Sub SendTwilioConfirmationRequest(ByVal conn As System.Data.SqlClient.SqlConnection)
         End Sub
         Public Sub GetConfirmationRequestResponse(ByVal conn As System.Data.SqlClient.SqlConnection)
-        End Sub
-        Public Sub LoadTabColors()
         End Sub
         Public Function GetMembershipBillDue(ByVal patientId As Integer, ByVal x As Integer) As Decimal
             Return Nothing

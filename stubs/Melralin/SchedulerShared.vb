@@ -135,10 +135,6 @@ Namespace Global.SchedulerShared
         Public Sub New()
         End Sub
     End Class
-    Partial Public Class SchedulerReports
-        Public Sub New()
-        End Sub
-    End Class
     Partial Public Class SendMessageType
         Public Sub New()
         End Sub
@@ -220,9 +216,12 @@ Namespace Global.SchedulerShared
         End Enum
     End Class
     ' placement inferred (unqualified use only)
+    ''' <summary>The scheduler's report definitions, one per report type, made when first asked for and kept.</summary>
     Public Class SchedulerReports
+        Private ReadOnly reports As New System.Collections.Generic.Dictionary(Of ReportViewer.ReportType, C1.C1Report.C1Report)
         Public Function GetC1Report(ByVal reportType As ReportViewer.ReportType) As C1.C1Report.C1Report
-            Return Nothing
+            If Not reports.ContainsKey(reportType) Then reports(reportType) = New C1.C1Report.C1Report()
+            Return reports(reportType)
         End Function
     End Class
     Public Class BillingSettings : Inherits System.Windows.Forms.Form : End Class

@@ -1,0 +1,261 @@
+' The Schedule form's own members that its other parts call at load and on refresh: settings,
+' look-up lists, the provider choice, office tasks, reminders and the SMS panel.
+Imports System.Data.SqlClient
+Imports C1.Win.C1Schedule
+Imports SchedulerGlobals.globals
+Imports Melralin.Solutions.globals.swglobals
+Imports Melralin.Solutions.swdbhelper
+Imports Melralin.Solutions.comboboxes
+
+Partial Public Class Schedule
+    Inherits System.Windows.Forms.Form
+
+    Private tmpConnectionValue As SqlConnection
+    Private openOfficeTasksWhenDue As Boolean
+    ''' <summary>Insurance companies by id (insurance), loaded at start.</summary>
+    Friend Insurances As New Dictionary(Of Integer, String)
+
+    ''' <summary>The form's spare connection. DataBaseConnected opens it; a standalone run, whose
+    ''' connections the logon opened, gets one like them when first used.</summary>
+    Private Property TmpConnection As SqlConnection
+        Get
+            If tmpConnectionValue Is Nothing AndAlso gDBConnection1 IsNot Nothing Then
+                tmpConnectionValue = New SqlConnection(gDBConnection1.ConnectionString & ";Password=YOUR_DB_PASSWORD")
+                tmpConnectionValue.Open()
+            End If
+            Return tmpConnectionValue
+        End Get
+        Set(ByVal value As SqlConnection)
+            tmpConnectionValue = value
+        End Set
+    End Property
+
+    ''' <summary>The database look-up lists of the sw combo boxes: the office's providers (5) and the offices (6).</summary>
+    Private Sub LoadComboBoxValues()
+        Dim sql As String = "select provider_id, last_name + ', ' + first_name from providers where (status = 'Active' or status is null) order by seq_no"
+        If gEnableMultiOffice Then sql = "select a.provider_id, a.last_name + ', ' + a.first_name from providers a, office_provider_mapping b where b.provider_id = a.provider_id and b.office_id = @office_id and (a.status = 'Active' or a.status is null) order by b.sequence_no"
+        SetComboBoxList(5, ReadList(sql))
+        SetComboBoxList(6, ReadList("select office_id, name from offices order by name"))
+    End Sub
+
+    ''' <summary>The fixed look-up lists: statuses (-11) and weekdays (-143).</summary>
+    Private Sub LoadComboBoxStaticValues()
+        Dim statuses As New List(Of KeyValuePair(Of String, String))
+        For Each s As String In New String() {"Active", "InActive"}
+            statuses.Add(New KeyValuePair(Of String, String)(s, s))
+        Next
+        SetComboBoxList(-11, statuses)
+        Dim days As New List(Of KeyValuePair(Of String, String))
+        For Each d As DayOfWeek In New DayOfWeek() {DayOfWeek.Monday, DayOfWeek.Tuesday, DayOfWeek.Wednesday, DayOfWeek.Thursday, DayOfWeek.Friday, DayOfWeek.Saturday, DayOfWeek.Sunday}
+            days.Add(New KeyValuePair(Of String, String)(d.ToString(), d.ToString()))
+        Next
+        SetComboBoxList(-143, days)
+    End Sub
+
+    Private Function ReadList(ByVal sql As String) As List(Of KeyValuePair(Of String, String))
+        Dim items As New List(Of KeyValuePair(Of String, String))
+        Using rdr As SqlDataReader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sql, New SqlParameter("@office_id", gSystemOfficeId))
+            While rdr.Read()
+                items.Add(New KeyValuePair(Of String, String)(sNullToEmpty(rdr(0)), sNullToEmpty(rdr(1))))
+            End While
+        End Using
+        Return items
+    End Function
+
+    ''' <summary>Reads scheduler_settings (the office's row when multi-office is on) into the
+    ''' scheduler globals and the calendar: hours, breaks, intervals, grouping, view, colours,
+    ''' holidays and time blocks.</summary>
+    Private Sub InitScheduleSettings()
+        Dim sql As String = "select * from scheduler_settings"
+        If gEnableMultiOffice Then sql &= " where office_id = @office_id"
+        Dim groupBy As String = "", dayView As String = ""
+        Using rdr As SqlDataReader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sql, New SqlParameter("@office_id", gSystemOfficeId))
+            If rdr.Read() Then
+                Dim flag = Function(col As String) sNullToEmpty(rdr(col)) = "Y"
+                Dim timeOf = Function(col As String) dtNullToEmpty(rdr(col)).TimeOfDay
+                Dim colorOf = Function(col As String, dflt As Color) If(sNullToEmpty(rdr(col)) = "", dflt, ColorTranslator.FromHtml("#" & sNullToEmpty(rdr(col))))
+                groupBy = sNullToEmpty(rdr("groupby"))
+                dayView = sNullToEmpty(rdr("day_view"))
+                gGroupBySize = intNullToEmpty(rdr("groupby_size"))
+                If gGroupBySize < 1 Then gGroupBySize = C1Schedule1.GroupPageSize
+                gAppointmentTimeInterval = TimeSpan.FromMinutes(If(intNullToEmpty(rdr("appt_time_interval")) > 0, intNullToEmpty(rdr("appt_time_interval")), 15))
+                If intNullToEmpty(rdr("scheduler_time_interval")) > 0 Then C1Schedule1.CalendarInfo.TimeScale = TimeSpan.FromMinutes(intNullToEmpty(rdr("scheduler_time_interval")))
+                If sNullToEmpty(rdr("start_time")) <> "" Then C1Schedule1.CalendarInfo.StartDayTime = timeOf("start_time") : C1Schedule1.Settings.FirstVisibleTime = timeOf("start_time")
+                If sNullToEmpty(rdr("end_time")) <> "" Then C1Schedule1.CalendarInfo.EndDayTime = timeOf("end_time")
+                gAllowApptDuringBreak = flag("allow_appt_during_break")
+                ' Each weekday's globals (gMonday, gMondayStartTime, ... gMondayNoBreak) by name.
+                Dim workDays As New List(Of DayOfWeek)
+                For Each d As DayOfWeek In [Enum].GetValues(GetType(DayOfWeek))
+                    Dim col As String = d.ToString().ToLower()
+                    SetDayGlobal(d, "", flag(col))
+                    SetDayGlobal(d, "StartTime", timeOf(col & "_start_time"))
+                    SetDayGlobal(d, "EndTime", timeOf(col & "_end_time"))
+                    SetDayGlobal(d, "BreakStart", timeOf(col & "_break_start_time"))
+                    SetDayGlobal(d, "BreakEnd", timeOf(col & "_break_end_time"))
+                    SetDayGlobal(d, "NoBreak", IsDBNull(rdr(col & "_break_start_time")) OrElse IsDBNull(rdr(col & "_break_end_time")))
+                    If flag(col) Then workDays.Add(d)
+                Next
+                If workDays.Count > 0 Then
+                    C1Schedule1.CalendarInfo.WorkDays.Clear()
+                    C1Schedule1.CalendarInfo.WorkDays.AddRange(workDays)
+                End If
+                gNoNWorkTimeColor = colorOf("nonwork_time_color", Color.LightGray)
+                gNonWorkDayColor = colorOf("nonwork_day_color", Color.LightGray)
+                gCalendarHolidayColor = colorOf("calendar_holiday_color", Color.LightPink)
+                gArrivedAppointmentColor = colorOf("arrived_appointment_color", Color.White)
+                gCompletedAppointmentColor = colorOf("completed_appointment_color", Color.White)
+                gCancelledAppointmentColor = colorOf("cancelled_appointment_color", Color.White)
+                gRescheduleAppointmentColor = colorOf("reschedule_appointment_color", Color.White)
+                gMissedAppointmentColor = colorOf("missed_appointment_color", Color.White)
+                gConfirmedAppointmentColor = colorOf("confirmed_appointment_color", Color.White)
+                gInsuredAppointmentColor = sNullToEmpty(rdr("insur_verified_apt_color"))
+                gUninsuredAppointmentColor = sNullToEmpty(rdr("insur_unverified_apt_color"))
+                gOverrideAppointmentColors = flag("override_appointment_colors")
+                gAutoMarkMissedAppointments = flag("auto_missed_appointments")
+                gCompleteAppointmentsOnlyOnTransaction = flag("complete_on_transaction")
+                gShowAppointmentCommentsOnArrived = flag("show_appt_notes_check_in")
+                gShowPatientPaymentOnComplete = flag("patient_payment_on_complete")
+                gShowNotesInToolTip = sNullToEmpty(rdr("appointment_tooltip"))
+                gSendReminders = flag("send_reminders")
+                gSendRemindersUsingSetTime = flag("reminders_default_time_method")
+                gRemindersTimeToSend = sNullToEmpty(rdr("time_to_send_reminders"))
+                gRemindersTimeBeforeLastSent = If(intNullToEmpty(rdr("time_before_reminder")) > 0, intNullToEmpty(rdr("time_before_reminder")), 15)
+                gLogEmailTextReminders = flag("log_reminders")
+                gENotifyEnabled = flag("enable_enotify")
+                gEnableGoogleSync = flag("enable_google_sync")
+                gAccessTokenPath = sNullToEmpty(rdr("access_token_path"))
+                gVisitsLeftCountBy = sNullToEmpty(rdr("visits_left_by"))
+                gVisitsLeftThreshold = intNullToEmpty(rdr("visits_left_threshold"))
+                gSchedulerRefreshTimeInterval = intNullToEmpty(rdr("scheduler_refresh_timer"))
+                gStartPatientWithEditScreen = flag("start_patient_with_edit_screen")
+                gPromptTabClosing = True
+                gDontAskToCloseTab = flag("dont_prompt_tab_close")
+                gExcludeCancelledApptsFromStats = flag("exclude_cancelled_appt_stats")
+                gUsePostMsgOpenPatCW = flag("use_post_msg_open_pat_cw")
+                gEnableAppointmentSearch = flag("enable_appt_search")
+                gDontAllowMultipleDaySelection = flag("do_not_multi_day_selection")
+                gPriorAuthAlertAmt = decNullToZero(rdr("prior_auth_alert_amt"))
+                gIncludeTodayFutureAppts = flag("include_today_future_appts")
+                gEnablePatientCareTime = flag("enable_patient_care_time")
+                gnMiscPatientId = intNullToEmpty(rdr("misc_patient_id"))
+                openOfficeTasksWhenDue = flag("open_office_alerts")
+            End If
+        End Using
+        ' The refresh timer needs a positive interval; settings below 15 s are refused when saved.
+        If gSchedulerRefreshTimeInterval < 15 Then gSchedulerRefreshTimeInterval = 15
+        C1Schedule1.GroupPageSize = gGroupBySize
+        If groupBy = "Service Type" Then tscmbGroupBy.SelectedIndex = 1 Else tscmbGroupBy.SelectedIndex = 0
+        Select Case dayView
+            Case "Day View" : DayViewToolStripMenuItem.PerformClick()
+            Case "Work Week View" : WorkWeekViewToolStripMenuItem.PerformClick()
+            Case "Week View" : WeekViewToolStripMenuItem.PerformClick()
+        End Select
+        LoadCalendarHolidays()
+        LoadCustomTimeBlocks()
+    End Sub
+
+    Private Shared Sub SetDayGlobal(ByVal day As DayOfWeek, ByVal part As String, ByVal value As Object)
+        GetType(SchedulerGlobals.globals).GetField("g" & day.ToString() & part).SetValue(Nothing, value)
+    End Sub
+
+    ''' <summary>The schedule opens on all providers: the blank choice of the provider box, the
+    ''' group of appointments with no provider (item 0) hidden, and the saved number of columns.</summary>
+    Private Sub InitMainProvider()
+        If tsCmbProviders.Items.Count > 0 Then tsCmbProviders.SelectedIndex = tsCmbProviders.Items.Count - 1
+        If C1Schedule1.GroupItems IsNot Nothing AndAlso C1Schedule1.GroupItems.Count > 0 Then C1Schedule1.GroupItems(0).IsChecked = False
+        tsCmbGroupSize.Text = gGroupBySize
+        C1Schedule1.GroupPageSize = gGroupBySize
+    End Sub
+
+    ''' <summary>Forgets the previous appointment search (FindAppointment's "find next").</summary>
+    Private Sub ClearAppointmentSearchArray()
+        gPrevAppointmentSearchText = ""
+        gPrevAppointmentSearchLastName = ""
+        gPrevAppointmentSearchFirstName = ""
+        gPrevAppointmentSearchPatientID = ""
+        gPrevAppointmentSearchStartDate = ""
+        gPrevAppointmentSearchEndDate = ""
+    End Sub
+
+    Private Sub LoadInsurance()
+        Insurances.Clear()
+        Using rdr As SqlDataReader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, "select insurance_id, name from insurance order by name")
+            While rdr.Read()
+                Insurances(intNullToEmpty(rdr("insurance_id"))) = sNullToEmpty(rdr("name"))
+            End While
+        End Using
+    End Sub
+
+    ''' <summary>With "Open Office Tasks when a task is due" set, opens the Office Tasks tab (as the
+    ''' menu does) when a pending task is due and the tab is not open yet.</summary>
+    Private Sub ShowOfficeTasks()
+        If Not openOfficeTasksWhenDue OrElse gMdiMainTab Is Nothing Then Exit Sub
+        For Each page As C1.Win.C1Command.C1DockingTabPage In gMdiMainTab.TabPages
+            If page.Text = "Office Tasks" Then Exit Sub
+        Next
+        Dim due As Integer
+        Using cmd As New SqlCommand("select count(*) from office_tasks where status = 'Pending' and due_dt <= @now", TmpConnection)
+            cmd.Parameters.AddWithValue("@now", Now)
+            due = CInt(cmd.ExecuteScalar())
+        End Using
+        If due > 0 Then AddNewTabPage(New SchedulerShared.OfficeTasks(SchedulerShared.OfficeTasks.ReportType.ViewAllInGrid, 0, ""), "Office Tasks", -1, False)
+    End Sub
+
+    ''' <summary>Runs on its own thread: queues a reminder (reminder_outbox) for each appointment
+    ''' inside the reminder window whose patient has a mobile phone or e-mail and that has had none,
+    ''' from the reminder_subject/reminder_msg templates, and marks it sent.</summary>
+    Private Sub CheckForReminders()
+        Try
+            If Not gSendReminders OrElse gDBConnection1 Is Nothing Then Exit Sub
+            Using conn As New SqlConnection(gDBConnection1.ConnectionString & ";Password=YOUR_DB_PASSWORD")
+                conn.Open()
+                Dim subjectTemplate As String = "", msgTemplate As String = "", hours As Integer = 24, officeName As String = ""
+                Using rdr = dbHelper.ExecuteReader(conn, CommandType.Text, "select s.reminder_subject, s.reminder_msg, s.time_before_reminder, o.name from scheduler_settings s left join offices o on o.office_id = @office_id", New SqlParameter("@office_id", If(gSystemOfficeId > 0, gSystemOfficeId, 1)))
+                    If rdr.Read() Then
+                        subjectTemplate = sNullToEmpty(rdr(0)) : msgTemplate = sNullToEmpty(rdr(1)) : officeName = sNullToEmpty(rdr(3))
+                        If intNullToEmpty(rdr(2)) > 0 Then hours = intNullToEmpty(rdr(2))
+                    End If
+                End Using
+                Dim due As New DataTable
+                Dim sql As String = "select a.appointment_id, a.patient_id, a.start_dt, p.first_name, p.last_name, p.mobile_phone_1, p.email_address, pr.first_name + ' ' + pr.last_name provider, st.description service " &
+                    "from appointments a join patient p on p.patient_id = a.patient_id left join providers pr on pr.provider_id = a.provider_id left join service_type st on st.service_type_id = a.service_type_id " &
+                    "where a.start_dt between @from and @to and a.reminder_sent is null and a.status_id is null"
+                Using cmd As New SqlCommand(sql, conn)
+                    cmd.Parameters.AddWithValue("@from", Now)
+                    cmd.Parameters.AddWithValue("@to", Now.AddHours(hours))
+                    due.Load(cmd.ExecuteReader())
+                End Using
+                For Each row As DataRow In due.Rows
+                    Dim sendTo As String = sNullToEmpty(row("mobile_phone_1")).Trim()
+                    If sendTo = "" OrElse sendTo = "(   )    -" Then sendTo = sNullToEmpty(row("email_address")).Trim()
+                    If sendTo = "" Then Continue For
+                    Dim fill = Function(t As String) t.Replace("<FirstName>", sNullToEmpty(row("first_name"))).Replace("<FirstLastName>", sNullToEmpty(row("first_name")) & " " & sNullToEmpty(row("last_name"))).Replace("<TitleLastName>", sNullToEmpty(row("last_name"))).Replace("<AppointmentDate>", CDate(row("start_dt")).ToString("dddd, MMMM d 'at' h:mm tt")).Replace("<Provider>", sNullToEmpty(row("provider"))).Replace("<ServiceType>", sNullToEmpty(row("service"))).Replace("<OfficeName>", officeName)
+                    dbHelper.ExecuteNonQuery(conn, CommandType.Text, "insert into reminder_outbox (appointment_id, patient_id, send_to, subject, message, create_dt) values (@appt, @patient, @to, @subject, @msg, @now)",
+                        New SqlParameter("@appt", row("appointment_id")), New SqlParameter("@patient", row("patient_id")), New SqlParameter("@to", sendTo),
+                        New SqlParameter("@subject", fill(subjectTemplate)), New SqlParameter("@msg", fill(msgTemplate)), New SqlParameter("@now", Now))
+                    dbHelper.ExecuteNonQuery(conn, CommandType.Text, "update appointments set reminder_sent = 'Y' where appointment_id = @appt", New SqlParameter("@appt", row("appointment_id")))
+                Next
+            End Using
+        Catch ex As Exception
+            LogErrorToFile("CheckForReminders: " & ex.ToString())
+        Finally
+            gSendRemindersRunning = False
+        End Try
+    End Sub
+
+    ''' <summary>The SMS panel: the latest text messages (sms_messages), newest first.</summary>
+    Private Sub UpdateSMSMesagesPanel(ByRef conn As SqlConnection)
+        Dim rows As New DataTable
+        Using cmd As New SqlCommand("select m.message_dt, isnull(p.first_name + ' ' + p.last_name, m.phone) who, m.message from sms_messages m left join patient p on p.patient_id = m.patient_id order by m.message_dt desc", conn)
+            rows.Load(cmd.ExecuteReader())
+        End Using
+        Dim shown As Integer = Math.Min(rows.Rows.Count, 50)
+        fgSMSMessages.Rows.Count = fgSMSMessages.Rows.Fixed + shown
+        For i As Integer = 0 To shown - 1
+            Dim r As Integer = fgSMSMessages.Rows.Fixed + i
+            fgSMSMessages(r, 0) = CDate(rows.Rows(i)("message_dt")).ToString("g")
+            fgSMSMessages(r, 1) = sNullToEmpty(rows.Rows(i)("who"))
+            fgSMSMessages(r, 2) = sNullToEmpty(rows.Rows(i)("message"))
+        Next
+    End Sub
+End Class
