@@ -135,6 +135,7 @@ Namespace Global.C1.Win.C1FlexGrid
                 Dim p As Integer = value.IndexOf("Columns:")
                 Dim head() As String = If(p >= 0, value.Substring(0, p), value).Split(","c)
                 Dim n As Integer
+                _cols.Count = 0
                 If Integer.TryParse(head(0).Trim, n) Then _cols.Count = n
                 If head.Length > 1 AndAlso Integer.TryParse(head(1).Trim, n) Then _cols.Fixed = n
                 If p < 0 Then Return
