@@ -1,4 +1,4 @@
-' Stand-in for the ComponentOne C1Schedule and C1Calendar WinForms controls (C1.Win.C1Schedule, .UI): selection, grouping, views and events; drawing is in C1ScheduleView.vb.
+' Stand-in for the ComponentOne C1Schedule WinForms control (C1.Win.C1Schedule, .UI): dates and views, group columns, selection and events; drawing is in C1ScheduleView.vb.
 Imports System.ComponentModel
 Imports C1.C1Schedule
 
@@ -200,15 +200,13 @@ Namespace Global.C1.Win.C1Schedule
         End Property
 
         ' Rebuilds the group items from the grouped collection, keeping each owner's item (and its check) by key.
+        ' Item 0, the empty group, is there even when nothing is grouped.
         Private Sub SyncGroups()
             _groupsDirty = False
             Dim owners As IEnumerable(Of BasePersistableObject) = Nothing
             If String.Equals(_groupBy, "Contact", StringComparison.OrdinalIgnoreCase) Then owners = _storage.ContactStorage.Contacts
             If String.Equals(_groupBy, "Category", StringComparison.OrdinalIgnoreCase) Then owners = _storage.CategoryStorage.Categories
-            If owners Is Nothing Then
-                _groupItems.Clear()
-                Exit Sub
-            End If
+            If owners Is Nothing Then owners = New BasePersistableObject() {}
             Dim old As New List(Of ScheduleGroupItem)(_groupItems)
             Dim items As New List(Of ScheduleGroupItem)
             items.Add(If(old.FirstOrDefault(Function(g) g.Owner Is Nothing), New ScheduleGroupItem(Me, Nothing)))
@@ -256,7 +254,7 @@ Namespace Global.C1.Win.C1Schedule
         ' The groups on the current page (one pseudo group when not grouped).
         Private Function PageGroups() As List(Of ScheduleGroupItem)
             Dim shown As List(Of ScheduleGroupItem) = ShownGroups()
-            If _groupBy = "" OrElse GroupItems.Count = 0 Then Return New List(Of ScheduleGroupItem) From {_noGroup}
+            If _groupBy = "" OrElse GroupItems.Count < 2 Then Return New List(Of ScheduleGroupItem) From {_noGroup}
             _groupOffset = Math.Max(0, Math.Min(_groupOffset, shown.Count - _pageSize))
             Return shown.Skip(_groupOffset).Take(_pageSize).ToList()
         End Function

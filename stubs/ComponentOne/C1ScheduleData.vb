@@ -159,12 +159,10 @@ Namespace Global.C1.C1Schedule
             _pattern = Nothing
         End Sub
 
-        ' The properties travel as one XML text: <AppointmentProps> with an element per field; Label and
-        ' BusyStatus carry the Index attribute (the item's key, -1 for none).
+        ' The properties that have no mapped column of their own (start, end, subject, body and location have),
+        ' as one XML text: <AppointmentProps>; Label and BusyStatus carry the Index attribute (the item's key, -1 for none).
         Public Function GetAppointmentProperties() As String
             Dim x As New XElement("AppointmentProps",
-                New XElement("Subject", Subject), New XElement("Body", If(Body, "")), New XElement("Location", If(Location, "")),
-                New XElement("Start", _start.ToString("s")), New XElement("End", _end.ToString("s")),
                 New XElement("Label", New XAttribute("Index", IndexOf(Label))),
                 New XElement("BusyStatus", New XAttribute("Index", IndexOf(BusyStatus))),
                 New XElement("Reminder", ReminderTimeBeforeStart.Ticks), New XElement("CustomData", If(CustomData, "")))
@@ -178,13 +176,7 @@ Namespace Global.C1.C1Schedule
         Public Sub SetAppointmentProperties(ByVal value As String)
             If String.IsNullOrEmpty(value) Then Exit Sub
             Dim x As XElement = XElement.Parse(value)
-            Dim s As String = CStr(x.Element("Subject"))
-            If s IsNot Nothing Then _subject = s
-            If x.Element("Body") IsNot Nothing Then Body = CStr(x.Element("Body"))
-            If x.Element("Location") IsNot Nothing Then Location = CStr(x.Element("Location"))
             If x.Element("CustomData") IsNot Nothing Then CustomData = CStr(x.Element("CustomData"))
-            If x.Element("Start") IsNot Nothing Then _start = CDate(x.Element("Start").Value)
-            If x.Element("End") IsNot Nothing Then _end = CDate(x.Element("End").Value)
             If x.Element("Reminder") IsNot Nothing Then ReminderTimeBeforeStart = New TimeSpan(CLng(x.Element("Reminder").Value))
             Dim st As C1ScheduleStorage = If(Collection Is Nothing, Nothing, Collection.Storage)
             If st IsNot Nothing Then
@@ -194,7 +186,7 @@ Namespace Global.C1.C1Schedule
                 If b IsNot Nothing Then BusyStatus = b
             End If
             Dim r As XElement = x.Element("Recurrence")
-            If r IsNot Nothing Then _pattern = New RecurrencePattern With {.PatternStartDate = CDate(r.@Start), .PatternEndDate = CDate(r.@End)}
+            If r IsNot Nothing Then _pattern = New RecurrencePattern With {.PatternStartDate = Date.Parse(r.@Start, System.Globalization.CultureInfo.InvariantCulture), .PatternEndDate = Date.Parse(r.@End, System.Globalization.CultureInfo.InvariantCulture)}
             Changed()
         End Sub
         Private Shared Function FindByIndex(Of T As BasePersistableObject)(ByVal e As XElement, ByVal items As IEnumerable(Of T)) As T

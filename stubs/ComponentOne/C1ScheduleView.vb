@@ -37,7 +37,7 @@ Namespace Global.C1.Win.C1Schedule
             _groups = PageGroups()
             _scale = If(CalendarInfo.TimeScale.TotalMinutes >= 5, CalendarInfo.TimeScale, TimeSpan.FromMinutes(30))
             _rowH = Font.Height + 7
-            _top = (_rowH + 2) * If(_groups(0) Is _noGroup OrElse IsMonth, 1, 2)
+            _top = (_rowH + 2) * If(_groups.FirstOrDefault() Is _noGroup OrElse IsMonth, 1, 2)
             _rows = CInt(Math.Ceiling(1440 / _scale.TotalMinutes))
             Dim cols As Integer = If(IsMonth, 7, _groups.Count * _dates.Length)
             _colW = CSng(Math.Max(1, ClientSize.Width - RulerW * If(IsMonth, 0, 1) - If(_scroll.Visible, _scroll.Width, 0))) / Math.Max(1, cols)
@@ -69,8 +69,9 @@ Namespace Global.C1.Win.C1Schedule
             Measure()
             If IsMonth Then
                 If p.Y < _top Then Return Nothing
-                Dim cellH As Single = CSng(ClientSize.Height - _top) / (_dates.Length \ 7)
-                Dim i As Integer = Math.Min(6, CInt(Math.Floor(p.X / _colW))) + 7 * Math.Min(_dates.Length \ 7 - 1, CInt(Math.Floor((p.Y - _top) / cellH)))
+                Dim weeks As Integer = (_dates.Length + 6) \ 7
+                Dim i As Integer = Math.Min(6, CInt(Math.Floor(p.X / _colW))) + 7 * Math.Min(weeks - 1, CInt(Math.Floor((p.Y - _top) * weeks / (ClientSize.Height - _top))))
+                If i >= _dates.Length Then Return Nothing
                 Dim st As Date = _dates(i) + CalendarInfo.StartDayTime
                 Return New HitInfo With {.Start = st, .End = st + _scale, .Group = _groups.FirstOrDefault(), .Appointment = BoxAt(p)}
             End If
@@ -261,13 +262,13 @@ Namespace Global.C1.Win.C1Schedule
 
         Private Sub PaintMonth(ByVal g As Graphics, ByVal all As List(Of Appointment), ByVal hb As Color, ByVal hf As Color)
             Dim ci As CalendarInfo = CalendarInfo
-            Dim weeks As Integer = _dates.Length \ 7
+            Dim weeks As Integer = (_dates.Length + 6) \ 7
             Dim cellH As Single = CSng(ClientSize.Height - _top) / weeks
             Dim small As New Font(Font.FontFamily, Font.Size * 0.85F)
             Dim lineH As Integer = small.Height + 3
             Using br As New SolidBrush(hb), fb As New SolidBrush(hf)
                 g.FillRectangle(br, 0, 0, ClientSize.Width, _top)
-                For i As Integer = 0 To 6
+                For i As Integer = 0 To Math.Min(6, _dates.Length - 1)
                     g.DrawString(_dates(i).ToString("dddd", ci.CultureInfo), Font, fb, i * _colW + 4, 4)
                 Next
             End Using
