@@ -37,34 +37,23 @@ Namespace Global.C1.C1Schedule
         End Function
     End Class
 
-    Public Class Category
-        Inherits BasePersistableObject
-        Public Sub New()
-        End Sub
+    Public Class Category : Inherits BasePersistableObject
         Public Sub New(ByVal key As Integer)
             MyBase.New(key)
         End Sub
     End Class
-    Public Class Label
-        Inherits BasePersistableObject
-        Public Sub New()
-        End Sub
+    Public Class Label : Inherits BasePersistableObject
         Public Sub New(ByVal key As Integer)
             MyBase.New(key)
         End Sub
     End Class
-    Public Class Status
-        Inherits BasePersistableObject
-        Public Sub New()
-        End Sub
+    Public Class Contact : Inherits BasePersistableObject
         Public Sub New(ByVal key As Integer)
             MyBase.New(key)
         End Sub
     End Class
-    Public Class Contact
-        Inherits BasePersistableObject
-        Public Sub New()
-        End Sub
+    Public Class Status : Inherits BasePersistableObject
+        Public Sub New() : End Sub
         Public Sub New(ByVal key As Integer)
             MyBase.New(key)
         End Sub
