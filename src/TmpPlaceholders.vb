@@ -37,7 +37,3 @@ Partial Public Class ScheduleSettings
     Private Sub SaveForm()
     End Sub
 End Class
-Partial Public Class ENotifyRegister
-    Private Sub ViewOnly()
-    End Sub
-End Class
