@@ -517,7 +517,7 @@ Partial Public Class Schedule
         visits_left = -1
     End Sub
 
-    Private Sub tGoogleSyncTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tGoogleSyncTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tGoogleSyncTimer.Tick
         ' Only the machine marked for sync runs the queue, and only while sync is enabled.
         If gGoogleSyncMachine = False Then Exit Sub
 

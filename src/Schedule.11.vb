@@ -102,7 +102,7 @@ Partial Public Class Schedule
         End If
     End Sub
 
-    Private Sub tTwilioRefreshTimer_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub tTwilioRefreshTimer_Tick(sender As System.Object, e As System.EventArgs) Handles tTwilioRefreshTimer.Tick
         ' Each tick opens its own connection and closes and disposes it at the end.
         Dim pConnection As New SqlClient.SqlConnection(gDBConnection1.ConnectionString & ";Password=YOUR_DB_PASSWORD")
         pConnection.Open()

@@ -75,7 +75,7 @@ Partial Public Class Schedule
 
     End Sub
 
-    Private Sub mmuPendingTasks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mmuPendingTasks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mmuPendingTasks.Click
         Dim tasks As New Tasks()
         tasks.StartPosition = FormStartPosition.CenterScreen
         tasks.ShowDialog()

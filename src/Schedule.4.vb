@@ -684,7 +684,7 @@ Partial Public Class Schedule
 
     End Sub
 
-    Private Sub tbMessageBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tbMessageBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbMessageBox.Leave
 
         ' Empty text is never saved, so clearing the box leaves the stored note unchanged.
         If tbMessageBox.Text = "" Then
@@ -703,7 +703,7 @@ Partial Public Class Schedule
 
     End Sub
 
-    Private Sub mmuPendingTasks_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mmuPendingTasks_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles mmuPendingTasks.MouseEnter
         ' Saves the current color for MouseLeave to restore. A leave that arrives without a prior
         ' enter restores the default Color value.
         pendingLabelColor = mmuPendingTasks.BackColor
@@ -711,7 +711,7 @@ Partial Public Class Schedule
 
     End Sub
 
-    Private Sub mmuPendingTasks_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mmuPendingTasks_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles mmuPendingTasks.MouseLeave
         mmuPendingTasks.BackColor = pendingLabelColor
 
     End Sub

@@ -152,7 +152,33 @@ CREATE TABLE patient_payment (
   claim_generated char(1) NULL,
   payment_dt datetime NULL,
   update_dt datetime NULL,
-  update_employee_id int NULL
+  update_employee_id int NULL,
+  case_id int NULL,
+  charge_amt money NULL,
+  paid_amt money NULL,
+  voided char(1) NULL
+)
+GO
+-- alert_type 1: shown on arrival, 2: on completion (GetPatientSchedulerAlerts)
+CREATE TABLE patient_scheduler_alerts (
+  alert_id int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+  patient_id int NOT NULL,
+  alert_type int NOT NULL,
+  alert_text varchar(max) NULL,
+  status varchar(20) NULL
+)
+GO
+CREATE TABLE audit_log (
+  audit_id int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+  employee_id int NULL,
+  patient_id int NULL,
+  case_id int NULL,
+  table_name varchar(50) NULL,
+  description varchar(100) NULL,
+  action char(1) NULL,
+  old_values varchar(max) NULL,
+  new_values varchar(max) NULL,
+  audit_dt datetime NULL
 )
 GO
 CREATE TABLE patient_membership (

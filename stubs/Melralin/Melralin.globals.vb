@@ -122,18 +122,10 @@ Namespace Global.Melralin.Solutions.globals
             If asOf < birthDate.AddYears(age) Then age -= 1
             Return age
         End Function
-        Public Sub CalculatePatientCharges(ByVal patientId As Integer, ByRef amount As Decimal, ByVal caseId As Integer, ByVal startDt As String, ByVal endDt As String, ByVal includeVoided As Boolean)
-        End Sub
-        Public Sub CalculateCurrentBalance(ByVal patientId As Integer, ByRef balance As Decimal)
-        End Sub
         Public Function FixQuotesForSql(ByVal value As String) As String
             If value Is Nothing Then Return ""
             Return value.Replace("'", "''")
         End Function
-        Public Sub AuditInsert(ByVal a As Integer, ByVal patientId As Integer, ByVal caseId As Integer, ByVal d As Integer, ByVal oldValues As String, ByVal newValues As String, ByVal tableName As String, ByVal description As String, ByVal action As String)
-        End Sub
-        Public Sub CreateChiroWriteCheckin(ByVal patientId As Integer, ByVal caseId As Integer, ByVal providerId As Integer, ByVal visitTypeId As Integer, ByVal appointmentId As Object, ByVal f As Integer, ByVal mode As String, ByVal checkIn As Object, ByVal checkOut As Object)
-        End Sub
         ''' <summary>Sets the permission flags from the employee's security group (security_groups); an unknown group is allowed nothing.</summary>
         Public Sub SetSecurity(ByVal securityId As Integer)
             gSecurityAllowAdmin = False : gSecurityAllowEditPatient = False : gSecurityAllowNewPatient = False
@@ -153,9 +145,6 @@ Namespace Global.Melralin.Solutions.globals
                 End If
             End Using
         End Sub
-        Public Function CalculateDeductible(ByVal patientId As Integer, ByVal caseId As Integer, ByVal startDt As Date, ByVal endDt As Date, ByVal e As Integer) As Decimal
-            Return Nothing
-        End Function
         Public Function CreateHash(ByVal value As String) As String
             Using sha As System.Security.Cryptography.SHA256 = System.Security.Cryptography.SHA256.Create()
                 Return Convert.ToBase64String(sha.ComputeHash(System.Text.Encoding.UTF8.GetBytes(value)))

@@ -207,15 +207,6 @@ Namespace Global.SchedulerGlobals
         Public gPrevAppointmentSearchPatientID As String
         Public gPrevAppointmentSearchStartDate As String
         Public gPrevAppointmentSearchEndDate As String
-        Public Function GetPatientSchedulerAlerts(ByVal patientId As Integer, ByVal alertType As Integer) As String
-            Return Nothing
-        End Function
-        Public Function HasExistingAppointments(ByVal patientId As Integer, ByVal startDt As Date, ByVal endDt As Date) As Boolean
-            Return Nothing
-        End Function
-        Public Function IsInsuranceBenefitsExpired(ByVal caseId As Integer, ByVal dt As Date) As Boolean
-            Return Nothing
-        End Function
         Public Sub QueueGoogleSyncAdd(ByVal email As String, ByVal appointmentId As String, ByVal startDt As String, ByVal endDt As String)
         End Sub
         Public Sub QueueGoogleSyncDelete(ByVal email As String, ByVal appointmentId As String, ByVal googleEventId As String)
@@ -224,26 +215,14 @@ Namespace Global.SchedulerGlobals
         End Sub
         Public Sub RunGoogleSyncQueue()
         End Sub
-        Public Sub SetPatientCareTime(ByVal appointmentId As Integer, ByVal action As String, ByVal dt As Date)
-        End Sub
-        Public Sub CheckVisitsLeft(ByVal providerId As Integer, ByVal caseId As Integer)
-        End Sub
-        Public Sub SearchAppointment(ByVal lastName As String, ByVal firstName As String, ByVal patientId As String, ByVal startDate As String, ByVal endDate As String)
-        End Sub
         Public Sub SendOffBirthdayTexts(ByVal conn As System.Data.SqlClient.SqlConnection)
         End Sub
         Public Sub SendTwilioConfirmationRequest(ByVal conn As System.Data.SqlClient.SqlConnection)
         End Sub
         Public Sub GetConfirmationRequestResponse(ByVal conn As System.Data.SqlClient.SqlConnection)
         End Sub
-        Public Function GetMembershipBillDue(ByVal patientId As Integer, ByVal x As Integer) As Decimal
-            Return Nothing
-        End Function
         Public Sub CheckActiveWhenNotPaidMemberships(ByVal patientId As Integer)
         End Sub
-        Public Function FormatCalculatedTimeDiff(ByVal fromDt As Date, ByVal toDt As Date) As String
-            Return Nothing
-        End Function
         Public gMonday As Boolean
         Public gMondayBreakStart As TimeSpan
         Public gMondayBreakEnd As TimeSpan

@@ -1,20 +1,6 @@
 Namespace Global.SchedulerShared
-    Partial Public Class AppointmentComments
-        Public Sub New(ByVal p0 As Integer, ByVal p1 As String, ByVal p2 As Integer, ByVal p3 As Object, ByVal p4 As Boolean)
-        End Sub
-    End Class
-    Partial Public Class Appointments
-        Public Sub New(ByVal p0 As Object)
-        End Sub
-        Public Sub New(ByVal p0 As Integer, ByVal p1 As C1.Win.C1Schedule.C1Schedule, ByVal p2 As C1.C1Schedule.Appointment, ByVal p3 As Boolean)
-        End Sub
-    End Class
     Partial Public Class BillingSettings
         Public Sub New()
-        End Sub
-    End Class
-    Partial Public Class CheckInAssign
-        Public Sub New(ByVal p0 As Object)
         End Sub
     End Class
     Partial Public Class CreditCards
@@ -58,10 +44,6 @@ Namespace Global.SchedulerShared
         End Sub
     End Class
     Partial Public Class MessagingLog
-        Public Sub New(ByVal p0 As Integer)
-        End Sub
-    End Class
-    Partial Public Class Messenger
         Public Sub New(ByVal p0 As Integer)
         End Sub
     End Class
@@ -161,9 +143,6 @@ Namespace Global.SchedulerShared
     End Class
 End Namespace
 Namespace Global.SchedulerShared
-    Public Class AppointmentComments : Inherits System.Windows.Forms.Form : End Class
-    Public Class Appointments : Inherits System.Windows.Forms.Form : End Class
-    Public Class CheckInAssign : Inherits System.Windows.Forms.Form : End Class
     Public Class CreditCards : Inherits System.Windows.Forms.Form : End Class
     Public Class CustomReports : Inherits System.Windows.Forms.Form : End Class
     Public Class EmployeeCheckIn : Inherits System.Windows.Forms.Form : End Class
@@ -174,11 +153,6 @@ Namespace Global.SchedulerShared
     Public Class MessageGroup : Inherits System.Windows.Forms.Form : End Class
     Public Class MessageHistory : Inherits System.Windows.Forms.Form : End Class
     Public Class MessageHistory2 : Inherits System.Windows.Forms.Form : End Class
-    Public Class Messenger : Inherits System.Windows.Forms.Form
-        Public Function IsOkToShowForm() As Boolean
-            Return True
-        End Function
-    End Class
     Public Class OfficeStatistics : Inherits System.Windows.Forms.Form : End Class
     Public Class OfficeTasks : Inherits System.Windows.Forms.Form
         Public Enum ReportType
