@@ -117,7 +117,7 @@ Namespace Global.SchedulerShared
             Else
                 ShowTime(_appt.Start, _appt.End)
                 Dim providerId As Integer = OwnerId(_appt.Links, "Contact"), serviceId As Integer = OwnerId(_appt.Categories, "Category")
-                FillLists(providerId, intNullToEmpty(Scalar("select default_visit_type_id from scheduler_settings")), serviceId, 0)
+                FillLists(providerId, intNullToEmpty(Scalar("select default_visit_type_id from scheduler_settings")), serviceId, -1)
             End If
             If _mode = 0 Then
                 For Each c As Control In Controls
@@ -184,7 +184,7 @@ Namespace Global.SchedulerShared
             If txtSubject.Text = "" OrElse txtSubject.Text = txtPatient.Text Then txtSubject.Text = patientName
             _patientId = patientId
             txtPatient.Text = patientName
-            FillCases(0)
+            FillCases(-1)
         End Sub
 
         Private Sub btnOk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOk.Click
