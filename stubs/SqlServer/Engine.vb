@@ -11,7 +11,7 @@ Namespace Global.SqlServerStandIn
         Public NoCount, FmtOnly As Boolean
     End Class
 
-    ' A result column: T is the TDS type byte; Size is the fixed length, or the declared length (-1 = max).
+    ' A result column: T is the TDS type byte; Size the fixed length or the declared length (-1 = max).
     Friend Class Col
         Public Name As String, T As Byte, Size As Integer, Scale As Integer
     End Class
@@ -20,13 +20,9 @@ Namespace Global.SqlServerStandIn
         Public Cols As New List(Of Col), Rows As New List(Of Object())
     End Class
 
-    ' A statement without rows: rows affected (-1 = no count) and the TDS command code.
-    Friend Class Counted
-        Public Count As Long, Cmd As Integer
-    End Class
-
-    Friend Class Failure
-        Public Number As Integer, Message As String
+    ' The end of a statement: rows affected (-1 = no count) and the TDS command code, or an error.
+    Friend Class Done
+        Public Count As Long = -1, Cmd As Integer, ErrNumber As Integer, ErrMessage As String
     End Class
 
     Friend Module TdsType
@@ -38,8 +34,6 @@ Namespace Global.SqlServerStandIn
     Friend Class Engine
         Private ReadOnly _cn As SqliteConnection, _lock As New Object
         Private _textCols As New HashSet(Of String)
-        Private Shared ReadOnly LogLock As New Object
-        Private Shared _registered As Boolean
         Private Shared ReadOnly TypeRx As New Regex("^\s*(\w+)\s*(?:\(\s*(-?\d+|max)\s*(?:,\s*(\d+))?\s*\))?")
         Private Shared ReadOnly Unnamed As New Regex("^$|^(null|[-+]?[\d.]+(e[-+]?\d+)?|x'.*)$|[(+\-*/|=<>']", RegexOptions.IgnoreCase)
 
@@ -48,23 +42,21 @@ Namespace Global.SqlServerStandIn
         End Class
 
         Public Shared Sub Log(msg As String)
-            SyncLock LogLock
+            SyncLock GetType(Engine)
                 Console.Error.WriteLine("[SqlServer stand-in] " & msg)
             End SyncLock
         End Sub
 
+        Shared Sub New()
+            For Each ty In GetType(Fn).Assembly.GetTypes().Where(Function(x) x.IsSubclassOf(GetType(Fn)))
+                SqliteFunction.RegisterFunction(ty)
+            Next
+        End Sub
+
         ' Opens dbFile; a missing file is created by running scriptFolder's *.sql files in name order (GO separates batches).
         Public Sub New(dbFile As String, scriptFolder As String)
-            SyncLock LogLock
-                If Not _registered Then
-                    For Each ty In GetType(Fn).Assembly.GetTypes().Where(Function(x) x.IsSubclassOf(GetType(Fn)) AndAlso Not x.IsAbstract)
-                        SqliteFunction.RegisterFunction(ty)
-                    Next
-                    _registered = True
-                End If
-            End SyncLock
             Dim fresh = Not File.Exists(dbFile)
-            If fresh Then Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(dbFile)))
+            If fresh Then Directory.CreateDirectory(Path.GetDirectoryName(dbFile))
             _cn = New SqliteConnection("Data Source=" & dbFile)
             _cn.Open()
             NonQuery("PRAGMA synchronous=OFF")
@@ -94,51 +86,41 @@ Namespace Global.SqlServerStandIn
             End Using
         End Sub
 
-        ' Names of columns that have a text type in every table (for translating + to ||).
+        ' The columns that have a text type in every table (+ on them becomes ||).
         Private Sub LoadSchema()
-            Dim kinds As New Dictionary(Of String, Boolean), tables As New List(Of String)
+            Dim kinds As New Dictionary(Of String, Boolean)
             Using c = _cn.CreateCommand()
-                c.CommandText = "SELECT name FROM sqlite_master WHERE type = 'table'"
+                c.CommandText = "SELECT lower(p.name), lower(p.type) FROM sqlite_master m, pragma_table_info(m.name) p WHERE m.type = 'table'"
                 Using r = c.ExecuteReader()
-                    While r.Read() : tables.Add(r.GetString(0)) : End While
+                    While r.Read()
+                        Dim n = r.GetString(0)
+                        kinds(n) = IsTextType(r.GetString(1)) AndAlso (Not kinds.ContainsKey(n) OrElse kinds(n))
+                    End While
                 End Using
-                For Each t In tables
-                    c.CommandText = "PRAGMA table_info(""" & t.Replace("""", """""") & """)"
-                    Using r = c.ExecuteReader()
-                        While r.Read()
-                            Dim n = r.GetString(1).ToLowerInvariant(), txt = IsTextType(Convert.ToString(r.GetValue(2)).ToLowerInvariant())
-                            kinds(n) = txt AndAlso (Not kinds.ContainsKey(n) OrElse kinds(n))
-                        End While
-                    End Using
-                Next
             End Using
             _textCols = New HashSet(Of String)(kinds.Where(Function(k) k.Value).Select(Function(k) k.Key))
         End Sub
 
-        ' Runs one batch; prms holds sp_executesql parameters by lower-case name (with @).
-        ' Returns ResultSet / Counted items, ending with a Failure if a statement failed.
+        ' Runs one batch; prms holds the sp_executesql parameters by lower-case name (with @).
+        ' Returns ResultSet and Done items; a failed statement ends the list with a Done carrying the error.
         Public Function Run(sql As String, prms As Dictionary(Of String, Object), st As SessionState) As List(Of Object)
             Dim c As New Ctx With {.P = prms, .S = st}
             SyncLock _lock
                 Try
-                    Dim toks = Tokenize(sql)
-                    If toks.Count > 1 AndAlso (toks(0).Eq("CREATE") OrElse toks(0).Eq("ALTER")) AndAlso
-                       {"FUNCTION", "PROCEDURE", "PROC", "TRIGGER"}.Contains(toks(1).Text.ToUpperInvariant()) Then
+                    Dim toks = Tokenize(sql), i = 0
+                    If toks.Count > 1 AndAlso (toks(0).Eq("CREATE") OrElse toks(0).Eq("ALTER")) AndAlso Regex.IsMatch(toks(1).Text, "^(FUNCTION|PROC|PROCEDURE|TRIGGER)$", RegexOptions.IgnoreCase) Then
                         Log("ignored (not supported): " & Join(toks.Take(3)))
                         Return c.Out
                     End If
-                    Dim items = SplitBatch(toks), i = 0
+                    Dim items = SplitBatch(toks)
                     While i < items.Count : ExecItem(items, i, True, c) : End While
                 Catch ex As Exception
-                    Dim num = If(TypeOf ex Is SqlError, CType(ex, SqlError).Number, 50000), msg = ex.Message
-                    If TypeOf ex Is SqliteException Then
-                        msg = msg.Trim().Split(ChrW(10)).Last().Trim()
-                        For Each k In {"no such table|208", "no such column|207", "UNIQUE|2627", "NOT NULL|515", "syntax error|102"}
-                            If msg.Contains(k.Split("|"c)(0)) Then num = CInt(k.Split("|"c)(1))
-                        Next
-                    End If
-                    Log("failed: " & msg & vbLf & "  sql: " & sql.Trim() & If(c.Sql IsNot Nothing, vbLf & "  as SQLite: " & c.Sql, ""))
-                    c.Out.Add(New Failure With {.Number = num, .Message = msg})
+                    Dim num = If(TypeOf ex Is SqlError, CType(ex, SqlError).Number, 50000), msg = ex.Message.Trim().Split(ChrW(10)).Last().Trim()
+                    For Each k In {"no such table|208", "no such column|207", "UNIQUE|2627", "NOT NULL|515", "syntax error|102"}
+                        If TypeOf ex Is SqliteException AndAlso msg.Contains(k.Split("|"c)(0)) Then num = CInt(k.Split("|"c)(1))
+                    Next
+                    Log("failed: " & msg & vbLf & "  sql: " & sql.Trim() & If(c.Sql Is Nothing, "", vbLf & "  as SQLite: " & c.Sql))
+                    c.Out.Add(New Done With {.ErrNumber = num, .ErrMessage = msg})
                 End Try
             End SyncLock
             Return c.Out
@@ -151,9 +133,8 @@ Namespace Global.SqlServerStandIn
                 Case "IF"
                     Dim ok = run AndAlso Cond(it.Toks, c)
                     If i < items.Count Then ExecItem(items, i, ok, c)
-                    If i < items.Count AndAlso items(i).Kind = "ELSE" Then
-                        i += 1
-                        If i < items.Count Then ExecItem(items, i, run AndAlso Not ok, c)
+                    If i + 1 < items.Count AndAlso items(i).Kind = "ELSE" Then
+                        i += 1 : ExecItem(items, i, run AndAlso Not ok, c)
                     End If
                 Case "BEGIN"
                     While i < items.Count AndAlso items(i).Kind <> "END" : ExecItem(items, i, run, c) : End While
@@ -175,7 +156,8 @@ Namespace Global.SqlServerStandIn
             End Using
         End Function
 
-        Private Sub Check()
+        ' A function that failed inside SQLite left its exception here.
+        Private Shared Sub Check()
             Dim e = Fn.LastError
             Fn.LastError = Nothing
             If e IsNot Nothing Then Throw e
@@ -200,8 +182,8 @@ Namespace Global.SqlServerStandIn
                     If s2 = "NOCOUNT" Then c.S.NoCount = t.Last().Eq("ON")
                     If s2 = "FMTONLY" Then c.S.FmtOnly = t.Last().Eq("ON")
                     Return
-                Case "USE", "PRINT", "BEGIN", "COMMIT", "ROLLBACK", "SAVE", "RETURN", "GRANT", "REVOKE", "DENY", "CHECKPOINT"
-                    Return   ' no transactions: every statement autocommits
+                Case "USE", "PRINT", "BEGIN", "COMMIT", "ROLLBACK"
+                    Return   ' no transactions: every statement commits by itself
                 Case "DECLARE", "EXEC", "EXECUTE"
                     Throw New SqlError(f & " is not supported by the SQL Server stand-in.", 50000)
                 Case "TRUNCATE"
@@ -211,29 +193,24 @@ Namespace Global.SqlServerStandIn
                 Case "DELETE"
                     If Not t(1).Eq("FROM") Then t.Insert(1, New Tok(TK.Word, "FROM"))
                 Case "CREATE"
-                    If s2 = "TABLE" Then
-                        If c.S.FmtOnly Then Return
+                    If s2 = "TABLE" AndAlso Not c.S.FmtOnly Then
                         For Each s In CreateTable(t, _textCols)
                             c.Sql = s : NonQuery(s)
                         Next
-                        c.Out.Add(New Counted With {.Count = -1})
-                        LoadSchema()
+                        c.Out.Add(New Done) : LoadSchema()
                         Return
                     End If
                     t = t.Where(Function(x) Not (x.Eq("CLUSTERED") OrElse x.Eq("NONCLUSTERED"))).ToList()
             End Select
             If c.S.FmtOnly AndAlso f <> "SELECT" Then Return
-            Dim q = Translate(t, _textCols)
+            Dim q = Translate(t, _textCols), code = Array.IndexOf({"SELECT", "", "INSERT", "DELETE", "UPDATE"}, f)
             c.Sql = Join(q)
-            Dim code = If(f = "SELECT", &HC1, If(f = "INSERT", &HC3, If(f = "DELETE" OrElse f = "TRUNCATE", &HC4, If(f = "UPDATE", &HC5, 0))))
-            Using cmd = Command(c.Sql, q, c)
-                Dim r = cmd.ExecuteReader()
+            Using cmd = Command(c.Sql, q, c), r = cmd.ExecuteReader()
                 If r.FieldCount > 0 Then
                     c.Out.Add(ReadRows(r, c.S.FmtOnly))
-                    r.Close()
                 Else
                     r.Close()
-                    c.Out.Add(New Counted With {.Count = If(code = 0, -1, r.RecordsAffected), .Cmd = code})
+                    c.Out.Add(If(code < 2, New Done, New Done With {.Count = r.RecordsAffected, .Cmd = &HC1 + code}))
                 End If
                 Check()
             End Using
@@ -241,32 +218,27 @@ Namespace Global.SqlServerStandIn
         End Sub
 
         Private Function ReadRows(r As SqliteDataReader, fmtOnly As Boolean) As ResultSet
-            Dim n = r.FieldCount, rs As New ResultSet, rows = rs.Rows
-            Dim names = Enumerable.Range(0, n).Select(Function(i) r.GetName(i)).ToArray()
+            Dim n = r.FieldCount, rs As New ResultSet
             Dim decl = Enumerable.Range(0, n).Select(Function(i) If(r.GetDataTypeName(i), "")).ToArray()
             While Not fmtOnly AndAlso r.Read()
-                Dim row(n - 1) As Object
-                For i = 0 To n - 1 : row(i) = Raw(r, i) : Next
-                rows.Add(row)
+                rs.Rows.Add(Enumerable.Range(0, n).Select(Function(i) Raw(r, i)).ToArray())
             End While
             For i = 0 To n - 1
-                Dim c = MakeCol(names(i), decl(i), rows, i), max = 0L
-                For Each row In rows
-                    Dim v = Fit(c, row(i))
-                    row(i) = v
-                    If TypeOf v Is String Then max = Math.Max(max, CStr(v).Length)
-                    If TypeOf v Is Byte() Then max = Math.Max(max, CType(v, Byte()).Length)
-                    If TypeOf v Is Long AndAlso c.Size < 8 AndAlso (CLng(v) > Integer.MaxValue OrElse CLng(v) < Integer.MinValue) Then c.Size = 8
+                Dim k = i, c = MakeCol(r.GetName(i), decl(i), rs.Rows.Select(Function(x) x(k)).Where(Function(v) v IsNot Nothing).ToList()), max = 0
+                For Each row In rs.Rows
+                    row(i) = Fit(c, row(i))
+                    If TypeOf row(i) Is Long AndAlso c.Size < 8 AndAlso Math.Abs(CLng(row(i))) > Integer.MaxValue Then c.Size = 8
+                    max = Math.Max(max, If(TypeOf row(i) Is String, CStr(row(i)).Length, If(TypeOf row(i) Is Byte(), CType(row(i), Byte()).Length, 0)))
                 Next
-                If c.T = NVARCHAR OrElse c.T = VARCHAR OrElse c.T = VARBIN Then
-                    If c.Size >= 0 AndAlso max > c.Size Then c.Size = If(max > If(c.T = NVARCHAR, 4000, 8000), -1, CInt(max))
+                If (c.T = NVARCHAR OrElse c.T = VARCHAR OrElse c.T = VARBIN) AndAlso c.Size >= 0 AndAlso max > c.Size Then
+                    c.Size = If(max > If(c.T = NVARCHAR, 4000, 8000), -1, max)
                 End If
                 rs.Cols.Add(c)
             Next
             Return rs
         End Function
 
-        ' The stored value; Mono.Data.Sqlite converts by declared type, which fails on text it cannot parse.
+        ' The stored value: Mono.Data.Sqlite converts by declared type, which fails on text it cannot parse.
         Private Shared Function Raw(r As SqliteDataReader, i As Integer) As Object
             If r.IsDBNull(i) Then Return Nothing
             Try
@@ -280,88 +252,62 @@ Namespace Global.SqlServerStandIn
             End Try
         End Function
 
-        ' The TDS type of a column: from the declared type of a table column, else from the values.
-        Private Shared Function MakeCol(name As String, decl As String, rows As List(Of Object()), i As Integer) As Col
+        ' The TDS type of a column: from the declared type of a table column, else from the values of an expression.
+        Private Shared Function MakeCol(name As String, decl As String, vals As List(Of Object)) As Col
             Dim c As New Col With {.Name = If(Unnamed.IsMatch(name), "", name), .Size = 4, .T = INTN}
-            Dim m = TypeRx.Match(decl.ToLowerInvariant())
-            Dim a1 = If(m.Groups(2).Success, If(m.Groups(2).Value = "max", -1, CInt(m.Groups(2).Value)), 0)
+            Dim m = TypeRx.Match(decl.ToLowerInvariant()), g2 = m.Groups(2).Value
+            Dim len = If(g2 = "", 0, If(g2 = "max", -1, CInt(g2)))
             Select Case m.Groups(1).Value
-                Case "int", "integer", "mediumint"
+                Case "int", "integer"
                 Case "bigint" : c.Size = 8
                 Case "smallint" : c.Size = 2
                 Case "tinyint" : c.Size = 1
-                Case "bit", "boolean" : c.T = BITN : c.Size = 1
+                Case "bit" : c.T = BITN : c.Size = 1
                 Case "money", "smallmoney" : c.T = MONEYN : c.Size = 8
                 Case "decimal", "numeric" : c.T = DECN : c.Size = 17 : c.Scale = If(m.Groups(3).Success, CInt(m.Groups(3).Value), 0)
-                Case "float", "double" : c.T = FLTN : c.Size = 8
+                Case "float" : c.T = FLTN : c.Size = 8
                 Case "real" : c.T = FLTN
-                Case "datetime", "smalldatetime", "date", "datetime2" : c.T = DATETIMN : c.Size = 8
-                Case "char", "varchar" : c.T = VARCHAR : c.Size = If(a1 = 0, 1, a1)
-                Case "nchar", "nvarchar", "sysname", "uniqueidentifier", "time", "xml" : c.T = NVARCHAR : c.Size = If(a1 = 0, 128, a1)
+                Case "datetime", "smalldatetime", "date" : c.T = DATETIMN : c.Size = 8
+                Case "char", "varchar" : c.T = VARCHAR : c.Size = If(len = 0, 1, len)
+                Case "nchar", "nvarchar", "uniqueidentifier" : c.T = NVARCHAR : c.Size = If(len = 0, 1, len)
                 Case "text" : c.T = TEXT
                 Case "ntext" : c.T = NTEXT
                 Case "image" : c.T = IMAGE
-                Case "binary", "varbinary", "blob" : c.T = VARBIN : c.Size = If(a1 = 0, 1, a1)
+                Case "binary", "varbinary" : c.T = VARBIN : c.Size = If(len = 0, 1, len)
                 Case Else
-                    Dim str = False, dt = True, num = False, dbl = False, bin = False
-                    For Each row In rows
-                        Dim v = row(i)
-                        If v Is Nothing Then Continue For
-                        If TypeOf v Is String Then
-                            str = True : dt = dt AndAlso IsoRx.IsMatch(CStr(v))
-                        ElseIf TypeOf v Is Byte() Then
-                            bin = True
-                        ElseIf TypeOf v Is Double OrElse TypeOf v Is Single OrElse TypeOf v Is Decimal Then
-                            dbl = True
-                        ElseIf TypeOf v Is DateTime Then
-                            str = True
-                        Else
-                            num = True
-                        End If
-                    Next
-                    If bin Then
+                    If vals.Any(Function(v) TypeOf v Is Byte()) Then
                         c.T = VARBIN : c.Size = -1
-                    ElseIf str AndAlso dt AndAlso Not num AndAlso Not dbl Then
+                    ElseIf vals.All(Function(v) TypeOf v Is String AndAlso IsoRx.IsMatch(CStr(v))) AndAlso vals.Count > 0 Then
                         c.T = DATETIMN : c.Size = 8
-                    ElseIf str Then
+                    ElseIf vals.Any(Function(v) TypeOf v Is String) OrElse (vals.Count = 0 AndAlso (name.Contains("||") OrElse name.Contains("'"))) Then
                         c.T = NVARCHAR : c.Size = 4000
-                    ElseIf dbl Then
+                    ElseIf vals.Any(Function(v) TypeOf v Is Double) Then
                         c.T = FLTN : c.Size = 8
                     End If
             End Select
             Return c
         End Function
 
-        ' Converts a stored value to the .NET type the column's TDS type is written from (Nothing = NULL).
+        ' A stored value as the .NET type its column's TDS type is written from (Nothing = NULL).
         Private Shared Function Fit(c As Col, v As Object) As Object
             If v Is Nothing Then Return Nothing
             Try
                 Select Case c.T
                     Case INTN
-                        If TypeOf v Is String Then Return CLng(Math.Truncate(Decimal.Parse(CStr(v).Trim(), NumberStyles.Float, Inv)))
-                        If TypeOf v Is Double OrElse TypeOf v Is Single OrElse TypeOf v Is Decimal Then Return CLng(Math.Truncate(Convert.ToDouble(v)))
-                        Return Convert.ToInt64(v)
-                    Case BITN
-                        If TypeOf v Is String Then Return {"1", "true", "y", "yes"}.Contains(CStr(v).Trim().ToLowerInvariant())
-                        Return Convert.ToDouble(v) <> 0
-                    Case MONEYN, DECN
-                        Return If(TypeOf v Is String, Decimal.Parse(CStr(v).Trim(), NumberStyles.Float, Inv), Convert.ToDecimal(v, Inv))
-                    Case FLTN
-                        Return Convert.ToDouble(v, Inv)
+                        If TypeOf v Is String Then v = Decimal.Parse(CStr(v), NumberStyles.Float, Inv)
+                        Return If(TypeOf v Is Double OrElse TypeOf v Is Decimal, CLng(Math.Truncate(CDec(v))), Convert.ToInt64(v))
+                    Case BITN : Return If(TypeOf v Is String, Regex.IsMatch(CStr(v), "^\s*(1|true|y)", RegexOptions.IgnoreCase), Convert.ToDouble(v) <> 0)
+                    Case MONEYN, DECN : Return If(TypeOf v Is String, Decimal.Parse(CStr(v), NumberStyles.Float, Inv), Convert.ToDecimal(v, Inv))
+                    Case FLTN : Return Convert.ToDouble(v, Inv)
                     Case DATETIMN
                         Dim d = ToDate(v)
-                        If d.HasValue Then Return d.Value
-                        Log("not a date: '" & Convert.ToString(v, Inv) & "', sent as NULL")
-                        Return Nothing
-                    Case VARBIN, IMAGE
-                        Return If(TypeOf v Is Byte(), v, System.Text.Encoding.UTF8.GetBytes(Convert.ToString(v, Inv)))
-                    Case Else
-                        If TypeOf v Is DateTime Then Return Iso(CDate(v))
-                        If TypeOf v Is Double Then Return CDbl(v).ToString("R", Inv)
-                        If TypeOf v Is Boolean Then Return If(CBool(v), "1", "0")
-                        If TypeOf v Is Byte() Then Return System.Text.Encoding.UTF8.GetString(CType(v, Byte()))
-                        Return Convert.ToString(v, Inv)
+                        If Not d.HasValue Then Log("not a date: '" & Convert.ToString(v, Inv) & "', sent as NULL")
+                        Return If(d.HasValue, CObj(d.Value), Nothing)
+                    Case VARBIN, IMAGE : Return If(TypeOf v Is Byte(), v, System.Text.Encoding.UTF8.GetBytes(Convert.ToString(v, Inv)))
                 End Select
+                If TypeOf v Is DateTime Then Return Iso(CDate(v))
+                If TypeOf v Is Byte() Then Return System.Text.Encoding.UTF8.GetString(CType(v, Byte()))
+                Return If(TypeOf v Is Double, CDbl(v).ToString("R", Inv), Convert.ToString(v, Inv))
             Catch ex As Exception
                 Log("value '" & Convert.ToString(v, Inv) & "' does not fit column " & c.Name & ", sent as NULL")
                 Return Nothing

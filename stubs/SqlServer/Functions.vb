@@ -88,19 +88,19 @@ Namespace Global.SqlServerStandIn
         End Function
     End Class
 
-    <SqliteFunction(Name:="getdate", Arguments:=0, FuncType:=FunctionType.Scalar)> Friend Class F_getdate : Inherits Fn : End Class
-    <SqliteFunction(Name:="offsetdate", Arguments:=1, FuncType:=FunctionType.Scalar)> Friend Class F_offsetdate : Inherits Fn : End Class
-    <SqliteFunction(Name:="normdt", Arguments:=1, FuncType:=FunctionType.Scalar)> Friend Class F_normdt : Inherits Fn : End Class
-    <SqliteFunction(Name:="dateadd", Arguments:=3, FuncType:=FunctionType.Scalar)> Friend Class F_dateadd : Inherits Fn : End Class
-    <SqliteFunction(Name:="datediff", Arguments:=3, FuncType:=FunctionType.Scalar)> Friend Class F_datediff : Inherits Fn : End Class
-    <SqliteFunction(Name:="datepart", Arguments:=2, FuncType:=FunctionType.Scalar)> Friend Class F_datepart : Inherits Fn : End Class
-    <SqliteFunction(Name:="year", Arguments:=1, FuncType:=FunctionType.Scalar)> Friend Class F_year : Inherits Fn : End Class
-    <SqliteFunction(Name:="month", Arguments:=1, FuncType:=FunctionType.Scalar)> Friend Class F_month : Inherits Fn : End Class
-    <SqliteFunction(Name:="day", Arguments:=1, FuncType:=FunctionType.Scalar)> Friend Class F_day : Inherits Fn : End Class
-    <SqliteFunction(Name:="len", Arguments:=1, FuncType:=FunctionType.Scalar)> Friend Class F_len : Inherits Fn : End Class
-    <SqliteFunction(Name:="charindex", Arguments:=2, FuncType:=FunctionType.Scalar)> Friend Class F_charindex : Inherits Fn : End Class
-    <SqliteFunction(Name:="tsql_convert", Arguments:=-1, FuncType:=FunctionType.Scalar)> Friend Class F_tsql_convert : Inherits Fn : End Class
-    <SqliteFunction(Name:="tsql_cast", Arguments:=2, FuncType:=FunctionType.Scalar)> Friend Class F_tsql_cast : Inherits Fn : End Class
+    <SqliteFunction(Name:="getdate", Arguments:=0)> Friend Class F_getdate : Inherits Fn : End Class
+    <SqliteFunction(Name:="offsetdate", Arguments:=1)> Friend Class F_offsetdate : Inherits Fn : End Class
+    <SqliteFunction(Name:="normdt", Arguments:=1)> Friend Class F_normdt : Inherits Fn : End Class
+    <SqliteFunction(Name:="dateadd", Arguments:=3)> Friend Class F_dateadd : Inherits Fn : End Class
+    <SqliteFunction(Name:="datediff", Arguments:=3)> Friend Class F_datediff : Inherits Fn : End Class
+    <SqliteFunction(Name:="datepart", Arguments:=2)> Friend Class F_datepart : Inherits Fn : End Class
+    <SqliteFunction(Name:="year", Arguments:=1)> Friend Class F_year : Inherits Fn : End Class
+    <SqliteFunction(Name:="month", Arguments:=1)> Friend Class F_month : Inherits Fn : End Class
+    <SqliteFunction(Name:="day", Arguments:=1)> Friend Class F_day : Inherits Fn : End Class
+    <SqliteFunction(Name:="len", Arguments:=1)> Friend Class F_len : Inherits Fn : End Class
+    <SqliteFunction(Name:="charindex", Arguments:=2)> Friend Class F_charindex : Inherits Fn : End Class
+    <SqliteFunction(Name:="tsql_convert", Arguments:=-1)> Friend Class F_tsql_convert : Inherits Fn : End Class
+    <SqliteFunction(Name:="tsql_cast", Arguments:=2)> Friend Class F_tsql_cast : Inherits Fn : End Class
 
     Friend Module Functions
         Private ReadOnly Styles As New Dictionary(Of Integer, String) From {{101, "MM/dd/yyyy"}, {103, "dd/MM/yyyy"}, {108, "HH:mm:ss"},

@@ -1,6 +1,6 @@
 ' Stand-in for Microsoft SQL Server (for the RenlaRex tests and runs), not the real product.
 ' Tokenizes T-SQL, splits a batch into statements and control-flow words, and translates a statement to SQLite.
-Imports System.Text
+Imports System.Text.RegularExpressions
 
 Namespace Global.SqlServerStandIn
 
@@ -24,18 +24,13 @@ Namespace Global.SqlServerStandIn
             Return (Kind = TK.Word OrElse Kind = TK.Op) AndAlso String.Equals(Text, s, StringComparison.OrdinalIgnoreCase)
         End Function
 
-        Public ReadOnly Property IsName As Boolean
-            Get
-                Return Kind = TK.Word OrElse Kind = TK.Quoted
-            End Get
-        End Property
+        Public Function IsName() As Boolean
+            Return Kind = TK.Word OrElse Kind = TK.Quoted
+        End Function
 
         Public Overrides Function ToString() As String
-            Select Case Kind
-                Case TK.Str : Return "'" & Text.Replace("'", "''") & "'"
-                Case TK.Quoted : Return """" & Text.Replace("""", """""") & """"
-                Case Else : Return Text
-            End Select
+            If Kind = TK.Str Then Return "'" & Text.Replace("'", "''") & "'"
+            Return If(Kind = TK.Quoted, """" & Text.Replace("""", """""") & """", Text)
         End Function
     End Class
 
@@ -45,73 +40,40 @@ Namespace Global.SqlServerStandIn
     End Class
 
     Friend Module TSql
-        Private ReadOnly StartWords As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
-            "SELECT", "INSERT", "UPDATE", "DELETE", "CREATE", "DROP", "ALTER", "TRUNCATE", "SET", "PRINT", "EXEC",
-            "EXECUTE", "DECLARE", "USE", "BEGIN", "COMMIT", "ROLLBACK", "SAVE", "RETURN", "GRANT", "REVOKE", "DENY"}
-        Private ReadOnly Hints As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
-            "NOLOCK", "READUNCOMMITTED", "ROWLOCK", "UPDLOCK", "HOLDLOCK", "READPAST", "TABLOCK", "PAGLOCK"}
-        Private ReadOnly Renames As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {
-            {"ISNULL", "ifnull"}, {"SUBSTRING", "substr"}, {"LEFT", "tsql_left"}, {"RIGHT", "tsql_right"},
-            {"DATALENGTH", "length"}, {"SCOPE_IDENTITY", "last_insert_rowid"}, {"SYSDATETIME", "getdate"},
-            {"CEILING", "ceil"}}
-        Private ReadOnly StrFuncs As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
-            "LTRIM", "RTRIM", "TRIM", "UPPER", "LOWER", "SUBSTR", "REPLACE", "TSQL_LEFT", "TSQL_RIGHT", "DATENAME"}
         Public ServerName As String = Environment.MachineName
+        Private ReadOnly TokRx As New Regex("\s+|--[^\n]*|/\*.*?(?:\*/|$)|(?<s>N?'(?:[^']|'')*'?)|(?<q>\[[^\]]*\]?|""[^""]*""?)|" &
+            "(?<n>0x[0-9a-f]*|(?:\d+\.?\d*|\.\d+)(?:e[-+]?\d+)?)|(?<v>@@?[\w#$]*)|(?<w>[\p{L}_#][\w@#$]*)|<=|>=|<>|!=|\|\||.",
+            RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        Private ReadOnly StartWords As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"SELECT", "INSERT", "UPDATE",
+            "DELETE", "CREATE", "DROP", "ALTER", "TRUNCATE", "SET", "PRINT", "EXEC", "EXECUTE", "DECLARE", "USE", "BEGIN", "COMMIT", "ROLLBACK"}
+        Private ReadOnly Hints As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"NOLOCK", "READUNCOMMITTED", "ROWLOCK", "UPDLOCK"}
+        Private ReadOnly Renames As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {{"ISNULL", "ifnull"},
+            {"SUBSTRING", "substr"}, {"DATALENGTH", "length"}, {"SCOPE_IDENTITY", "last_insert_rowid"}}
 
         Public Function Tokenize(sql As String) As List(Of Tok)
-            Dim r As New List(Of Tok), i = 0, n = sql.Length
-            While i < n
-                Dim c = sql(i), nx = If(i + 1 < n, sql(i + 1), ChrW(0)), j = i + 1
-                If Char.IsWhiteSpace(c) Then
-                    i = j
-                ElseIf c = "-"c AndAlso nx = "-"c Then
-                    j = sql.IndexOf(ChrW(10), i) : i = If(j < 0, n, j)
-                ElseIf c = "/"c AndAlso nx = "*"c Then
-                    j = sql.IndexOf("*/", i + 2, StringComparison.Ordinal) : i = If(j < 0, n, j + 2)
-                ElseIf c = "'"c OrElse ((c = "N"c OrElse c = "n"c) AndAlso nx = "'"c) Then
-                    i = If(c = "'"c, j, j + 1)
-                    Dim sb As New StringBuilder
-                    While i < n AndAlso Not (sql(i) = "'"c AndAlso (i + 1 >= n OrElse sql(i + 1) <> "'"c))
-                        sb.Append(sql(i)) : i += If(sql(i) = "'"c, 2, 1)
-                    End While
-                    r.Add(New Tok(TK.Str, sb.ToString())) : i += 1
-                ElseIf c = "["c OrElse c = """"c Then
-                    j = sql.IndexOf(If(c = "["c, "]"c, """"c), j) : If j < 0 Then j = n
-                    r.Add(New Tok(TK.Quoted, sql.Substring(i + 1, j - i - 1))) : i = j + 1
-                ElseIf c = "0"c AndAlso (nx = "x"c OrElse nx = "X"c) Then
-                    j = i + 2
-                    While j < n AndAlso Uri.IsHexDigit(sql(j)) : j += 1 : End While
-                    r.Add(New Tok(TK.Num, "X'" & sql.Substring(i + 2, j - i - 2) & "'")) : i = j
-                ElseIf Char.IsDigit(c) OrElse (c = "."c AndAlso Char.IsDigit(nx)) Then
-                    j = i
-                    While j < n AndAlso (Char.IsDigit(sql(j)) OrElse sql(j) = "."c) : j += 1 : End While
-                    If j + 1 < n AndAlso (sql(j) = "e"c OrElse sql(j) = "E"c) AndAlso (Char.IsDigit(sql(j + 1)) OrElse
-                        ((sql(j + 1) = "-"c OrElse sql(j + 1) = "+"c) AndAlso j + 2 < n AndAlso Char.IsDigit(sql(j + 2)))) Then
-                        j += 2
-                        While j < n AndAlso Char.IsDigit(sql(j)) : j += 1 : End While
-                    End If
-                    r.Add(New Tok(TK.Num, sql.Substring(i, j - i))) : i = j   ' "5where" becomes 5 and where
-                ElseIf Char.IsLetter(c) OrElse c = "_"c OrElse c = "@"c OrElse c = "#"c Then
-                    While j < n AndAlso (Char.IsLetterOrDigit(sql(j)) OrElse "_@#$".IndexOf(sql(j)) >= 0) : j += 1 : End While
-                    r.Add(New Tok(If(c = "@"c, TK.Var, TK.Word), sql.Substring(i, j - i))) : i = j
-                Else
-                    Dim two = If(i + 1 < n, sql.Substring(i, 2), "")
-                    If Array.IndexOf({"<=", ">=", "<>", "!=", "||", "!<", "!>"}, two) >= 0 Then
-                        r.Add(New Tok(TK.Op, If(two = "!<", ">=", If(two = "!>", "<=", two)))) : i += 2
-                    Else
-                        r.Add(New Tok(TK.Op, c.ToString())) : i += 1
-                    End If
+            Dim r As New List(Of Tok)
+            For Each m As Match In TokRx.Matches(sql)
+                Dim v = m.Value
+                If m.Groups("s").Success Then
+                    v = v.Substring(v.IndexOf("'"c) + 1)
+                    r.Add(New Tok(TK.Str, If(v.EndsWith("'"), v.Substring(0, v.Length - 1), v).Replace("''", "'")))
+                ElseIf m.Groups("q").Success Then
+                    r.Add(New Tok(TK.Quoted, v.Trim("["c, "]"c, """"c)))
+                ElseIf m.Groups("n").Success Then   ' "5where" gives 5 and where
+                    r.Add(New Tok(TK.Num, If(v.Length > 1 AndAlso Char.ToLower(v(1)) = "x"c, "X'" & v.Substring(2) & "'", v)))
+                ElseIf m.Groups("v").Success OrElse m.Groups("w").Success Then
+                    r.Add(New Tok(If(m.Groups("v").Success, TK.Var, TK.Word), v))
+                ElseIf Not (Char.IsWhiteSpace(v(0)) OrElse v.StartsWith("--") OrElse v.StartsWith("/*")) Then
+                    r.Add(New Tok(TK.Op, v))
                 End If
-            End While
+            Next
             Return r
         End Function
 
         Public Function Join(t As IEnumerable(Of Tok)) As String
-            Dim sb As New StringBuilder, prev As Tok = Nothing
+            Dim sb As New Text.StringBuilder, prev As Tok = Nothing
             For Each k In t
-                Dim glue = prev Is Nothing OrElse (k.Kind = TK.Op AndAlso (k.Text = "," OrElse k.Text = ")" OrElse k.Text = ".")) OrElse
-                           (prev.Kind = TK.Op AndAlso (prev.Text = "(" OrElse prev.Text = "."))
-                If Not glue Then sb.Append(" "c)
+                If prev IsNot Nothing AndAlso Not (k.Eq(",") OrElse k.Eq(")") OrElse k.Eq(".") OrElse prev.Eq("(") OrElse prev.Eq(".")) Then sb.Append(" "c)
                 sb.Append(k.ToString()) : prev = k
             Next
             Return sb.ToString()
@@ -121,8 +83,8 @@ Namespace Global.SqlServerStandIn
         Public Function Match(t As List(Of Tok), i As Integer) As Integer
             Dim d = 0
             For k = i To t.Count - 1
-                If t(k).Eq("(") Then d += 1
-                If t(k).Eq(")") Then d -= 1 : If d = 0 Then Return k
+                d += If(t(k).Eq("("), 1, If(t(k).Eq(")"), -1, 0))
+                If d = 0 Then Return k
             Next
             Return t.Count
         End Function
@@ -131,8 +93,7 @@ Namespace Global.SqlServerStandIn
         Public Function SplitTop(t As List(Of Tok), a As Integer, b As Integer) As List(Of List(Of Tok))
             Dim r As New List(Of List(Of Tok)) From {New List(Of Tok)}, d = 0
             For k = a To b - 1
-                If t(k).Eq("(") Then d += 1
-                If t(k).Eq(")") Then d -= 1
+                d += If(t(k).Eq("("), 1, If(t(k).Eq(")"), -1, 0))
                 If d = 0 AndAlso t(k).Eq(",") Then r.Add(New List(Of Tok)) Else r(r.Count - 1).Add(t(k))
             Next
             Return r
@@ -147,21 +108,18 @@ Namespace Global.SqlServerStandIn
                         End Sub
             For i = 0 To t.Count - 1
                 Dim k = t(i), u = If(k.Kind = TK.Word, k.Text.ToUpperInvariant(), "")
-                If k.Eq("(") Then depth += 1
-                If k.Eq(")") Then depth -= 1
-                If depth = 0 AndAlso u <> "" Then
-                    If u = "CASE" Then
-                        cases += 1
-                    ElseIf u = "END" AndAlso cases > 0 Then
-                        cases -= 1
-                    ElseIf cases = 0 AndAlso (u = "IF" OrElse u = "ELSE" OrElse u = "END" OrElse
-                           (u = "BEGIN" AndAlso Not (i + 1 < t.Count AndAlso (t(i + 1).Eq("TRAN") OrElse t(i + 1).Eq("TRANSACTION"))))) Then
-                        flush()
-                        If u = "IF" Then inCond = True Else items.Add(New Item With {.Kind = u})
-                        Continue For
-                    ElseIf cases = 0 AndAlso StartWords.Contains(u) AndAlso cur.Count > 0 AndAlso (inCond OrElse Not Continues(cur, u, t(i - 1))) Then
-                        flush()
-                    End If
+                depth += If(k.Eq("("), 1, If(k.Eq(")"), -1, 0))
+                If depth = 0 AndAlso u = "CASE" Then
+                    cases += 1
+                ElseIf depth = 0 AndAlso u = "END" AndAlso cases > 0 Then
+                    cases -= 1
+                ElseIf depth = 0 AndAlso cases = 0 AndAlso (u = "IF" OrElse u = "ELSE" OrElse u = "END" OrElse
+                       (u = "BEGIN" AndAlso Not (i + 1 < t.Count AndAlso t(i + 1).Text.ToUpperInvariant().StartsWith("TRAN")))) Then
+                    flush()
+                    If u = "IF" Then inCond = True Else items.Add(New Item With {.Kind = u})
+                    Continue For
+                ElseIf depth = 0 AndAlso cases = 0 AndAlso cur.Count > 0 AndAlso StartWords.Contains(u) AndAlso (inCond OrElse Not Continues(cur, u, t(i - 1))) Then
+                    flush()
                 End If
                 If depth = 0 AndAlso k.Eq(";") Then flush() Else cur.Add(k)
             Next
@@ -171,210 +129,162 @@ Namespace Global.SqlServerStandIn
 
         Private Function Continues(cur As List(Of Tok), u As String, prev As Tok) As Boolean
             Dim f = cur(0).Text.ToUpperInvariant()
-            If prev.Eq("ON") OrElse f = "GRANT" OrElse f = "REVOKE" OrElse f = "DENY" Then Return True
+            If (prev.Eq("ON") AndAlso (f = "CREATE" OrElse f = "ALTER")) OrElse f = "WITH" Then Return True   ' ON DELETE ..., a CTE
             If u = "SELECT" Then
-                If prev.Eq("UNION") OrElse prev.Eq("ALL") OrElse prev.Eq("EXCEPT") OrElse prev.Eq("INTERSECT") OrElse f = "CREATE" Then Return True
-                Return f = "INSERT" AndAlso Not cur.Any(Function(x) x.Eq("VALUES") OrElse x.Eq("SELECT"))
+                Return prev.Eq("UNION") OrElse prev.Eq("ALL") OrElse prev.Eq("EXCEPT") OrElse f = "CREATE" OrElse
+                       (f = "INSERT" AndAlso Not cur.Any(Function(x) x.Eq("VALUES") OrElse x.Eq("SELECT")))
             End If
-            If u = "SET" Then Return (f = "UPDATE" AndAlso Not cur.Any(Function(x) x.Eq("SET"))) OrElse prev.Eq("DELETE") OrElse prev.Eq("UPDATE")
-            Return False
+            Return u = "SET" AndAlso ((f = "UPDATE" AndAlso Not cur.Any(Function(x) x.Eq("SET"))) OrElse prev.Eq("DELETE") OrElse prev.Eq("UPDATE"))
         End Function
 
-        Private Function W(s As String) As Tok
-            Return New Tok(TK.Word, s)
-        End Function
-
-        Private Function O(s As String) As Tok
-            Return New Tok(TK.Op, s)
-        End Function
-
-        ' Translates one T-SQL statement (or expression) to SQLite tokens. textCols: columns of a text type.
+        ' Translates one T-SQL statement (or expression) to SQLite. textCols: the columns of a text type.
         Public Function Translate(src As List(Of Tok), textCols As HashSet(Of String)) As List(Of Tok)
-            Dim t As New List(Of Tok)
-            For i = 0 To src.Count - 1   ' drop dbo. / db.dbo. / db.. prefixes and table hints
-                Dim k = src(i)
-                If k.IsName AndAlso i + 2 < src.Count AndAlso src(i + 1).Eq(".") Then
-                    If k.Text.Equals("dbo", StringComparison.OrdinalIgnoreCase) Then i += 1 : Continue For
-                    If src(i + 2).Eq(".") Then i += 2 : Continue For
-                    If (src(i + 2).IsName AndAlso src(i + 2).Text.Equals("dbo", StringComparison.OrdinalIgnoreCase) AndAlso
-                        i + 3 < src.Count AndAlso src(i + 3).Eq(".")) Then i += 1 : Continue For
+            Dim t As New List(Of Tok), i = 0
+            While i < src.Count   ' drop dbo. / db.dbo. / db.. prefixes and table hints
+                Dim k = src(i), n2 = If(i + 2 < src.Count, src(i + 2), Nothing)
+                If n2 IsNot Nothing AndAlso k.IsName AndAlso src(i + 1).Eq(".") AndAlso (k.Text.ToLowerInvariant() = "dbo" OrElse n2.Eq(".") OrElse n2.Text.ToLowerInvariant() = "dbo") Then
+                    i += If(n2.Eq("."), 3, 2)
+                ElseIf n2 IsNot Nothing AndAlso k.Eq("WITH") AndAlso src(i + 1).Eq("(") AndAlso Hints.Contains(n2.Text) Then
+                    i = Match(src, i + 1) + 1
+                ElseIf n2 IsNot Nothing AndAlso k.Eq("(") AndAlso Hints.Contains(src(i + 1).Text) AndAlso n2.Eq(")") Then
+                    i += 3
+                Else
+                    t.Add(k) : i += 1
                 End If
-                If k.Eq("WITH") AndAlso i + 2 < src.Count AndAlso src(i + 1).Eq("(") AndAlso Hints.Contains(src(i + 2).Text) Then i = Match(src, i + 1) : Continue For
-                If k.Eq("(") AndAlso i + 2 < src.Count AndAlso Hints.Contains(src(i + 1).Text) AndAlso src(i + 2).Eq(")") Then i += 2 : Continue For
-                t.Add(k)
-            Next
-            Dim i2 = 0
-            While i2 < t.Count
-                Dim k = t(i2), fn = k.Kind = TK.Word AndAlso i2 + 1 < t.Count AndAlso t(i2 + 1).Eq("(")
-                Dim u = k.Text.ToUpperInvariant()
+            End While
+            i = 0
+            While i < t.Count
+                Dim k = t(i), u = k.Text.ToUpperInvariant(), fn = k.Kind = TK.Word AndAlso i + 1 < t.Count AndAlso t(i + 1).Eq("(")
                 If k.Kind = TK.Var Then
                     Select Case u
-                        Case "@@SERVERNAME" : t(i2) = New Tok(TK.Str, ServerName)
-                        Case "@@VERSION" : t(i2) = New Tok(TK.Str, "Microsoft SQL Server stand-in (SQLite)")
-                        Case "@@SPID" : t(i2) = New Tok(TK.Num, "51")
-                        Case "@@TRANCOUNT" : t(i2) = New Tok(TK.Num, "0")
-                        Case "@@IDENTITY", "@@ROWCOUNT"
-                            t(i2) = W(If(u = "@@IDENTITY", "last_insert_rowid", "changes")) : t.InsertRange(i2 + 1, {O("("), O(")")})
-                        Case Else : t(i2) = New Tok(TK.Var, k.Text.ToLowerInvariant())
+                        Case "@@SERVERNAME" : t(i) = New Tok(TK.Str, ServerName)
+                        Case "@@IDENTITY" : t(i) = New Tok(TK.Word, "last_insert_rowid()")
+                        Case "@@ROWCOUNT" : t(i) = New Tok(TK.Word, "changes()")
+                        Case Else : t(i) = New Tok(TK.Var, k.Text.ToLowerInvariant())
                     End Select
                 ElseIf k.Kind = TK.Str Then
-                    Dim d = Dates.NormLiteral(k.Text)
-                    If d IsNot Nothing Then t(i2) = New Tok(TK.Str, d)
+                    t(i) = New Tok(TK.Str, If(NormLiteral(k.Text), k.Text))
                 ElseIf fn AndAlso Renames.ContainsKey(u) Then
-                    t(i2) = W(Renames(u))
-                ElseIf fn AndAlso (u = "DATEADD" OrElse u = "DATEDIFF" OrElse u = "DATEPART" OrElse u = "DATENAME") AndAlso
-                       i2 + 2 < t.Count AndAlso t(i2 + 2).IsName Then
-                    t(i2 + 2) = New Tok(TK.Str, t(i2 + 2).Text.ToLowerInvariant())
-                ElseIf fn AndAlso u = "CONVERT" Then   ' CONVERT(type, x[, style]) -> tsql_convert('type', x[, style])
-                    Dim e = Match(t, i2 + 1), c = i2 + 2
-                    While c < e AndAlso Not t(c).Eq(",") : c += 1 : End While
-                    Dim typ = String.Concat(t.GetRange(i2 + 2, c - i2 - 2).Select(Function(x) x.Text))
-                    t.RemoveRange(i2 + 2, c - i2 - 2) : t.Insert(i2 + 2, New Tok(TK.Str, typ)) : t(i2) = W("tsql_convert")
-                ElseIf fn AndAlso u = "CAST" Then      ' CAST(x AS type) -> tsql_cast(x, 'type')
-                    Dim e = Match(t, i2 + 1), a = e - 1, d = 0
-                    While a > i2 + 1 AndAlso Not (d = 0 AndAlso t(a).Eq("AS"))
-                        If t(a).Eq(")") Then d += 1
-                        If t(a).Eq("(") Then d -= 1
-                        a -= 1
-                    End While
-                    Dim typ = String.Concat(t.GetRange(a + 1, e - a - 1).Select(Function(x) x.Text))
-                    t.RemoveRange(a, e - a) : t.InsertRange(a, {O(","), New Tok(TK.Str, typ)}) : t(i2) = W("tsql_cast")
-                ElseIf u = "TOP" AndAlso i2 > 0 AndAlso (t(i2 - 1).Eq("SELECT") OrElse t(i2 - 1).Eq("DISTINCT") OrElse t(i2 - 1).Eq("ALL")) Then
-                    Dim n As List(Of Tok), j As Integer
-                    If t(i2 + 1).Eq("(") Then
-                        j = Match(t, i2 + 1) : n = t.GetRange(i2 + 2, j - i2 - 2) : j += 1
+                    t(i) = New Tok(TK.Word, Renames(u))
+                ElseIf fn AndAlso (u = "DATEADD" OrElse u = "DATEDIFF" OrElse u = "DATEPART") AndAlso i + 2 < t.Count Then
+                    t(i + 2) = New Tok(TK.Str, t(i + 2).Text)
+                ElseIf fn AndAlso (u = "CONVERT" OrElse u = "CAST") Then   ' CONVERT(type, x[, style]), CAST(x AS type): the type as a string
+                    Dim e = Match(t, i + 1), a = i + 2, b = a, d = 0
+                    If u = "CAST" Then
+                        a = e
+                        Do
+                            a -= 1 : d += If(t(a).Eq(")"), 1, If(t(a).Eq("("), -1, 0))
+                        Loop Until a <= i + 2 OrElse (d = 0 AndAlso t(a).Eq("AS"))
+                        t(a) = New Tok(TK.Op, ",") : a += 1 : b = e
                     Else
-                        n = t.GetRange(i2 + 1, 1) : j = i2 + 2
+                        While b < e AndAlso Not t(b).Eq(",") : b += 1 : End While
                     End If
-                    If j < t.Count AndAlso t(j).Eq("PERCENT") Then j += 1
-                    If j + 1 < t.Count AndAlso t(j).Eq("WITH") AndAlso t(j + 1).Eq("TIES") Then j += 2
-                    t.RemoveRange(i2, j - i2)
-                    Dim e = i2, dd = 0
-                    While e < t.Count
-                        If t(e).Eq("(") Then dd += 1
-                        If t(e).Eq(")") Then dd -= 1 : If dd < 0 Then Exit While
-                        e += 1
+                    Dim typ = String.Concat(t.GetRange(a, b - a).Select(Function(x) x.Text))
+                    t.RemoveRange(a, b - a) : t.Insert(a, New Tok(TK.Str, typ))
+                    t(i) = New Tok(TK.Word, "tsql_" & u.ToLowerInvariant())
+                ElseIf u = "TOP" AndAlso i > 0 AndAlso (t(i - 1).Eq("SELECT") OrElse t(i - 1).Eq("DISTINCT")) Then   ' TOP n -> LIMIT n at the end of its SELECT
+                    Dim j = If(t(i + 1).Eq("("), Match(t, i + 1) + 1, i + 2), n = t.GetRange(i + 1, j - i - 1), e = i, d = 0
+                    t.RemoveRange(i, j - i)
+                    While e < t.Count AndAlso d >= 0
+                        d += If(t(e).Eq("("), 1, If(t(e).Eq(")"), -1, 0)) : e += 1
                     End While
-                    t.InsertRange(e, {W("LIMIT")}.Concat(n))
+                    t.InsertRange(If(d < 0, e - 1, e), {New Tok(TK.Word, "LIMIT")}.Concat(n))
                     Continue While
                 End If
-                i2 += 1
+                i += 1
             End While
             For i = 1 To t.Count - 2   ' + on strings -> ||
-                If t(i).Kind = TK.Op AndAlso t(i).Text = "+" AndAlso (Stringy(t, i - 1, True, textCols) OrElse Stringy(t, i + 1, False, textCols)) Then t(i) = O("||")
+                If t(i).Eq("+") AndAlso (Stringy(t, i - 1, True, textCols) OrElse Stringy(t, i + 1, False, textCols)) Then t(i) = New Tok(TK.Op, "||")
             Next
             Return t
         End Function
 
-        Private Function IsTextCol(t As List(Of Tok), k As Integer, textCols As HashSet(Of String)) As Boolean
-            Return t(k).IsName AndAlso Not (k + 1 < t.Count AndAlso (t(k + 1).Eq("(") OrElse t(k + 1).Eq("."))) AndAlso
-                   textCols.Contains(t(k).Text.ToLowerInvariant())
+        Private Function IsText(t As List(Of Tok), k As Integer, textCols As HashSet(Of String)) As Boolean
+            Return t(k).IsName() AndAlso Not (k + 1 < t.Count AndAlso (t(k + 1).Eq("(") OrElse t(k + 1).Eq("."))) AndAlso textCols.Contains(t(k).Text.ToLowerInvariant())
         End Function
 
-        ' Is the operand ending (left) or starting (right) at index k a string?
+        ' Is the operand ending (left) or starting (right) at index k a string: a literal, a text column, a string function?
         Private Function Stringy(t As List(Of Tok), k As Integer, left As Boolean, textCols As HashSet(Of String)) As Boolean
-            Dim a = k, b = k
-            If t(k).Kind = TK.Str Then Return True
-            If left AndAlso t(k).Eq(")") Then
+            Dim a = k, b = k, x = t(k)
+            If x.Kind = TK.Str Then Return True
+            If left AndAlso x.Eq(")") Then
                 Dim d = 0
                 For a = k To 0 Step -1
-                    If t(a).Eq(")") Then d += 1
-                    If t(a).Eq("(") Then d -= 1 : If d = 0 Then Exit For
+                    d += If(t(a).Eq(")"), 1, If(t(a).Eq("("), -1, 0))
+                    If d = 0 Then Exit For
                 Next
-            ElseIf Not left AndAlso t(k).IsName AndAlso k + 2 < t.Count AndAlso t(k + 1).Eq(".") Then
-                Return IsTextCol(t, k + 2, textCols)
-            ElseIf Not left AndAlso (t(k).Eq("(") OrElse (t(k).Kind = TK.Word AndAlso k + 1 < t.Count AndAlso t(k + 1).Eq("("))) Then
-                a = If(t(k).Eq("("), k, k + 1) : b = Match(t, a)
+            ElseIf Not left AndAlso (x.Eq("(") OrElse (x.Kind = TK.Word AndAlso k + 1 < t.Count AndAlso t(k + 1).Eq("("))) Then
+                a = If(x.Eq("("), k, k + 1) : b = Math.Min(Match(t, a), t.Count)
             Else
-                Return IsTextCol(t, k, textCols)
+                Return IsText(t, If(Not left AndAlso x.IsName() AndAlso k + 2 < t.Count AndAlso t(k + 1).Eq("."), k + 2, k), textCols)
             End If
-            If a < 0 OrElse b >= t.Count Then Return False
-            Dim f = If(a > 0 AndAlso t(a - 1).Kind = TK.Word, t(a - 1).Text.ToUpperInvariant(), "")
-            If StrFuncs.Contains(f) Then Return True
-            If f = "TSQL_CONVERT" OrElse f = "TSQL_CAST" Then
-                Dim typ = t(If(f = "TSQL_CONVERT", a + 1, b - 1)).Text.ToLowerInvariant()
-                Return typ.Contains("char") OrElse typ.Contains("text")
-            End If
-            If f <> "" AndAlso f <> "IFNULL" AndAlso f <> "COALESCE" AndAlso f <> "CASE" AndAlso f <> "MAX" AndAlso f <> "MIN" Then Return False
-            For j = a + 1 To b - 1
-                If t(j).Kind = TK.Str OrElse IsTextCol(t, j, textCols) Then Return True
-            Next
-            Return False
+            Dim f = If(a > 0 AndAlso t(a - 1).Kind = TK.Word, t(a - 1).Text.ToLowerInvariant(), "")
+            If f.StartsWith("tsql_") Then Return Regex.IsMatch(t(If(f = "tsql_convert", a + 1, b - 1)).Text, "char|text", RegexOptions.IgnoreCase)
+            If {"ltrim", "rtrim", "upper", "lower", "substr", "replace"}.Contains(f) Then Return True
+            Return (f = "" OrElse f = "ifnull" OrElse f = "coalesce") AndAlso
+                   Enumerable.Range(a + 1, Math.Max(0, b - a - 1)).Any(Function(j) t(j).Kind = TK.Str OrElse IsText(t, j, textCols))
         End Function
 
         Public Function IsTextType(typ As String) As Boolean
-            Return typ.Contains("char") OrElse typ.Contains("text") OrElse typ.StartsWith("sysname") OrElse typ.StartsWith("uniqueidentifier")
+            Return typ.Contains("char") OrElse typ.Contains("text") OrElse typ.StartsWith("uniqueidentifier")
         End Function
 
-        ' CREATE TABLE: keeps the declared T-SQL types (results are typed from them), IDENTITY becomes
-        ' INTEGER PRIMARY KEY AUTOINCREMENT, text columns get COLLATE NOCASE, datetime columns a normalising trigger.
+        Private Function Q(s As String) As String
+            Return """" & s.Replace("""", """""") & """"
+        End Function
+
+        ' CREATE TABLE keeps the declared T-SQL types (results are typed from them); IDENTITY becomes INTEGER PRIMARY KEY
+        ' AUTOINCREMENT, text columns get COLLATE NOCASE, datetime columns a trigger that normalises the stored text.
         Public Function CreateTable(src As List(Of Tok), textCols As HashSet(Of String)) As List(Of String)
-            Dim t = Translate(src, textCols)
-            Dim p = t.FindIndex(Function(x) x.Eq("(")), e = Match(t, p)
-            Dim tname = t(p - 1).Text, q = Function(s As String) """" & s.Replace("""", """""") & """"
-            Dim defs = SplitTop(t, p + 1, e), outDefs As New List(Of String), dts As New List(Of String), ident = ""
-            Dim isCons = Function(d As List(Of Tok)) d(0).Eq("CONSTRAINT") OrElse d(0).Eq("PRIMARY") OrElse d(0).Eq("UNIQUE") OrElse d(0).Eq("FOREIGN") OrElse d(0).Eq("CHECK")
-            ' IDENTITY becomes the rowid alias unless the primary key is on other columns
-            Dim idDef = defs.FirstOrDefault(Function(x) x.Count > 1 AndAlso Not isCons(x) AndAlso x.Any(Function(y) y.Eq("IDENTITY")))
-            If idDef IsNot Nothing Then
-                ident = idDef(0).Text
-                For Each d In defs.Where(Function(x) x IsNot idDef AndAlso x.Any(Function(y) y.Eq("PRIMARY")))
-                    Dim k = d.FindIndex(Function(x) x.Eq("(")), cols = If(k < 0, New List(Of Tok), d.GetRange(k + 1, Match(d, k) - k - 1))
-                    cols.RemoveAll(Function(x) x.Eq("ASC") OrElse x.Eq("DESC"))
-                    If Not isCons(d) OrElse cols.Count <> 1 OrElse cols(0).Text <> ident Then ident = ""
-                Next
-            End If
-            For Each d In defs.Where(Function(x) x.Count > 0)
-                Dim r As New List(Of Tok), k = 0
-                Dim typ = ""
-                If isCons(d) Then
-                    If ident <> "" AndAlso d.Any(Function(x) x.Eq("PRIMARY")) Then Continue For
-                Else
-                    typ = d(1).Text.ToLowerInvariant() : k = 2
-                    If d.Count > 2 AndAlso d(2).Eq("(") Then
-                        Dim m = Match(d, 2)
-                        typ &= "(" & String.Join(",", d.GetRange(3, m - 3).Where(Function(x) Not x.Eq(",")).Select(Function(x) If(x.Eq("max"), "-1", x.Text))) & ")"
-                        k = m + 1
+            Dim t = Translate(src, textCols), p = t.FindIndex(Function(x) x.Eq("("))
+            Dim name = Q(t(p - 1).Text), defs = SplitTop(t, p + 1, Match(t, p)).Where(Function(d) d.Count > 1).ToList()
+            Dim isCons = Function(d As List(Of Tok)) {"CONSTRAINT", "PRIMARY", "UNIQUE", "FOREIGN", "CHECK"}.Any(Function(w) d(0).Eq(w))
+            Dim idDef = defs.FirstOrDefault(Function(d) Not isCons(d) AndAlso d.Any(Function(x) x.Eq("IDENTITY")))
+            Dim ident = If(idDef Is Nothing, "", idDef(0).Text)
+            For Each d In defs.Where(Function(x) x IsNot idDef AndAlso x.Any(Function(y) y.Eq("PRIMARY")))   ' a key on other columns keeps IDENTITY a plain int
+                Dim names = d.SkipWhile(Function(x) Not x.Eq("(")).TakeWhile(Function(x) Not x.Eq(")")).Where(Function(x) x.IsName() AndAlso Not x.Eq("ASC") AndAlso Not x.Eq("DESC")).ToList()
+                If Not isCons(d) OrElse names.Count <> 1 OrElse names(0).Text <> ident Then ident = ""
+            Next
+            Dim outDefs As New List(Of String), dts As New List(Of String)
+            For Each d In defs
+                If isCons(d) AndAlso ident <> "" AndAlso d.Any(Function(x) x.Eq("PRIMARY")) Then Continue For
+                Dim r As New List(Of Tok), k = If(isCons(d), 0, 2), typ = ""
+                If k = 2 Then
+                    typ = d(1).Text.ToLowerInvariant()
+                    If d.Count > 2 AndAlso d(2).Eq("(") Then   ' varchar(max) is declared varchar(-1): SQLite wants a number
+                        k = Match(d, 2) + 1
+                        typ &= "(" & String.Join(",", d.Skip(3).Take(k - 4).Where(Function(x) Not x.Eq(",")).Select(Function(x) If(x.Eq("max"), "-1", x.Text))) & ")"
                     End If
                 End If
                 While k < d.Count
                     Dim x = d(k)
-                    If x.Eq("CLUSTERED") OrElse x.Eq("NONCLUSTERED") OrElse x.Eq("ROWGUIDCOL") Then
+                    k += 1
+                    If x.Eq("IDENTITY") OrElse x.Eq("WITH") Then
+                        If k < d.Count AndAlso d(k).Eq("(") Then k = Match(d, k) + 1
+                    ElseIf x.Eq("COLLATE") OrElse (x.Eq("ON") AndAlso k < d.Count AndAlso d(k).Text.ToUpperInvariant() = "PRIMARY") OrElse (x.Eq("PRIMARY") AndAlso d(0).Text = ident) Then
                         k += 1
-                    ElseIf x.Eq("IDENTITY") OrElse x.Eq("WITH") Then
-                        k += 1 : If k < d.Count AndAlso d(k).Eq("(") Then k = Match(d, k) + 1
-                    ElseIf x.Eq("COLLATE") OrElse (x.Eq("ON") AndAlso k + 1 < d.Count AndAlso d(k + 1).Text.Equals("PRIMARY", StringComparison.OrdinalIgnoreCase)) Then
-                        k += 2
-                    ElseIf typ <> "" AndAlso d(0).Text = ident AndAlso x.Eq("PRIMARY") Then
-                        k += 2
-                    ElseIf x.Eq("getdate") AndAlso k + 2 < d.Count AndAlso d(k + 2).Eq(")") Then
-                        r.Add(W("(datetime('now','localtime'))")) : k += 3
-                    Else
-                        r.Add(x) : k += 1
+                    ElseIf x.Eq("getdate") AndAlso k + 1 < d.Count AndAlso d(k + 1).Eq(")") Then
+                        r.Add(New Tok(TK.Word, "(datetime('now','localtime'))")) : k += 2
+                    ElseIf Not (x.Eq("CLUSTERED") OrElse x.Eq("NONCLUSTERED") OrElse x.Eq("ROWGUIDCOL")) Then
+                        r.Add(x)
                     End If
                 End While
-                If typ = "" Then
-                    outDefs.Add(Join(r))
-                Else
-                    If d(0).Text = ident Then
-                        typ = "INTEGER PRIMARY KEY AUTOINCREMENT"
-                    ElseIf IsTextType(typ) Then
-                        typ &= " COLLATE NOCASE"
-                    ElseIf typ.StartsWith("datetime") OrElse typ.StartsWith("smalldatetime") OrElse typ = "date" Then
-                        dts.Add(q(d(0).Text))
-                    End If
-                    outDefs.Add(q(d(0).Text) & " " & typ & If(r.Count > 0, " " & Join(r), ""))
+                If typ = "" Then outDefs.Add(Join(r)) : Continue For
+                If d(0).Text = ident Then
+                    typ = "INTEGER PRIMARY KEY AUTOINCREMENT"
+                ElseIf IsTextType(typ) Then
+                    typ &= " COLLATE NOCASE"
+                ElseIf typ.Contains("date") Then
+                    dts.Add(Q(d(0).Text))
                 End If
+                outDefs.Add(Q(d(0).Text) & " " & typ & " " & Join(r))
             Next
-            Dim res As New List(Of String) From {"CREATE TABLE " & q(tname) & " (" & String.Join(", ", outDefs) & ")"}
-            If dts.Count > 0 Then
-                Dim cond = String.Join(" OR ", dts.Select(Function(c) "normdt(new." & c & ") IS NOT new." & c))
-                Dim sets = String.Join(", ", dts.Select(Function(c) c & " = normdt(" & c & ")"))
-                For Each ev In {"INSERT", "UPDATE"}
-                    res.Add("CREATE TRIGGER " & q(tname & "_dt_" & ev.ToLowerInvariant()) & " AFTER " & ev & " ON " & q(tname) & " WHEN " & cond &
-                            " BEGIN UPDATE " & q(tname) & " SET " & sets & " WHERE rowid = new.rowid; END")
-                Next
-            End If
+            Dim res As New List(Of String) From {"CREATE TABLE " & name & " (" & String.Join(", ", outDefs) & ")"}
+            For Each ev In If(dts.Count > 0, {"insert", "update"}, {})
+                res.Add("CREATE TRIGGER " & Q(t(p - 1).Text & "_dt_" & ev) & " AFTER " & ev & " ON " & name & " WHEN " &
+                        String.Join(" OR ", dts.Select(Function(c) "normdt(new." & c & ") IS NOT new." & c)) & " BEGIN UPDATE " & name &
+                        " SET " & String.Join(", ", dts.Select(Function(c) c & " = normdt(" & c & ")")) & " WHERE rowid = new.rowid; END")
+            Next
             Return res
         End Function
     End Module

@@ -69,25 +69,17 @@ Namespace Global.SqlServerStandIn
     ' Little-endian token writer.
     Friend Class TdsOut
         Public ReadOnly M As New MemoryStream
-        Public Shared ReadOnly Collation As Byte() = {&H9, &H4, &HD0, &H0, &H34}   ' SQL_Latin1_General_CP1_CI_AS
-        Public Shared ReadOnly Ansi As Encoding = GetAnsi()
+        Public Shared ReadOnly Collation As Byte() = {&H9, &H4, &HD0, &H0, &H34}   ' SQL_Latin1_General_CP1_CI_AS, code page 1252
+        Public Shared ReadOnly Ansi As Encoding = Encoding.GetEncoding(1252)
 
-        Private Shared Function GetAnsi() As Encoding
-            Try
-                Return Encoding.GetEncoding(1252)
-            Catch ex As Exception
-                Return Encoding.GetEncoding(28591)
-            End Try
-        End Function
-
-        Public Sub B(v As Integer)
-            M.WriteByte(CByte(v And &HFF))
+        Public Sub B(ParamArray v As Integer())
+            For Each x In v : M.WriteByte(CByte(x And &HFF)) : Next
         End Sub
         Public Sub Bytes(v As Byte())
             M.Write(v, 0, v.Length)
         End Sub
         Public Sub U16(v As Integer)
-            B(v) : B(v >> 8)
+            B(v, v >> 8)
         End Sub
         Public Sub I32(v As Integer)
             Bytes(BitConverter.GetBytes(v))
@@ -95,28 +87,21 @@ Namespace Global.SqlServerStandIn
         Public Sub I64(v As Long)
             Bytes(BitConverter.GetBytes(v))
         End Sub
-        Public Sub BStr(s As String)   ' B_VARCHAR
-            B(s.Length) : Bytes(Encoding.Unicode.GetBytes(s))
-        End Sub
-        Public Sub UsStr(s As String)  ' US_VARCHAR
-            U16(s.Length) : Bytes(Encoding.Unicode.GetBytes(s))
+        Public Sub Str(s As String, Optional wide As Boolean = False)   ' B_VARCHAR, or US_VARCHAR if wide
+            If wide Then U16(s.Length) Else B(s.Length)
+            Bytes(Encoding.Unicode.GetBytes(s))
         End Sub
 
-        ' A token with a USHORT length before its body.
+        ' A token with its body after a USHORT length.
         Public Sub Token(type As Integer, body As TdsOut)
             B(type) : U16(CInt(body.M.Length)) : Bytes(body.M.ToArray())
         End Sub
 
-        Public Sub EnvChange(type As Integer, nv As Byte(), ov As Byte(), Optional strings As Boolean = True)
+        ' ENVCHANGE with new and old value; unit 2 for strings (lengths count characters), 1 for bytes.
+        Public Sub EnvChange(type As Integer, nv As Byte(), ov As Byte(), Optional unit As Integer = 1)
             Dim o As New TdsOut
-            o.B(type)
-            o.B(If(strings, nv.Length \ 2, nv.Length)) : o.Bytes(nv)
-            o.B(If(strings, ov.Length \ 2, ov.Length)) : o.Bytes(ov)
+            o.B(type, nv.Length \ unit) : o.Bytes(nv) : o.B(ov.Length \ unit) : o.Bytes(ov)
             Token(&HE3, o)
-        End Sub
-
-        Public Sub EnvChange(type As Integer, nv As String, ov As String)
-            EnvChange(type, Encoding.Unicode.GetBytes(nv), Encoding.Unicode.GetBytes(ov))
         End Sub
 
         Public Sub Done(token As Integer, status As Integer, cmd As Integer, count As Long)
@@ -125,33 +110,26 @@ Namespace Global.SqlServerStandIn
 
         Public Sub [Error](number As Integer, msg As String)
             Dim o As New TdsOut
-            o.I32(number) : o.B(1) : o.B(16) : o.UsStr(msg) : o.BStr(ServerName) : o.BStr("") : o.I32(1)
+            o.I32(number) : o.B(1, 16) : o.Str(msg, True) : o.Str(ServerName) : o.Str("") : o.I32(1)
             Token(&HAA, o)
-        End Sub
-
-        Private Sub Plp(v As Byte())
-            If v Is Nothing Then I64(-1) : Return
-            I64(v.Length)
-            If v.Length > 0 Then I32(v.Length) : Bytes(v)
-            I32(0)
         End Sub
 
         Public Sub ColMetadata(cols As List(Of Col))
             B(&H81) : U16(cols.Count)
             For Each c In cols
-                I32(0) : U16(&H9) : B(c.T)   ' user type, flags: nullable, updatable unknown
+                I32(0) : U16(&H9) : B(c.T)   ' user type; flags: nullable, updatable unknown
                 Select Case c.T
-                    Case DECN : B(17) : B(38) : B(c.Scale)
-                    Case NVARCHAR : U16(If(c.Size < 0, &HFFFF, c.Size * 2)) : Bytes(Collation)
-                    Case VARCHAR : U16(If(c.Size < 0, &HFFFF, c.Size)) : Bytes(Collation)
-                    Case VARBIN : U16(If(c.Size < 0, &HFFFF, c.Size))
+                    Case DECN : B(17, 38, c.Scale)
+                    Case NVARCHAR, VARCHAR, VARBIN
+                        U16(If(c.Size < 0, &HFFFF, c.Size * If(c.T = NVARCHAR, 2, 1)))
+                        If c.T <> VARBIN Then Bytes(Collation)
                     Case TEXT, NTEXT, IMAGE
-                        I32(If(c.T = NTEXT, &H7FFFFFFE, &H7FFFFFFF))
+                        I32(&H7FFFFFFF)
                         If c.T <> IMAGE Then Bytes(Collation)
-                        B(1) : UsStr("t")   ' table name, one part
+                        B(1) : Str("t", True)   ' table name in one part
                     Case Else : B(c.Size)
                 End Select
-                BStr(c.Name)
+                Str(c.Name)
             Next
         End Sub
 
@@ -159,43 +137,38 @@ Namespace Global.SqlServerStandIn
             B(&HD1)
             For i = 0 To cols.Count - 1
                 Dim c = cols(i), v = vals(i)
+                If c.T = NVARCHAR OrElse c.T = VARCHAR OrElse c.T = VARBIN OrElse c.T = TEXT OrElse c.T = NTEXT OrElse c.T = IMAGE Then
+                    Dim d = If(v Is Nothing OrElse TypeOf v Is Byte(), v, If(c.T = VARCHAR OrElse c.T = TEXT, Ansi, Encoding.Unicode).GetBytes(CStr(v)))
+                    If c.T = TEXT OrElse c.T = NTEXT OrElse c.T = IMAGE Then   ' text pointer and timestamp, then the data
+                        If d Is Nothing Then B(0) Else B(16) : Bytes(New Byte(23) {}) : I32(d.Length) : Bytes(d)
+                    ElseIf c.Size >= 0 Then
+                        If d Is Nothing Then U16(&HFFFF) Else U16(d.Length) : Bytes(d)
+                    ElseIf d Is Nothing Then   ' PLP: total length, chunks, terminator
+                        I64(-1)
+                    Else
+                        I64(d.Length) : If d.Length > 0 Then I32(d.Length) : Bytes(d)
+                        I32(0)
+                    End If
+                    Continue For
+                End If
+                If v Is Nothing Then B(0) : Continue For
+                B(c.Size)
                 Select Case c.T
-                    Case NVARCHAR, VARCHAR, VARBIN
-                        Dim d = If(v Is Nothing, Nothing, If(c.T = VARBIN, CType(v, Byte()), If(c.T = VARCHAR, Ansi, Encoding.Unicode).GetBytes(CStr(v))))
-                        If c.Size < 0 Then
-                            Plp(d)
-                        ElseIf d Is Nothing Then
-                            U16(&HFFFF)
-                        Else
-                            U16(d.Length) : Bytes(d)
-                        End If
-                    Case TEXT, NTEXT, IMAGE
-                        If v Is Nothing Then B(0) : Continue For
-                        Dim d = If(c.T = IMAGE, CType(v, Byte()), If(c.T = TEXT, Ansi, Encoding.Unicode).GetBytes(CStr(v)))
-                        B(16) : Bytes(New Byte(23) {}) : I32(d.Length) : Bytes(d)   ' text pointer, timestamp
-                    Case Else
-                        If v Is Nothing Then B(0) : Continue For
-                        B(c.Size)
-                        Select Case c.T
-                            Case INTN
-                                Dim l = CLng(v)
-                                If c.Size = 1 Then B(CInt(l)) Else If c.Size = 2 Then U16(CInt(l)) Else If c.Size = 4 Then I32(CInt(l)) Else I64(l)
-                            Case BITN : B(If(CBool(v), 1, 0))
-                            Case FLTN : If c.Size = 4 Then Bytes(BitConverter.GetBytes(CSng(v))) Else Bytes(BitConverter.GetBytes(CDbl(v)))
-                            Case MONEYN
-                                Dim x = BitConverter.GetBytes(CLng(Decimal.Round(CDec(v) * 10000D)))
-                                M.Write(x, 4, 4) : M.Write(x, 0, 4)
-                            Case DECN
-                                Dim d = Decimal.Round(CDec(v), Math.Min(c.Scale, 28), MidpointRounding.AwayFromZero)
-                                Dim n = BigInteger.Parse((Math.Abs(d) * CDec(Math.Pow(10, c.Scale))).ToString("0", Dates.Inv)).ToByteArray()
-                                B(If(d < 0, 0, 1)) : Dim buf(15) As Byte : Array.Copy(n, buf, Math.Min(16, n.Length)) : Bytes(buf)
-                            Case DATETIMN
-                                Dim d = CDate(v)
-                                If d.Year < 1753 Then d = New DateTime(1753, 1, 1)
-                                Dim units = CLng(Math.Round(d.TimeOfDay.Ticks * 3 / 100000.0)), days = (d.Date - Dates.Base).Days
-                                If units >= 25920000 Then units = 0 : days += 1
-                                I32(days) : I32(CInt(units))
-                        End Select
+                    Case INTN : Bytes(BitConverter.GetBytes(CLng(v)).Take(c.Size).ToArray())
+                    Case BITN : B(If(CBool(v), 1, 0))
+                    Case FLTN : Bytes(If(c.Size = 4, BitConverter.GetBytes(CSng(v)), BitConverter.GetBytes(CDbl(v))))
+                    Case MONEYN   ' high 4 bytes first
+                        Dim x = BitConverter.GetBytes(CLng(Decimal.Round(CDec(v) * 10000D)))
+                        M.Write(x, 4, 4) : M.Write(x, 0, 4)
+                    Case DECN   ' sign, then value * 10^scale in 16 bytes
+                        Dim d = Decimal.Round(CDec(v), c.Scale, MidpointRounding.AwayFromZero), buf(15) As Byte
+                        Dim n = BigInteger.Parse((Math.Abs(d) * CDec(Math.Pow(10, c.Scale))).ToString("0", Inv)).ToByteArray()
+                        Array.Copy(n, buf, Math.Min(16, n.Length)) : B(If(d < 0, 0, 1)) : Bytes(buf)
+                    Case DATETIMN   ' days since 1900-01-01, then 1/300 seconds
+                        Dim d = If(CDate(v).Year < 1753, New DateTime(1753, 1, 1), CDate(v))
+                        Dim units = CLng(Math.Round(d.TimeOfDay.Ticks * 3 / 100000.0)), days = (d.Date - Base).Days
+                        If units >= 25920000 Then units = 0 : days += 1
+                        I32(days) : I32(CInt(units))
                 End Select
             Next
         End Sub
@@ -214,27 +187,31 @@ Namespace Global.SqlServerStandIn
         Public Sub Run()
             Try
                 Do
-                    Dim type, status As Integer
-                    Dim p = Receive(type, status)
+                    Dim type, status As Integer, p = Receive(type, status)
                     If p Is Nothing Then Exit Do
-                    _reset = (status And &H18) <> 0
+                    _reset = (status And &H18) <> 0   ' a pooled connection is reused
                     If _reset Then _st.NoCount = False : _st.FmtOnly = False
+                    Dim o As New TdsOut
+                    If _reset Then o.EnvChange(18, {}, {})
                     Select Case type
-                        Case &H12 : Prelogin()
-                        Case &H10 : Login(p)
-                        Case &H1 : Batch(p)
-                        Case &H3 : Rpc(p)
-                        Case &HE : Transaction(p)
-                        Case &H6
-                            Dim o As New TdsOut
-                            o.Done(&HFD, &H20, 0, 0)   ' attention acknowledged; the batch had already finished
-                            Send(o)
-                        Case Else
-                            Engine.Log("unsupported TDS packet type " & type) : Exit Do
+                        Case &H12 : Prelogin(o)
+                        Case &H10 : Login(p, o)
+                        Case &H1
+                            Dim pos = SkipHeaders(p)
+                            Write(o, _e.Run(Encoding.Unicode.GetString(p, pos, p.Length - pos), Nothing, _st), False)
+                        Case &H3
+                            Try
+                                Rpc(p, o)
+                            Catch ex As SqlError   ' a parameter type it cannot read
+                                Engine.Log(ex.Message) : o.Error(ex.Number, ex.Message) : o.Done(&HFE, 2, 0, 0)
+                            End Try
+                        Case &HE : Transaction(p, o)
+                        Case &H6 : o.Done(&HFD, &H20, 0, 0)   ' attention: acknowledged, the batch has already finished
+                        Case Else : Engine.Log("unsupported TDS packet type " & type) : Exit Do
                     End Select
+                    Send(o)
                 Loop
-            Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is ObjectDisposedException OrElse TypeOf ex Is SocketException OrElse
-                                       TypeOf ex Is ThreadAbortException
+            Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is ObjectDisposedException OrElse TypeOf ex Is ThreadAbortException
             Catch ex As Exception
                 Engine.Log("connection " & Spid & ": " & ex.ToString())
             Finally
@@ -242,173 +219,124 @@ Namespace Global.SqlServerStandIn
             End Try
         End Sub
 
-        Private Function ReadFull(buf As Byte(), n As Integer) As Boolean
-            Dim got = 0
-            While got < n
-                Dim k = _s.Read(buf, got, n - got)
-                If k <= 0 Then Return False
-                got += k
+        Private Function ReadFull(buf As Byte()) As Boolean
+            Dim got = 0, k = 1
+            While got < buf.Length AndAlso k > 0
+                k = _s.Read(buf, got, buf.Length - got) : got += k
             End While
-            Return True
+            Return got = buf.Length
         End Function
 
-        ' One message: the payloads of packets up to the one with the end-of-message bit.
+        ' One message: the payloads of its packets, up to the one with the end-of-message bit.
         Private Function Receive(ByRef type As Integer, ByRef status As Integer) As Byte()
-            Dim ms As New MemoryStream, h(7) As Byte, first = True
+            Dim ms As New MemoryStream, h(7) As Byte
             Do
-                If Not ReadFull(h, 8) Then Return Nothing
-                If first Then type = h(0) : status = h(1) : first = False
+                If Not ReadFull(h) Then Return Nothing
+                If ms.Length = 0 Then type = h(0) : status = h(1)
                 Dim body((CInt(h(2)) << 8 Or h(3)) - 9) As Byte
-                If Not ReadFull(body, body.Length) Then Return Nothing
+                If Not ReadFull(body) Then Return Nothing
                 ms.Write(body, 0, body.Length)
             Loop Until (h(1) And 1) = 1
             Return ms.ToArray()
         End Function
 
         Private Sub Send(o As TdsOut)
-            Dim data = o.M.ToArray(), off = 0, id = 1
-            Do
-                Dim n = Math.Min(_size - 8, data.Length - off), last = off + n >= data.Length
-                Dim h As Byte() = {4, CByte(If(last, 1, 0)), CByte((n + 8) >> 8), CByte((n + 8) And &HFF), CByte(Spid >> 8), CByte(Spid And &HFF), CByte(id And &HFF), 0}
-                _s.Write(h, 0, 8) : _s.Write(data, off, n)
+            Dim data = o.M.ToArray(), off = 0, id = 1, last = data.Length = 0
+            While Not last
+                Dim n = Math.Min(_size - 8, data.Length - off)
+                last = off + n >= data.Length
+                _s.Write({4, CByte(If(last, 1, 0)), CByte((n + 8) >> 8), CByte((n + 8) And &HFF), CByte(Spid >> 8), CByte(Spid And &HFF), CByte(id And &HFF), 0}, 0, 8)
+                _s.Write(data, off, n)
                 off += n : id += 1
-                If last Then Exit Do
-            Loop
-            _s.Flush()
+            End While
         End Sub
 
-        ' A response; after a connection reset (pooled connection reused) it starts with the reset acknowledgement.
-        Private Function Response() As TdsOut
-            Dim o As New TdsOut
-            If _reset Then o.EnvChange(18, New Byte() {}, New Byte() {}, False)
-            Return o
-        End Function
-
-        Private Sub Prelogin()
-            Dim o As New TdsOut
-            Dim opts = {(0, 6), (1, 1), (2, 1), (4, 1)}   ' version, encryption, instance, MARS
-            Dim off = opts.Length * 5 + 1
-            For Each op In opts
-                o.B(op.Item1) : o.B(off >> 8) : o.B(off) : o.B(0) : o.B(op.Item2) : off += op.Item2
-            Next
-            o.B(&HFF)
-            o.Bytes({15, 0, 7, &HD0, 0, 0})
-            o.B(2)   ' encryption not supported
-            o.B(0) : o.B(0)
-            Send(o)
+        Private Sub Prelogin(o As TdsOut)   ' options version, encryption (2: not supported), instance, MARS; then their data
+            o.B(0, 0, 21, 0, 6, 1, 0, 27, 0, 1, 2, 0, 28, 0, 1, 4, 0, 29, 0, 1, &HFF)
+            o.B(15, 0, 7, &HD0, 0, 0, 2, 0, 0)
         End Sub
 
-        Private Shared Function LStr(p As Byte(), at As Integer) As String
-            Dim off = BitConverter.ToUInt16(p, at), n = BitConverter.ToUInt16(p, at + 2)
-            Return If(off + n * 2 <= p.Length, Encoding.Unicode.GetString(p, off, n * 2), "")
-        End Function
-
-        ' LOGIN7: any user and password (or integrated security) is accepted.
-        Private Sub Login(p As Byte())
-            Dim ver = BitConverter.ToUInt32(p, 4), size = BitConverter.ToInt32(p, 8), db = LStr(p, 68)
+        ' LOGIN7: any user and password is accepted. Answers database, collation, LOGINACK (TDS 7.4 at most), packet size.
+        Private Sub Login(p As Byte(), o As TdsOut)
+            Dim ver = Math.Min(BitConverter.ToUInt32(p, 4), &H74000004UI), size = BitConverter.ToInt32(p, 8), ack As New TdsOut
+            Dim dbOff = BitConverter.ToUInt16(p, 68), db = Encoding.Unicode.GetString(p, dbOff, Math.Min(BitConverter.ToUInt16(p, 70) * 2, p.Length - dbOff))
             If ver < &H72090002UI Then Engine.Log("TDS version " & ver.ToString("X8") & " is older than 7.2 and not supported")
-            If ver > &H74000004UI Then ver = &H74000004UI
             size = If(size < 512 OrElse size > 32767, 4096, size)
-            Dim o As New TdsOut, ack As New TdsOut
-            o.EnvChange(1, If(db = "", "privivo", db), "master")
-            o.EnvChange(7, TdsOut.Collation, New Byte() {}, False)
-            ack.B(1) : ack.B(CInt(ver >> 24)) : ack.B(CInt(ver >> 16)) : ack.B(CInt(ver >> 8)) : ack.B(CInt(ver))
-            ack.BStr("Microsoft SQL Server") : ack.Bytes({15, 0, 7, &HD0})
+            o.EnvChange(1, Encoding.Unicode.GetBytes(If(db = "", "privivo", db)), Encoding.Unicode.GetBytes("master"), 2)
+            o.EnvChange(7, TdsOut.Collation, {})
+            ack.B(1, CInt(ver >> 24), CInt(ver >> 16), CInt(ver >> 8), CInt(ver)) : ack.Str("Microsoft SQL Server") : ack.B(15, 0, 7, &HD0)
             o.Token(&HAD, ack)
-            o.EnvChange(4, size.ToString(), _size.ToString())
+            o.EnvChange(4, Encoding.Unicode.GetBytes(size.ToString()), Encoding.Unicode.GetBytes(_size.ToString()), 2)
             o.Done(&HFD, 0, 0, 0)
-            Send(o)
+            Send(o)   ' in packets of the old size
+            o.M.SetLength(0)
             _size = size
         End Sub
 
-        Private Shared Function SkipHeaders(p As Byte()) As Integer
+        Private Shared Function SkipHeaders(p As Byte()) As Integer   ' ALL_HEADERS
             Dim n = If(p.Length >= 4, BitConverter.ToInt32(p, 0), 0)
             Return If(n >= 4 AndAlso n <= p.Length, n, 0)
         End Function
 
-        Private Sub Batch(p As Byte())
-            Dim pos = SkipHeaders(p), o = Response()
-            Write(o, _e.Run(Encoding.Unicode.GetString(p, pos, p.Length - pos), Nothing, _st), False)
-            Send(o)
-        End Sub
-
-        ' Writes statement results; each statement ends with DONE (DONEINPROC in a procedure call). Returns False on an error.
+        ' Writes the results; each statement ends with DONE (DONEINPROC in a procedure call, followed by DONEPROC).
         Private Function Write(o As TdsOut, res As List(Of Object), inProc As Boolean) As Boolean
-            Dim tok = If(inProc, &HFF, &HFD), pend = False, status = 0, cmd = 0, count = 0L, ok = True
+            Dim tok = If(inProc, &HFF, &HFD), pend As Done = Nothing, ok = True
             For Each r In res
-                If pend Then o.Done(tok, status Or 1, cmd, count)
-                pend = True : status = If(_st.NoCount, 0, &H10) : cmd = 0 : count = 0
-                If TypeOf r Is ResultSet Then
+                If pend IsNot Nothing Then o.Done(tok, If(pend.Count < 0 OrElse _st.NoCount, 0, &H10) Or 1, pend.Cmd, Math.Max(0, pend.Count))
+                pend = TryCast(r, Done)
+                If pend Is Nothing Then
                     Dim rs = CType(r, ResultSet)
                     o.ColMetadata(rs.Cols)
                     For Each row In rs.Rows : o.Row(rs.Cols, row) : Next
-                    cmd = &HC1 : count = rs.Rows.Count
-                ElseIf TypeOf r Is Counted Then
-                    Dim c = CType(r, Counted)
-                    cmd = c.Cmd : count = Math.Max(0, c.Count)
-                    If c.Count < 0 Then status = 0
-                Else
-                    Dim f = CType(r, Failure)
-                    o.Error(f.Number, f.Message)
-                    status = 2 : ok = False
+                    pend = New Done With {.Count = rs.Rows.Count, .Cmd = &HC1}
+                ElseIf pend.ErrMessage IsNot Nothing Then
+                    o.Error(pend.ErrNumber, pend.ErrMessage) : ok = False
                 End If
             Next
-            If pend Then o.Done(tok, status Or If(inProc, 1, 0), cmd, count) Else If Not inProc Then o.Done(tok, 0, 0, 0)
+            If pend IsNot Nothing Then
+                o.Done(tok, If(pend.Count < 0 OrElse _st.NoCount, 0, &H10) Or If(ok, 0, 2) Or If(inProc, 1, 0), pend.Cmd, Math.Max(0, pend.Count))
+            ElseIf Not inProc Then
+                o.Done(tok, 0, 0, 0)
+            End If
             Return ok
         End Function
 
-        ' RPC: sp_executesql (statement, parameter declarations, then the parameters) and sp_reset_connection.
-        Private Sub Rpc(p As Byte())
-            Dim pos = SkipHeaders(p), o = Response()
+        ' RPC: sp_executesql (statement, parameter declarations, the parameters) and sp_reset_connection.
+        Private Sub Rpc(p As Byte(), o As TdsOut)
+            Dim pos = SkipHeaders(p)
             While pos < p.Length
-                Dim nl As Integer = BitConverter.ToUInt16(p, pos), name As String
-                pos += 2
-                If nl = &HFFFF Then
-                    name = "#" & BitConverter.ToUInt16(p, pos) : pos += 2
-                Else
-                    name = Encoding.Unicode.GetString(p, pos, nl * 2) : pos += nl * 2
-                End If
-                pos += 2   ' option flags
-                Dim prms As New List(Of KeyValuePair(Of String, Object))
+                Dim nl As Integer = BitConverter.ToUInt16(p, pos), name = If(nl = &HFFFF, "#" & BitConverter.ToUInt16(p, pos + 2), Encoding.Unicode.GetString(p, pos + 2, nl * 2))
+                pos += If(nl = &HFFFF, 6, 4 + nl * 2)   ' name or procedure id, option flags
+                Dim names As New List(Of String), vals As New List(Of Object), res As New List(Of Object)
                 While pos < p.Length AndAlso p(pos) < &H80
-                    Dim pn = Encoding.Unicode.GetString(p, pos + 1, p(pos) * 2)
-                    pos += 1 + p(pos) * 2 + 1   ' name, status flags
-                    prms.Add(New KeyValuePair(Of String, Object)(pn.ToLowerInvariant(), Param.Read(p, pos)))
+                    names.Add(Encoding.Unicode.GetString(p, pos + 1, p(pos) * 2).ToLowerInvariant())
+                    pos += p(pos) * 2 + 2   ' name, status flags
+                    vals.Add(Param.Read(p, pos))
                 End While
                 If pos < p.Length Then pos += 1   ' batch separator
-                Dim res As List(Of Object)
-                Select Case name.ToLowerInvariant()
-                    Case "#10", "sp_executesql"
-                        Dim values As New Dictionary(Of String, Object)
-                        Dim decl = If(prms.Count > 1, Convert.ToString(prms(1).Value), "").Split(","c).Select(Function(d) d.Trim().Split(" "c)(0).ToLowerInvariant()).ToList()
-                        For i = 2 To prms.Count - 1
-                            values(If(prms(i).Key <> "", prms(i).Key, If(i - 2 < decl.Count, decl(i - 2), ""))) = prms(i).Value
-                        Next
-                        res = _e.Run(Convert.ToString(prms(0).Value), values, _st)
-                    Case "sp_reset_connection"
-                        res = New List(Of Object)
-                    Case Else
-                        res = New List(Of Object) From {New Failure With {.Number = 2812, .Message = "Could not find stored procedure '" & name & "'."}}
-                        Engine.Log("unsupported procedure call: " & name)
-                End Select
+                If name = "#10" OrElse name.ToLowerInvariant() = "sp_executesql" Then
+                    Dim decl = If(vals.Count > 1, CStr(vals(1)), "").Split(","c).Select(Function(d) d.Trim().Split(" "c)(0).ToLowerInvariant()).ToList()
+                    Dim prms As New Dictionary(Of String, Object)
+                    For i = 2 To vals.Count - 1
+                        prms(If(names(i) <> "", names(i), If(i - 2 < decl.Count, decl(i - 2), ""))) = vals(i)
+                    Next
+                    res = _e.Run(CStr(vals(0)), prms, _st)
+                ElseIf name.ToLowerInvariant() <> "sp_reset_connection" Then
+                    Engine.Log("unsupported procedure call: " & name)
+                    res.Add(New Done With {.ErrNumber = 2812, .ErrMessage = "Could not find stored procedure '" & name & "'."})
+                End If
                 Dim ok = Write(o, res, True)
                 o.B(&H79) : o.I32(0)   ' return status
                 o.Done(&HFE, If(ok, 0, 2) Or If(pos < p.Length, 1, 0), 0, 0)
             End While
-            Send(o)
         End Sub
 
-        ' Transaction manager requests get their acknowledgements; statements still autocommit.
-        Private Sub Transaction(p As Byte())
-            Dim pos = SkipHeaders(p), type = BitConverter.ToUInt16(p, pos), o = Response()
-            If type = 5 Then
-                _tran += 1
-                o.EnvChange(8, BitConverter.GetBytes(_tran), New Byte() {}, False)
-            ElseIf type = 7 OrElse type = 8 Then
-                o.EnvChange(If(type = 7, 9, 10), New Byte() {}, BitConverter.GetBytes(_tran), False)
-            End If
+        ' Transaction manager requests are acknowledged; statements still commit by themselves.
+        Private Sub Transaction(p As Byte(), o As TdsOut)
+            Dim type = BitConverter.ToUInt16(p, SkipHeaders(p))
+            If type = 5 Then _tran += 1 : o.EnvChange(8, BitConverter.GetBytes(_tran), {})
+            If type = 7 OrElse type = 8 Then o.EnvChange(type + 2, {}, BitConverter.GetBytes(_tran))
             o.Done(&HFD, 0, 0, 0)
-            Send(o)
         End Sub
     End Class
 
@@ -427,6 +355,8 @@ Namespace Global.SqlServerStandIn
                     len = p(pos + 1) : pos += 2
                 Case &H6A, &H6C
                     scale = p(pos + 2) : len = p(pos + 3) : pos += 4
+                Case &H28 : len = p(pos) : pos += 1
+                Case &H2A : scale = p(pos) : len = p(pos + 1) : pos += 2
                 Case &HA5, &HA7, &HAD, &HAF, &HE7, &HEF
                     Dim max As Integer = BitConverter.ToUInt16(p, pos)
                     pos += If(t = &HA5 OrElse t = &HAD, 2, 7)
@@ -463,6 +393,11 @@ Namespace Global.SqlServerStandIn
                 Case &H3A, &H3D, &H6F
                     If len = 4 Then Return Iso(Base.AddDays(BitConverter.ToUInt16(p, at)).AddMinutes(BitConverter.ToUInt16(p, at + 2)))
                     Return Iso(Base.AddDays(BitConverter.ToInt32(p, at)).AddTicks(CLng(BitConverter.ToUInt32(p, at + 4)) * 100000 \ 3))
+                Case &H28, &H2A   ' date, datetime2: time in 10^-scale seconds, then days since 0001-01-01 (3 bytes)
+                    Dim tl = len - 3, time = 0L
+                    For i = tl - 1 To 0 Step -1 : time = time * 256 + p(at + i) : Next
+                    Dim days = p(at + tl) Or CInt(p(at + tl + 1)) << 8 Or CInt(p(at + tl + 2)) << 16
+                    Return Iso(New DateTime(1, 1, 1).AddDays(days).AddTicks(CLng(time * Math.Pow(10, 7 - scale))))
                 Case Else   ' decimal: sign, then the integer of value * 10^scale
                     Dim n(len - 1) As Byte
                     Array.Copy(p, at + 1, n, 0, len - 1)
