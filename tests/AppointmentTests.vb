@@ -1,0 +1,282 @@
+Imports Xunit
+Imports C1.C1Schedule
+Imports Melralin.Solutions.globals
+Imports Melralin.Solutions.swdbhelper
+Imports RenlaRex
+
+' The program's windows share the scheduler globals (gScheduler, gSchedulerForm, gMdiMainTab...): tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>The running program for the Schedule and PopupMenu tests: Main opened as the program opens it
+''' (standalone, after its logon), with the Schedule tab loaded, a second provider and two patients.</summary>
+Public Class RunningProgram
+    Implements IDisposable
+    Public ReadOnly Main As Main
+    Public ReadOnly Schedule As Schedule
+    ' A weekday well after today, so other rows of the shared database are not on it.
+    Public Shared ReadOnly Day As Date = NextMonday(Today.AddDays(400))
+
+    Public Sub New()
+        TestDatabase.Start()
+        Ui.Sql("if not exists (select 1 from providers where provider_id = 2) insert into providers (provider_id, first_name, last_name, status, seq_no) values (2, 'Jamie', 'Lee', 'Active', 2)")
+        Ui.Sql("if not exists (select 1 from patient where patient_id = 901) insert into patient (patient_id, first_name, last_name, address_1, city, state, zip, phone_1) values (901, 'Ann', 'Testsmith', '12 Oak Road', 'Springfield', 'IL', '62702', '(217) 555-0111')")
+        Ui.Sql("if not exists (select 1 from patient where patient_id = 902) insert into patient (patient_id, first_name, last_name) values (902, 'Bob', 'Testjones')")
+        Ui.Sql("if not exists (select 1 from cases where case_id = 901) insert into cases (case_id, patient_id, case_description, visits_allowed) values (901, 901, 'Back pain', 12)")
+        Ui.Sql("if not exists (select 1 from cases where case_id = 902) insert into cases (case_id, patient_id, case_description) values (902, 902, 'Knee')")
+        swglobals.gRunStandAlone = True
+        swglobals.gbLogonOk = True
+        Dim opened As Main = Nothing
+        Ui.Answering(Sub() opened = New Main(), other:=Sub(f) f.Close())
+        Main = opened
+        Schedule = CType(SchedulerGlobals.globals.gSchedulerForm, Schedule)
+        Main.Size = New Size(1400, 900)
+        Dim errors = Ui.Answering(Sub() Main.Show())
+        Assert.Empty(errors)
+        CType(Ui.Member(Schedule, "tRefreshTimer"), Timer).Stop()
+        SchedulerGlobals.globals.gScheduler.GroupPageSize = 2
+        SchedulerGlobals.globals.gScheduler.GoToDate(Day)
+    End Sub
+
+    Private Shared Function NextMonday(ByVal d As Date) As Date
+        Return d.AddDays((8 - d.DayOfWeek) Mod 7)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Main.Dispose()
+    End Sub
+End Class
+
+''' <summary>What the tests do as a user would: click, answer dialogs, read controls; and their own rows.</summary>
+Friend Module Ui
+    Private Const Hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
+
+    Friend Sub Sql(ByVal text As String, ByVal ParamArray values() As Object)
+        dbHelper.ExecuteNonQuery(swglobals.gDBConnection3, CommandType.Text, text, values.Select(Function(v, i) New SqlClient.SqlParameter("@p" & i, If(v, DBNull.Value))).ToArray)
+    End Sub
+
+    Friend Function Value(ByVal text As String, ByVal ParamArray values() As Object) As Object
+        Using cmd As New SqlClient.SqlCommand(text, swglobals.gDBConnection3)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>A new appointments row (no status) for the patient and provider at the time, 30 minutes long; its id.</summary>
+    Friend Function Booked(ByVal patientId As Integer, ByVal providerId As Integer, ByVal start As Date, Optional ByVal statusId As Object = Nothing) As Integer
+        Dim id As Integer = swglobals.GetKey("appointments", "appointment_id")
+        Sql("insert into appointments (appointment_id, patient_id, case_id, provider_id, visit_type_id, service_type_id, start_dt, end_dt, subject, body, status_id, properties) " &
+            "values (@p0, @p1, @p1, @p2, 1, 1, @p3, @p4, @p5, 'notes', @p6, '<AppointmentProps><Label Index=""1"" /><BusyStatus Index=""-1"" /></AppointmentProps>')",
+            id, patientId, providerId, start, start.AddMinutes(30), "Patient " & patientId, statusId)
+        Return id
+    End Function
+
+    ''' <summary>The calendar's appointment of a row, after the schedule has (re)loaded its dates.</summary>
+    Friend Function Shown(ByVal run As RunningProgram, ByVal id As Integer) As Appointment
+        run.Schedule.LoadAppointments(SchedulerGlobals.globals.gScheduler.SelectedDates(0).ToString, SchedulerGlobals.globals.gScheduler.SelectedDates(0).AddDays(1).ToString, 1)
+        Return SchedulerGlobals.globals.gScheduler.DataStorage.AppointmentStorage.Appointments.FirstOrDefault(Function(a) Object.Equals(a.Key(0), id))
+    End Function
+
+    Friend Function Member(ByVal owner As Object, ByVal name As String) As Object
+        Dim t As Type = owner.GetType
+        Do
+            Dim p = t.GetProperty(name, Hidden)
+            If p IsNot Nothing Then Return p.GetValue(owner)
+            Dim f = t.GetField(name, Hidden)
+            If f IsNot Nothing Then Return f.GetValue(owner)
+            t = t.BaseType
+        Loop
+    End Function
+
+    Friend Function Find(ByVal f As Control, ByVal name As String) As Object
+        Return f.Controls.Find(name, True)(0)
+    End Function
+
+    ''' <summary>Calls a control's protected On... method, as a user's mouse or key would.</summary>
+    Friend Sub Raise(ByVal ctl As Object, ByVal method As String, ByVal e As EventArgs)
+        ctl.GetType.GetMethod(method, Hidden, Nothing, {e.GetType}, Nothing).Invoke(ctl, {e})
+    End Sub
+
+    ''' <summary>Mouse on the schedule where the appointment is drawn, or the slot of a provider's column at a time.</summary>
+    Friend Sub Click(ByVal sched As C1.Win.C1Schedule.C1Schedule, ByVal target As Func(Of Object, Boolean), Optional ByVal button As MouseButtons = MouseButtons.Left, Optional ByVal twice As Boolean = False)
+        sched.Refresh()
+        Dim hit = sched.GetType.GetMethod("HitTest", Hidden)
+        For y As Integer = 0 To sched.Height - 1 Step 3
+            For x As Integer = 0 To sched.Width - 1 Step 25
+                Dim h As Object = hit.Invoke(sched, {New Point(x + 5, y)})
+                If h IsNot Nothing AndAlso target(h) Then
+                    Dim e As New MouseEventArgs(button, 1, x + 5, y, 0)
+                    Raise(sched, "OnMouseDown", e)
+                    Raise(sched, "OnMouseUp", e)
+                    If twice Then Raise(sched, "OnMouseDoubleClick", New MouseEventArgs(button, 2, x + 5, y, 0))
+                    Return
+                End If
+            Next
+        Next
+        Throw New InvalidOperationException("not on the schedule")
+    End Sub
+
+    Friend Sub ClickAppointment(ByVal sched As C1.Win.C1Schedule.C1Schedule, ByVal appt As Appointment, Optional ByVal button As MouseButtons = MouseButtons.Left, Optional ByVal twice As Boolean = False)
+        Click(sched, Function(h) h.Appointment Is appt, button, twice)
+    End Sub
+
+    Friend Sub ClickSlot(ByVal sched As C1.Win.C1Schedule.C1Schedule, ByVal provider As String, ByVal start As Date, Optional ByVal button As MouseButtons = MouseButtons.Left, Optional ByVal twice As Boolean = False)
+        Click(sched, Function(h) h.Appointment Is Nothing AndAlso h.Start = start AndAlso h.Group IsNot Nothing AndAlso h.Group.DisplayName = provider, button, twice)
+    End Sub
+
+    ''' <summary>Runs act while a timer answers each dialog it opens: message boxes with reply (their texts are
+    ''' returned), any other modal form with other (closed when there is none), each after the timer's tick.</summary>
+    Friend Function Answering(ByVal act As Action, Optional ByVal reply As DialogResult = DialogResult.OK, Optional ByVal other As Action(Of Form) = Nothing) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim seen As New HashSet(Of Form)
+        Dim failure As Exception = Nothing
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each d As Form In Application.OpenForms.Cast(Of Form).ToList.Where(Function(x) x.Modal AndAlso x.Visible AndAlso Not seen.Contains(x))
+                                   seen.Add(d)
+                                   Dim text = d.GetType.GetField("msgbox_text", Hidden)
+                                   If text IsNot Nothing Then
+                                       texts.Add(CStr(text.GetValue(d)))
+                                       d.DialogResult = reply
+                                   Else
+                                       d.BeginInvoke(New Action(Sub()
+                                                                    Try
+                                                                        If other Is Nothing Then d.Close() Else other(d)
+                                                                    Catch ex As Exception
+                                                                        If failure Is Nothing Then failure = ex
+                                                                        d.Close()
+                                                                    End Try
+                                                                End Sub))
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            act()
+        Finally
+            t.Dispose()
+        End Try
+        If failure IsNot Nothing Then Throw New Exception("while answering a dialog: " & failure.Message, failure)
+        Return texts
+    End Function
+End Module
+
+' The Schedule tab's appointment jobs (jobs.md section 2) on the running program.
+Public Class AppointmentTests
+    Implements IClassFixture(Of RunningProgram)
+    Private ReadOnly run As RunningProgram
+    Private ReadOnly sched As C1.Win.C1Schedule.C1Schedule
+
+    Public Sub New(ByVal run As RunningProgram)
+        Me.run = run
+        sched = SchedulerGlobals.globals.gScheduler
+        sched.GoToDate(RunningProgram.Day)
+    End Sub
+
+    <Fact> Public Sub DoubleClickOnAnEmptySlotBooksThePatientInThatProvidersColumn()
+        Dim start As Date = RunningProgram.Day.AddHours(9)
+        Ui.Answering(Sub() Ui.ClickSlot(sched, "Lee, Jamie", start, twice:=True), other:=
+            Sub(f)
+                If f.Name = "PatientSearch" Then
+                    CType(Ui.Find(f, "txtSearch"), TextBox).Text = "Testsmith"
+                    CType(Ui.Find(f, "btnSearch"), Button).PerformClick()
+                    CType(Ui.Find(f, "btnSelect"), Button).PerformClick()
+                Else
+                    Assert.Equal("Lee, Jamie", CType(Ui.Find(f, "cmbProvider"), ComboBox).Text)
+                    CType(Ui.Find(f, "btnPatient"), Button).PerformClick()
+                    CType(Ui.Find(f, "btnOk"), Button).PerformClick()
+                End If
+            End Sub)
+        Dim id As Integer = CInt(Ui.Value("select appointment_id from appointments where patient_id = 901 and provider_id = 2 and start_dt = @p0", start))
+        Assert.Equal(901, CInt(Ui.Value("select case_id from appointments where appointment_id = @p0", id)))
+        Dim appt As Appointment = sched.DataStorage.AppointmentStorage.Appointments.Single(Function(a) Object.Equals(a.Key(0), id))
+        Assert.Equal("Testsmith, Ann", appt.Subject)
+        Assert.Equal(2, CInt(appt.Links(0).Key(0)))
+    End Sub
+
+    <Fact> Public Sub ABookingInTheBreakOutsideHoursOrOnAHolidayIsRefusedWithoutAWord()
+        Dim holiday As Date = RunningProgram.Day.AddDays(2)
+        SchedulerGlobals.globals.gCalendarHolidays.Add(holiday)
+        Try
+            For Each slot As Date In {RunningProgram.Day.AddHours(12.25), RunningProgram.Day.AddHours(7), holiday.AddHours(9)}
+                sched.CurrentDate = slot
+                Dim count As Integer = sched.DataStorage.AppointmentStorage.Appointments.Count
+                Dim opened As New List(Of String)
+                Assert.Empty(Ui.Answering(Sub() sched.CreateAppointment(), other:=Sub(f) opened.Add(f.Name)))
+                Assert.Empty(opened)
+                Assert.Equal(count, sched.DataStorage.AppointmentStorage.Appointments.Count)
+            Next
+        Finally
+            SchedulerGlobals.globals.gCalendarHolidays.Remove(holiday)
+        End Try
+    End Sub
+
+    <Fact> Public Sub DoubleClickOnAnAppointmentEditsItsTimeAndMovesIt()
+        Dim appt As Appointment = Ui.Shown(run, Ui.Booked(902, 1, RunningProgram.Day.AddHours(10)))
+        Ui.Answering(Sub() Ui.ClickAppointment(sched, appt, twice:=True), other:=
+            Sub(f)
+                Assert.Equal("Edit Appointment", f.Text)
+                CType(Ui.Find(f, "cmbStart"), ComboBox).Text = "2:30 PM"
+                CType(Ui.Find(f, "btnOk"), Button).PerformClick()
+            End Sub)
+        Assert.Equal(RunningProgram.Day.AddHours(14.5), CDate(Ui.Value("select start_dt from appointments where appointment_id = @p0", appt.Key(0))))
+        Assert.Equal(RunningProgram.Day.AddHours(15), CDate(Ui.Value("select end_dt from appointments where appointment_id = @p0", appt.Key(0))))
+        Assert.Equal(RunningProgram.Day.AddHours(14.5), appt.Start)
+    End Sub
+
+    <Fact> Public Sub AnAppointmentWithAStatusOpensReadOnly()
+        Dim appt As Appointment = Ui.Shown(run, Ui.Booked(902, 1, RunningProgram.Day.AddHours(8), 1))
+        Dim seen As String = ""
+        Ui.Answering(Sub() sched.EditAppointment(appt), other:=
+            Sub(f)
+                seen = f.Text
+                Assert.False(CType(Ui.Find(f, "btnOk"), Button).Visible)
+                Assert.False(CType(Ui.Find(f, "cmbStart"), ComboBox).Enabled)
+                f.Close()
+            End Sub)
+        Assert.Equal("View Appointment", seen)
+    End Sub
+
+    <Fact> Public Sub ARecurringAppointmentAsksOccurrenceOrSeriesBeforeEditing()
+        Dim appt As Appointment = Ui.Shown(run, Ui.Booked(902, 1, RunningProgram.Day.AddHours(11)))
+        appt.GetRecurrencePattern()
+        Dim seen As New List(Of String)
+        Ui.Answering(Sub() sched.EditAppointment(appt), other:=
+            Sub(f)
+                seen.Add(f.Text)
+                If TypeOf f Is OpenRecurringItem Then CType(Ui.Find(f, "OK_Button"), Button).PerformClick() Else f.Close()
+            End Sub)
+        Assert.Equal({"Open Recurring Item", "Edit Appointment"}, seen)
+    End Sub
+
+    <Fact> Public Sub DeleteKeyRemovesTheAppointmentOnlyWhenConfirmed()
+        Dim id As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(10.5))
+        Dim appt As Appointment = Ui.Shown(run, id)
+        Ui.ClickAppointment(sched, appt)
+        Dim asked = Ui.Answering(Sub() Ui.Raise(sched, "OnKeyDown", New KeyEventArgs(Keys.Delete)), DialogResult.No)
+        Assert.Equal({"Do you wish to remove the selected appointment?"}, asked)
+        Assert.Equal(1, CInt(Ui.Value("select count(*) from appointments where appointment_id = @p0", id)))
+        swglobals.gEnableAuditing = True
+        Ui.Answering(Sub() Ui.Raise(sched, "OnKeyDown", New KeyEventArgs(Keys.Delete)), DialogResult.Yes)
+        Assert.Equal(0, CInt(Ui.Value("select count(*) from appointments where appointment_id = @p0", id)))
+        Assert.Equal(1, CInt(Ui.Value("select count(*) from audit_log where description = 'Deleted Appointment' and new_values like @p0", "Appointment ID: " & id & ",%")))
+    End Sub
+
+    <Fact> Public Sub AnAppointmentWithAStatusIsNotRemoved()
+        Dim id As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(16), 2)
+        Dim asked = Ui.Answering(Sub() sched.RemoveAppointment(Ui.Shown(run, id)), DialogResult.Yes)
+        Assert.Empty(asked)
+        Assert.Equal(1, CInt(Ui.Value("select count(*) from appointments where appointment_id = @p0", id)))
+    End Sub
+
+    <Fact> Public Sub SelectingAnAppointmentFillsThePatientPanelAndSetsTheCurrentPatient()
+        Dim appt As Appointment = Ui.Shown(run, Ui.Booked(901, 1, RunningProgram.Day.AddHours(13)))
+        Ui.ClickAppointment(sched, appt)
+        Assert.Equal(901, swglobals.gnCurrentPatientId)
+        Assert.Equal("Ann Testsmith", swglobals.gnCurrentPatientName)
+        Assert.Equal("12 Oak Road" & vbCrLf & "Springfield, IL 62702", CType(Ui.Find(run.Schedule, "lblAddress"), Windows.Forms.Label).Text)
+        Assert.Equal("(217) 555-0111", CType(Ui.Find(run.Schedule, "lblPhone"), Windows.Forms.Label).Text)
+        Assert.True(SchedulerGlobals.globals.gPatientProfileStripItem.Enabled)
+    End Sub
+End Class
