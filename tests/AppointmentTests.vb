@@ -25,6 +25,9 @@ Public Class RunningProgram
         Ui.Sql("if not exists (select 1 from cases where case_id = 902) insert into cases (case_id, patient_id, case_description) values (902, 902, 'Knee')")
         swglobals.gRunStandAlone = True
         swglobals.gbLogonOk = True
+        swglobals.gnEmployeeId = 1
+        swglobals.gSecurityId = 1
+        swglobals.gSystemOfficeId = 1
         Dim opened As Main = Nothing
         Ui.Answering(Sub() opened = New Main(), other:=Sub(f) f.Close())
         Main = opened
@@ -35,6 +38,10 @@ Public Class RunningProgram
         CType(Ui.Member(Schedule, "tRefreshTimer"), Timer).Stop()
         SchedulerGlobals.globals.gScheduler.GroupPageSize = 2
         SchedulerGlobals.globals.gScheduler.GoToDate(Day)
+        ' The day opens scrolled to early morning: wheel down to the working day, as a user would.
+        For i As Integer = 1 To 5
+            Ui.Raise(SchedulerGlobals.globals.gScheduler, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 100, 100, -120))
+        Next
     End Sub
 
     Private Shared Function NextMonday(ByVal d As Date) As Date

@@ -1,0 +1,216 @@
+Imports Xunit
+Imports C1.C1Schedule
+Imports Melralin.Solutions.globals
+Imports RenlaRex
+
+' The schedule's right-click menu (jobs.md section 3): opened as the Schedule opens it on the clicked appointment or slot.
+Public Class PopupMenuTests
+    Implements IClassFixture(Of RunningProgram)
+    Private ReadOnly run As RunningProgram
+    Private ReadOnly sched As C1.Win.C1Schedule.C1Schedule
+
+    Public Sub New(ByVal run As RunningProgram)
+        Me.run = run
+        sched = SchedulerGlobals.globals.gScheduler
+        sched.GoToDate(RunningProgram.Day)
+    End Sub
+
+    ''' <summary>Clicks the appointment (or the slot: provider, time), then opens the menu as the Schedule's right-click does.</summary>
+    Private Function Opened(ByVal appt As Appointment, Optional ByVal provider As String = Nothing, Optional ByVal slot As Date = Nothing) As PopupMenu
+        Dim mnu As PopupMenu
+        If appt Is Nothing Then
+            Ui.ClickSlot(sched, provider, slot)
+            mnu = New PopupMenu(Nothing, sched, 0, vbNullString)
+        Else
+            Ui.ClickAppointment(sched, appt)
+            mnu = New PopupMenu(appt, sched, swglobals.gnCurrentPatientId, swglobals.gnCurrentPatientName)
+        End If
+        CType(Ui.Member(mnu, "cmPopupMenu"), ContextMenuStrip).Show(sched, Point.Empty)
+        Return mnu
+    End Function
+
+    Private Shared Function Item(ByVal mnu As PopupMenu, ByVal name As String) As ToolStripMenuItem
+        Return CType(Ui.Member(mnu, name), ToolStripMenuItem)
+    End Function
+
+    ''' <summary>Clicks an item of the open menu, as the mouse does (the menu's ItemClicked); it must be there to click.</summary>
+    Private Shared Sub Choose(ByVal mnu As PopupMenu, ByVal name As String)
+        Dim mi As ToolStripMenuItem = Item(mnu, name)
+        Assert.True(mi.Enabled AndAlso mi.Available, name)
+        Ui.Raise(Ui.Member(mnu, "cmPopupMenu"), "OnItemClicked", New ToolStripItemClickedEventArgs(mi))
+    End Sub
+
+    Private Shared Function Status(ByVal id As Integer, ByVal column As String) As Object
+        Return Ui.Value("select " & column & " from appointments where appointment_id = @p0", id)
+    End Function
+
+    Private Function Count(ByVal label As String) As Integer
+        Return CInt(CType(Ui.Find(run.Schedule, label), Windows.Forms.Label).Text)
+    End Function
+
+    <Fact> Public Sub ArrivedThenCompletedWriteTheStatusTimesAndVisitAndUpdateTheStatusBar()
+        sched.GoToDate(Today)
+        Dim id As Integer = Ui.Booked(901, 1, Today.AddHours(8.25))
+        Dim checkedIn As Integer = Count("lblCheckedInCount"), completed As Integer = Count("lblCompleteCount")
+        Choose(Opened(Ui.Shown(run, id)), "miArrived")
+        Assert.Equal(1, CInt(Status(id, "status_id")))
+        Assert.False(IsDBNull(Status(id, "check_in_time")))
+        Assert.Equal(1, CInt(Ui.Value("select count(*) from visits where appointment_id = @p0", id)))
+        Assert.Equal(checkedIn + 1, Count("lblCheckedInCount"))
+        Dim appt As Appointment = Ui.Shown(run, id)
+        Assert.Equal("Arrived", appt.BusyStatus.Text)
+        Choose(Opened(appt), "miCompleted")
+        Assert.Equal(2, CInt(Status(id, "status_id")))
+        Assert.False(IsDBNull(Status(id, "check_out_time")))
+        Assert.Equal(checkedIn, Count("lblCheckedInCount"))
+        Assert.Equal(completed + 1, Count("lblCompleteCount"))
+    End Sub
+
+    <Fact> Public Sub ArrivedShowsThePatientsArrivalAlert()
+        Ui.Sql("insert into patient_scheduler_alerts (patient_id, alert_type, alert_text, status) values (902, 1, 'Collect the new insurance card', 'Active')")
+        Try
+            Dim id As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(8.5))
+            Dim shown As String = ""
+            Ui.Answering(Sub() Choose(Opened(Ui.Shown(run, id)), "miArrived"), other:=
+                Sub(f)
+                    shown = f.Text & ": " & CType(Ui.Find(f, "txtComments"), TextBox).Text
+                    f.Close()
+                End Sub)
+            Assert.Equal("Patient Alert - Arrived - Bob Testjones: Collect the new insurance card", shown)
+        Finally
+            Ui.Sql("delete from patient_scheduler_alerts where patient_id = 902")
+        End Try
+    End Sub
+
+    <Fact> Public Sub UndoArrivedClearsTheStatusTimesVisitAndCareTime()
+        Dim id As Integer = Ui.Booked(901, 1, RunningProgram.Day.AddHours(9.5))
+        Choose(Opened(Ui.Shown(run, id)), "miArrived")
+        SchedulerGlobals.globals.gEnablePatientCareTime = True
+        Try
+            Choose(Opened(Ui.Shown(run, id)), "miStartPatientCare")
+            Assert.False(IsDBNull(Status(id, "care_start_time")))
+            Choose(Opened(Ui.Shown(run, id)), "miUndoArrived")
+        Finally
+            SchedulerGlobals.globals.gEnablePatientCareTime = False
+        End Try
+        For Each column As String In {"status_id", "check_in_time", "check_out_time", "care_start_time"}
+            Assert.True(IsDBNull(Status(id, column)), column)
+        Next
+        Assert.Equal(0, CInt(Ui.Value("select count(*) from visits where appointment_id = @p0", id)))
+    End Sub
+
+    <Fact> Public Sub CancelAndUndoCancel()
+        Dim id As Integer = Ui.Booked(902, 2, RunningProgram.Day.AddHours(8))
+        Choose(Opened(Ui.Shown(run, id)), "miCancel")
+        Assert.Equal(3, CInt(Status(id, "status_id")))
+        Choose(Opened(Ui.Shown(run, id)), "miUndoCancel")
+        Assert.True(IsDBNull(Status(id, "status_id")))
+    End Sub
+
+    <Fact> Public Sub RescheduleKeepsTheAppointmentForPastingAndUndoForgetsIt()
+        Dim id As Integer = Ui.Booked(902, 2, RunningProgram.Day.AddHours(9))
+        Choose(Opened(Ui.Shown(run, id)), "miReschedule")
+        Assert.Equal(4, CInt(Status(id, "status_id")))
+        Assert.Equal(id, SchedulerGlobals.globals.gAppointmentId_copy)
+        Dim mnu As PopupMenu = Opened(Ui.Shown(run, id))
+        Assert.Equal("Undo Reschedule", Item(mnu, "miReschedule").Text)
+        Choose(mnu, "miReschedule")
+        Assert.True(IsDBNull(Status(id, "status_id")))
+        Assert.Equal(0, SchedulerGlobals.globals.gAppointmentId_copy)
+    End Sub
+
+    <Fact> Public Sub MarkConfirmedAndUndoConfirm()
+        Dim id As Integer = Ui.Booked(901, 2, RunningProgram.Day.AddHours(10))
+        Choose(Opened(Ui.Shown(run, id)), "miConfirmed")
+        Assert.Equal("c", CStr(Status(id, "confirmed")))
+        Dim mnu As PopupMenu = Opened(Ui.Shown(run, id))
+        Assert.Equal("Undo Confirm", Item(mnu, "miConfirmed").Text)
+        Choose(mnu, "miConfirmed")
+        Assert.True(IsDBNull(Status(id, "confirmed")))
+    End Sub
+
+    <Fact> Public Sub CopyThenPasteOnAnEmptySlotBooksTheCopyThereInThatColumn()
+        Dim id As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(8.75))
+        Choose(Opened(Ui.Shown(run, id)), "miCopy")
+        Dim slot As Date = RunningProgram.Day.AddHours(11.5)
+        Dim mnu As PopupMenu = Opened(Nothing, "Lee, Jamie", slot)
+        Assert.True(Item(mnu, "miPaste").Enabled)
+        Choose(mnu, "miPaste")
+        Dim copy As Integer = CInt(Ui.Value("select max(appointment_id) from appointments where patient_id = 902 and provider_id = 2 and start_dt = @p0", slot))
+        Assert.Equal(slot.AddMinutes(30), CDate(Status(copy, "end_dt")))
+        Assert.True(IsDBNull(Status(copy, "status_id")))
+        Assert.NotNull(sched.DataStorage.AppointmentStorage.Appointments.FirstOrDefault(Function(a) Object.Equals(a.Key(0), copy)))
+    End Sub
+
+    <Fact> Public Sub AssignRoomPutsTheArrivedPatientInTheChosenRoom()
+        Ui.Sql("if not exists (select 1 from rooms where room_id = 901) insert into rooms (room_id, room_code) values (901, 'Room 1')")
+        Dim id As Integer = Ui.Booked(901, 2, RunningProgram.Day.AddHours(10.5), 1)
+        Choose(Opened(Ui.Shown(run, id)), "miAssignRoom")
+        Dim assign As Form = Application.OpenForms("CheckInAssign")
+        CType(Ui.Find(assign, "cmbRoom"), ComboBox).Text = "Room 1"
+        CType(Ui.Find(assign, "btnOk"), Button).PerformClick()
+        Assert.Equal(901, CInt(Status(id, "room_id")))
+        Assert.Equal("Room 1", CType(Ui.Shown(run, id).Tag, SchedulerGlobals.globals.StructAppointmentDetails).RoomAssignment)
+    End Sub
+
+    <Fact> Public Sub ModifyACompletedAppointmentMovesItAndItsPaymentDate()
+        Dim id As Integer = Ui.Booked(901, 1, RunningProgram.Day.AddHours(11), 2)
+        Ui.Sql("update appointments set payment_id = @p0 where appointment_id = @p0", id)
+        Ui.Sql("insert into patient_payment (payment_id, patient_id, appointment_id, payment_dt) values (@p0, 901, @p0, @p1)", id, RunningProgram.Day)
+        Dim mnu As PopupMenu = Opened(Ui.Shown(run, id))
+        Assert.True(Item(mnu, "miModifyAppointment").Visible)
+        Ui.Answering(Sub() Choose(mnu, "miModifyAppointment"), other:=
+            Sub(f)
+                Assert.Equal("Modify Appointment", f.Text)
+                CType(Ui.Find(f, "dtpDate"), DateTimePicker).Value = RunningProgram.Day.AddDays(1)
+                CType(Ui.Find(f, "btnOk"), Button).PerformClick()
+            End Sub)
+        Assert.Equal(RunningProgram.Day.AddDays(1).AddHours(11), CDate(Status(id, "start_dt")))
+        Assert.Equal(RunningProgram.Day.AddDays(1), CDate(Ui.Value("select payment_dt from patient_payment where payment_id = @p0", id)))
+    End Sub
+
+    <Theory>
+    <InlineData(Nothing, "Edit Appointment", "miArrived miCancel miRemove miReschedule miConfirmed miCopy", "miCompleted miUndoArrived miUndoCancel miAssignRoom")>
+    <InlineData(1, "View Appointment", "miCompleted miUndoArrived miAssignRoom miConfirmed miCopy", "miArrived miCancel miRemove miReschedule miUndoCancel")>
+    <InlineData(2, "View Appointment", "miConfirmed miCopy", "miCompleted miUndoArrived miCancel miRemove miReschedule miUndoCancel miAssignRoom")>
+    <InlineData(3, "View Appointment", "miUndoCancel miConfirmed miCopy", "miArrived miCancel miRemove miReschedule miAssignRoom")>
+    <InlineData(4, "View Appointment", "miReschedule miConfirmed miCopy", "miArrived miCancel miRemove miUndoCancel miAssignRoom")>
+    Public Sub TheMenuFollowsTheStatus(ByVal statusId As Object, ByVal openText As String, ByVal enabled As String, ByVal disabled As String)
+        Dim mnu As PopupMenu = Opened(Ui.Shown(run, Ui.Booked(901, 2, RunningProgram.Day.AddHours(12.75), statusId)))
+        Assert.Equal(openText, Item(mnu, "miOpen").Text)
+        For Each name As String In enabled.Split(" "c)
+            Assert.True(Item(mnu, name).Enabled, name)
+        Next
+        For Each name As String In disabled.Split(" "c)
+            Assert.False(Item(mnu, name).Enabled, name)
+        Next
+        Assert.Equal(statusId IsNot Nothing AndAlso CInt(statusId) = 2, Item(mnu, "miModifyAppointment").Visible)
+        Assert.Equal(If(statusId IsNot Nothing AndAlso CInt(statusId) = 2, "Make Payment", "View Patient Payment"), Item(mnu, "miViewPatientPayment").Text)
+    End Sub
+
+    <Fact> Public Sub OnAnEmptySlotOnlyAddAndPasteApply()
+        SchedulerGlobals.globals.gAppointmentId_copy = 0
+        Dim mnu As PopupMenu = Opened(Nothing, "Morgan, Alex", RunningProgram.Day.AddHours(14))
+        Assert.Equal("Add Appointment", Item(mnu, "miOpen").Text)
+        For Each name As String In {"miArrived", "miCancel", "miRemove", "miCopy", "miPaste", "miViewPatientFile", "miViewPatientPayment", "miSendMessage"}
+            Assert.False(Item(mnu, name).Enabled, name)
+        Next
+    End Sub
+
+    <Theory>
+    <InlineData("miViewPatientFile")>
+    <InlineData("miViewPatientPayment")>
+    <InlineData("miViewPatientFeeHistory")>
+    <InlineData("miViewAppointmentHistory")>
+    <InlineData("miViewPatientSummary")>
+    <InlineData("miPrintFeeSlip")>
+    <InlineData("miTasks")>
+    Public Sub PatientItemsOpenTheirScreenInATab(ByVal name As String)
+        Dim tabs As Integer = swglobals.gMdiMainTab.TabPages.Count
+        Choose(Opened(Ui.Shown(run, Ui.Booked(901, 1, RunningProgram.Day.AddHours(13.5)))), name)
+        Assert.Equal(tabs + 1, swglobals.gMdiMainTab.TabPages.Count)
+        Assert.Equal("Ann Testsmith", swglobals.gMdiMainTab.TabPages(tabs).Text)
+        swglobals.gMdiMainTab.TabPages.RemoveAt(tabs)
+        swglobals.gMdiMainTab.SelectedIndex = 0
+    End Sub
+End Class
