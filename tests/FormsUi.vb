@@ -1,0 +1,63 @@
+Imports Melralin.Solutions.globals
+Imports Melralin.Solutions.swdbhelper
+
+' The forms share one message loop's open-forms list, so the test classes run one after another.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
+' Drives the program's forms as a user does: find a control by name, click it, act on a dialog once it is shown, read the database.
+Public Module FormsUi
+    Public Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return CType(parent.Controls.Find(name, True).Single, T)
+    End Function
+
+    Public Sub Click(ByVal parent As Control, ByVal name As String)
+        Find(Of Button)(parent, name).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Runs the action on the first shown form of type T (that passes the test, if given), e.g. a dialog the next click opens with
+    ''' ShowDialog. After 10 s without one, every modal form is closed so that no test hangs.</summary>
+    Public Sub WhenShown(Of T As Form)(ByVal action As Action(Of T), Optional ByVal test As Func(Of T, Boolean) = Nothing)
+        Dim tm As New Timer With {.Interval = 50}
+        Dim started = Now
+        AddHandler tm.Tick, Sub()
+                                Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (test Is Nothing OrElse test(x)))
+                                If f Is Nothing AndAlso (Now - started).TotalSeconds < 10 Then Return
+                                tm.Stop()
+                                tm.Dispose()
+                                If f IsNot Nothing Then
+                                    action(f)
+                                Else
+                                    For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList
+                                        m.Close()
+                                    Next
+                                End If
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ''' <summary>Reads and closes the next message box or error list the program shows; returns a box that receives its text.</summary>
+    Public Function WhenMessage() As Text.StringBuilder
+        Dim text As New Text.StringBuilder
+        WhenShown(Of Form)(Sub(f)
+                               If f.Name = "swErrorMessages" Then text.Append(Find(Of Label)(f, "lblMessages").Text) Else text.Append(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f))
+                               f.Close()
+                           End Sub, Function(f) f.Name = "swErrorMessages" OrElse f.GetType.Name = "MessageBoxForm")
+        Return text
+    End Function
+
+    Public Function Scalar(ByVal sql As String, ParamArray params() As Object) As Object
+        Using dr = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sql, params.Select(Function(p, i) New SqlClient.SqlParameter("@p" & i, p)).ToArray)
+            Return If(dr.Read, dr(0), Nothing)
+        End Using
+    End Function
+
+    Public Sub Exec(ByVal sql As String, ParamArray params() As Object)
+        dbHelper.ExecuteNonQuery(gDBConnection1, CommandType.Text, sql, params.Select(Function(p, i) New SqlClient.SqlParameter("@p" & i, p)).ToArray)
+    End Sub
+
+    ''' <summary>A text no other test uses, for rows this test adds.</summary>
+    Public Function Unique(ByVal prefix As String) As String
+        Return prefix & " " & Guid.NewGuid.ToString("N").Substring(0, 8)
+    End Function
+End Module
