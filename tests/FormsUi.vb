@@ -36,12 +36,14 @@ Public Module FormsUi
         tm.Start()
     End Sub
 
-    ''' <summary>Reads and closes the next message box or error list the program shows; returns a box that receives its text.</summary>
-    Public Function WhenMessage() As Text.StringBuilder
-        Dim text As New Text.StringBuilder
+    ''' <summary>Reads and closes the next message boxes or error lists the program shows (one a line); returns a box that receives their text.</summary>
+    Public Function WhenMessage(Optional ByVal count As Integer = 1, Optional ByVal text As Text.StringBuilder = Nothing) As Text.StringBuilder
+        text = If(text, New Text.StringBuilder)
         WhenShown(Of Form)(Sub(f)
+                               If text.Length > 0 Then text.AppendLine()
                                If f.Name = "swErrorMessages" Then text.Append(Find(Of Label)(f, "lblMessages").Text) Else text.Append(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f))
                                f.Close()
+                               If count > 1 Then WhenMessage(count - 1, text)
                            End Sub, Function(f) f.Name = "swErrorMessages" OrElse f.GetType.Name = "MessageBoxForm")
         Return text
     End Function

@@ -3,7 +3,7 @@ Namespace Global.Melralin.Solutions.swColorPicker
     Public Class ColorPicker
         Inherits System.Windows.Forms.UserControl
         Private WithEvents cmbColors As New System.Windows.Forms.ComboBox With {.Dock = System.Windows.Forms.DockStyle.Fill, .DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList, .DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed}
-        Private _color As System.Drawing.Color = System.Drawing.Color.Empty
+        Private _color As System.Drawing.Color
         Private _setting As Boolean
         Public Property Appearance As ColorPickerAppearance
         Public Enum ColorPickerAppearance
@@ -21,6 +21,7 @@ Namespace Global.Melralin.Solutions.swColorPicker
             Next
             Controls.Add(cmbColors)
             Height = cmbColors.Height
+            Color = System.Drawing.Color.White
         End Sub
 
         ''' <summary>The chosen colour; a colour that is not in the list is added to it.</summary>

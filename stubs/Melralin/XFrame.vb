@@ -59,7 +59,7 @@ Namespace Global.XFrame.PartnerAPI.SDK
         End Sub
 
         ''' <summary>The file the partner's accounts and tasks are kept in (the program's folder).</summary>
-        Public Shared Property StorePath As String = System.IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "xframe_partner.xml")
+        Private Shared ReadOnly StorePath As String = System.IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "xframe_partner.xml")
 
         ''' <summary>Registers a new account. It is pending until the partner activates it; its keys sign later calls.</summary>
         Public Function CreateAccount(ByVal request As XFrame.PartnerAPI.SDK.Model.CreateAccountRequest) As XFrame.PartnerAPI.SDK.Model.CreateAccountResponse
