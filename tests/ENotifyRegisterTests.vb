@@ -7,15 +7,8 @@ Public Class ENotifyRegisterTests
         Exec("delete from scheduler_interfaces where scheduler_interface_id = 1")
     End Sub
 
-    Private Shared Function Open() As RenlaRex.ENotifyRegister
-        Dim frm As New RenlaRex.ENotifyRegister
-        frm.StartPosition = FormStartPosition.CenterScreen
-        frm.Show()
-        Return frm
-    End Function
-
     <Fact> Public Sub RegisterTheAccountThenItOpensViewOnly()
-        Dim frm = Open()
+        Dim frm = Opened(New RenlaRex.ENotifyRegister)
         Assert.Equal("InActive", Find(Of Label)(frm, "lblStatus").Text)
         Find(Of ComboBox)(frm, "cmbOffice").SelectedIndex = 0
         Assert.Equal("(217) 555-0100", Find(Of TextBox)(frm, "txtPhone").Text)
@@ -33,7 +26,7 @@ Public Class ENotifyRegisterTests
             Assert.NotEqual("", CStr(dr("client_secret_key")))
         End Using
 
-        frm = Open()
+        frm = Opened(New RenlaRex.ENotifyRegister)
         Dim viewOnly = {Find(Of TextBox)(frm, "txtAccountName").ReadOnly, Find(Of ComboBox)(frm, "cmbOffice").Enabled, Find(Of Button)(frm, "swButtonSave").Enabled}
         Dim office = Find(Of ComboBox)(frm, "cmbOffice").Text
         frm.Close()
@@ -42,13 +35,11 @@ Public Class ENotifyRegisterTests
     End Sub
 
     <Fact> Public Sub AccountNameOfficeAndProviderAreRequired()
-        Dim frm = Open()
+        Dim frm = Opened(New RenlaRex.ENotifyRegister)
         Find(Of TextBox)(frm, "txtEmail").Text = "office@renlarex.example"
-        Dim msg = WhenMessage()
-        Click(frm, "swButtonSave")
-        frm.Close()
+        Dim msg = SaveAndClose(frm)
         Assert.Equal(String.Join(Environment.NewLine, {"Please enter a value for the Account Name field.", "Please enter a value for the Office field.",
-                                                       "Please enter a value for the Provider Contact field."}), msg.ToString)
+                                                       "Please enter a value for the Provider Contact field."}), msg)
         Assert.Null(Scalar("select status from scheduler_interfaces where scheduler_interface_id = 1"))
     End Sub
 End Class

@@ -17,7 +17,7 @@ Public Module FormsUi
 
     ''' <summary>Runs the action on the first shown form of type T (that passes the test, if given), e.g. a dialog the next click opens with
     ''' ShowDialog. After 10 s without one, every modal form is closed so that no test hangs.</summary>
-    Public Sub WhenShown(Of T As Form)(ByVal action As Action(Of T), Optional ByVal test As Func(Of T, Boolean) = Nothing)
+    Public Function WhenShown(Of T As Form)(ByVal action As Action(Of T), Optional ByVal test As Func(Of T, Boolean) = Nothing) As Timer
         Dim tm As New Timer With {.Interval = 50}
         Dim started = Now
         AddHandler tm.Tick, Sub()
@@ -34,18 +34,54 @@ Public Module FormsUi
                                 End If
                             End Sub
         tm.Start()
-    End Sub
+        Return tm
+    End Function
 
     ''' <summary>Reads and closes the next message boxes or error lists the program shows (one a line); returns a box that receives their text.</summary>
     Public Function WhenMessage(Optional ByVal count As Integer = 1, Optional ByVal text As Text.StringBuilder = Nothing) As Text.StringBuilder
         text = If(text, New Text.StringBuilder)
         WhenShown(Of Form)(Sub(f)
-                               If text.Length > 0 Then text.AppendLine()
-                               If f.Name = "swErrorMessages" Then text.Append(Find(Of Label)(f, "lblMessages").Text) Else text.Append(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f))
-                               f.Close()
+                               ReadMessage(f, text)
                                If count > 1 Then WhenMessage(count - 1, text)
-                           End Sub, Function(f) f.Name = "swErrorMessages" OrElse f.GetType.Name = "MessageBoxForm")
+                           End Sub, AddressOf IsMessage)
         Return text
+    End Function
+
+    Private Function IsMessage(ByVal f As Form) As Boolean
+        Return f.Name = "swErrorMessages" OrElse f.GetType.Name = "MessageBoxForm"
+    End Function
+
+    Private Sub ReadMessage(ByVal f As Form, ByVal text As Text.StringBuilder)
+        If text.Length > 0 Then text.AppendLine()
+        If f.Name = "swErrorMessages" Then text.Append(Find(Of Label)(f, "lblMessages").Text) Else text.Append(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f))
+        f.Close()
+    End Sub
+
+    ''' <summary>Shows a form as Main's menu handler opens it (centred), without waiting for it to close.</summary>
+    Public Function Opened(Of T As Form)(ByVal frm As T) As T
+        frm.StartPosition = FormStartPosition.CenterScreen
+        frm.Show()
+        Return frm
+    End Function
+
+    ''' <summary>Clicks an edit form's Save and closes it; returns the text of the message it showed, if any.</summary>
+    Public Function SaveAndClose(ByVal dlg As Form) As String
+        Dim text As New Text.StringBuilder
+        Dim tm = WhenShown(Of Form)(Sub(f) ReadMessage(f, text), AddressOf IsMessage)
+        Click(dlg, "swButtonSave")
+        tm.Stop()
+        dlg.Close()
+        Return text.ToString
+    End Function
+
+    ''' <summary>The grid row (1 up) whose column holds the text, or -1.</summary>
+    Public Function GridRow(ByVal parent As Form, ByVal grid As String, ByVal col As String, ByVal text As String) As Integer
+        Dim g = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(parent, grid)
+        Return Enumerable.Range(1, Math.Max(0, g.Rows.Count - 1)).Where(Function(r) CStr(g(r, col)) = text).DefaultIfEmpty(-1).First
+    End Function
+
+    Public Function ListItem(ByVal parent As Form, ByVal list As String, ByVal subItem As Integer, ByVal text As String) As ListViewItem
+        Return Find(Of ListView)(parent, list).Items.Cast(Of ListViewItem).FirstOrDefault(Function(i) i.SubItems(subItem).Text = text)
     End Function
 
     Public Function Scalar(ByVal sql As String, ParamArray params() As Object) As Object

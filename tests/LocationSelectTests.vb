@@ -9,8 +9,7 @@ Public Class LocationSelectTests
 
     <Fact> Public Sub AnOfficeMustBeChosen()
         gSystemOfficeId = 0
-        Dim l As New RenlaRex.LocationSelect
-        l.Show()
+        Dim l = Opened(New RenlaRex.LocationSelect)
         Dim msg = WhenMessage()
         Click(l, "pbLogin")
         Dim stillOpen = l.Visible

@@ -15,13 +15,11 @@ Public Class MembershipFeeConfigTests
     End Sub
 
     Private Function SaveFee(ByVal fee As String) As Object
-        Dim frm As New RenlaRex.MembershipFeeConfig(membershipId, "Family plan")
-        frm.Show()
+        Dim frm = Opened(New RenlaRex.MembershipFeeConfig(membershipId, "Family plan"))
         Dim grid = Find(Of C1FlexGrid)(frm, "fgMembershipFees")
         Dim r = Enumerable.Range(1, grid.Rows.Count - 1).First(Function(i) CInt(grid(i, 0)) = cptCodeId)
         grid(r, 4) = fee
-        Click(frm, "swButtonSave")
-        frm.Close()
+        SaveAndClose(frm)
         Return Scalar("select fee_amt from membership_fee where membership_id = @p0 and cpt_code_id = @p1", membershipId, cptCodeId)
     End Function
 

@@ -17,15 +17,8 @@ Public Class TasksTests
         Return Find(Of ListView)(list, "lvTask").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).ToArray
     End Function
 
-    Private Shared Function Open() As RenlaRex.Tasks
-        Dim list As New RenlaRex.Tasks
-        list.StartPosition = FormStartPosition.CenterScreen
-        list.Show()
-        Return list
-    End Function
-
     <Fact> Public Sub ListTasksByStatus()
-        Dim list = Open()
+        Dim list = Opened(New RenlaRex.Tasks)
         Dim shown = Messages(list)
         Find(Of RadioButton)(list, "rbCompleted").Checked = True
         Dim done = Messages(list)
@@ -48,27 +41,24 @@ Public Class TasksTests
         Exec("delete from scheduler_interfaces where scheduler_interface_id = 1")
         Exec("insert into scheduler_interfaces (scheduler_interface_id, status, client_access_key_id, client_secret_key) values (1, 'Pending', @p0, @p1)", account.AccessKeyId, account.SecretKey)
 
-        Dim list = Open()
-        Find(Of ListView)(list, "lvTask").Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(2).Text = pending).Selected = True
-        Dim msg As Text.StringBuilder = Nothing
+        Dim list = Opened(New RenlaRex.Tasks)
+        ListItem(list, "lvTask", 2, pending).Selected = True
+        Dim msg As String = Nothing
         WhenShown(Of RenlaRex.TasksEdit)(Sub(dlg)
                                               Find(Of ComboBox)(dlg, "cmbStatus").Text = "Completed"
-                                              msg = WhenMessage()
-                                              Click(dlg, "swButtonSave")
-                                              dlg.Close()
+                                              msg = SaveAndClose(dlg)
                                           End Sub)
         Click(list, "pbView")
         Dim shown = Messages(list)
         list.Close()
-        Assert.Equal("Task " & (5000 + pendingId) & " updated: complete", msg.ToString)
+        Assert.Equal("Task " & (5000 + pendingId) & " updated: complete", msg)
         Assert.DoesNotContain(pending, shown)
         Assert.Equal("Completed", Scalar("select status from scheduler_tasks where task_id = @p0", pendingId))
     End Sub
 
     <Fact> Public Sub WithoutARegisteredAccountTheUpdateFailsButTheStatusIsKept()
         Exec("delete from scheduler_interfaces where scheduler_interface_id = 1")
-        Dim dlg As New RenlaRex.TasksEdit(pendingId, 5000 + pendingId, Today.ToShortDateString)
-        dlg.Show()
+        Dim dlg = Opened(New RenlaRex.TasksEdit(pendingId, 5000 + pendingId, Today.ToShortDateString))
         Find(Of ComboBox)(dlg, "cmbStatus").Text = "Completed"
         Dim msg = WhenMessage(2)
         Click(dlg, "swButtonSave")

@@ -11,20 +11,9 @@ Public Class WaitingListTests
         Exec("insert into patient (patient_id, first_name, last_name, phone_1) values (@p0, 'Wanda', @p1, '(217) 555-0142')", patientId, lastName)
     End Sub
 
-    Private Function OpenList() As RenlaRex.WaitingList
-        Dim list As New RenlaRex.WaitingList
-        list.StartPosition = FormStartPosition.CenterScreen
-        list.Show()
-        Return list
-    End Function
-
-    Private Shared Function ListItem(ByVal list As Form, ByVal comment As String) As ListViewItem
-        Return Find(Of ListView)(list, "lvWaitingList").Items.Cast(Of ListViewItem).FirstOrDefault(Function(i) i.SubItems(4).Text = comment)
-    End Function
-
     ''' <summary>Adds an entry through Add, the patient search and Save; returns the list, still open.</summary>
     Private Function AddEntry(ByVal comment As String) As RenlaRex.WaitingList
-        Dim list = OpenList()
+        Dim list = Opened(New RenlaRex.WaitingList)
         WhenShown(Of RenlaRex.WaitingListEdit)(Sub(dlg)
                                                     Click(dlg, "pbSearch")
                                                     Dim search = Application.OpenForms.OfType(Of Melralin.Solutions.chirowrite.patient.PatientSearch).Single
@@ -32,8 +21,7 @@ Public Class WaitingListTests
                                                     Click(search, "btnSearch")
                                                     Click(search, "btnSelect")
                                                     Find(Of TextBox)(dlg, "txtComments").Text = comment
-                                                    Click(dlg, "swButtonSave")
-                                                    dlg.Close()
+                                                    SaveAndClose(dlg)
                                                 End Sub)
         Click(list, "pbAdd")
         Return list
@@ -42,26 +30,23 @@ Public Class WaitingListTests
     <Fact> Public Sub AddAnEntryForAPatientFoundBySearch()
         Dim comment = Unique("mornings only")
         Dim list = AddEntry(comment)
-        Dim item = ListItem(list, comment)
+        Dim item = ListItem(list, "lvWaitingList", 4, comment)
         list.Close()
-        Assert.Equal("Wanda " & lastName, item.SubItems(2).Text)
-        Assert.Equal(Today.ToShortDateString, item.SubItems(3).Text)
-        Assert.Equal("(217) 555-0142", item.SubItems(5).Text)
+        Assert.Equal({"Wanda " & lastName, Today.ToShortDateString, "(217) 555-0142"}, {item.SubItems(2).Text, item.SubItems(3).Text, item.SubItems(5).Text})
         Assert.Equal(patientId, CInt(Scalar("select patient_id from patient_waiting_list where comment = @p0", comment)))
     End Sub
 
     <Fact> Public Sub EditAnEntry()
         Dim comment = Unique("any afternoon")
         Dim list = AddEntry(comment)
-        ListItem(list, comment).Selected = True
+        ListItem(list, "lvWaitingList", 4, comment).Selected = True
         WhenShown(Of RenlaRex.WaitingListEdit)(Sub(dlg)
                                                     Assert.Equal(lastName & ", Wanda", Find(Of TextBox)(dlg, "txtPatientName").Text)
                                                     Find(Of TextBox)(dlg, "txtComments").Text = comment & " or Friday"
-                                                    Click(dlg, "swButtonSave")
-                                                    dlg.Close()
+                                                    SaveAndClose(dlg)
                                                 End Sub)
         Click(list, "pbEdit")
-        Dim item = ListItem(list, comment & " or Friday")
+        Dim item = ListItem(list, "lvWaitingList", 4, comment & " or Friday")
         list.Close()
         Assert.NotNull(item)
         Assert.Equal(1, CInt(Scalar("select count(*) from patient_waiting_list where patient_id = @p0", patientId)))
@@ -70,9 +55,9 @@ Public Class WaitingListTests
     <Fact> Public Sub RemoveAnEntry()
         Dim comment = Unique("call first")
         Dim list = AddEntry(comment)
-        ListItem(list, comment).Selected = True
+        ListItem(list, "lvWaitingList", 4, comment).Selected = True
         Click(list, "pbRemove")
-        Dim item = ListItem(list, comment)
+        Dim item = ListItem(list, "lvWaitingList", 4, comment)
         list.Close()
         Assert.Null(item)
         Assert.Equal(0, CInt(Scalar("select count(*) from patient_waiting_list where patient_id = @p0", patientId)))
@@ -80,11 +65,9 @@ Public Class WaitingListTests
 
     <Fact> Public Sub SaveIsRefusedUntilAPatientIsChosen()
         Dim comment = Unique("no patient")
-        Dim dlg As New RenlaRex.WaitingListEdit(0)
-        dlg.Show()
+        Dim dlg = Opened(New RenlaRex.WaitingListEdit(0))
         Find(Of TextBox)(dlg, "txtComments").Text = comment
-        Click(dlg, "swButtonSave")
-        dlg.Close()
+        SaveAndClose(dlg)
         Assert.Equal(0, CInt(Scalar("select count(*) from patient_waiting_list where comment = @p0", comment)))
     End Sub
 End Class
