@@ -1,65 +1,75 @@
+' Stand-in for the maker's billing screens (SchedulerBilling): plain windows, opened in tabs.
 Namespace Global.SchedulerBilling
-    Partial Public Class AccountsReceivable
+    Public Class AccountsReceivable
+        Inherits Global.Melralin.StandIn.PlainForm
         Public Sub New()
+            MyBase.New("Accounts Receivable")
         End Sub
     End Class
-    Partial Public Class BillingResponses
+    Public Class BillingResponses
+        Inherits Global.Melralin.StandIn.PlainForm
         Public Sub New()
+            MyBase.New("Billing - Electronic Responses")
         End Sub
     End Class
-    Partial Public Class InsurancePayment
+    Public Class InsurancePayment
+        Inherits Global.Melralin.StandIn.PlainForm
         Public Sub New()
+            MyBase.New("Billing - Insurance Payments")
         End Sub
     End Class
-    Partial Public Class Insurance_Verification_Responses
+    Public Class Insurance_Verification_Responses
+        Inherits Global.Melralin.StandIn.PlainForm
         Public Sub New()
+            MyBase.New("Billing - Verify Insurance Responses")
         End Sub
     End Class
-    Partial Public Class ManageClaims
+    Public Class ManageClaims
+        Inherits Global.Melralin.StandIn.PlainForm
         Public Sub New()
+            MyBase.New("Billing - Manage Claims")
         End Sub
-        Public Sub New(ByVal p0 As Integer, ByVal p1 As String)
+        Public Sub New(ByVal patientId As Integer, ByVal patientName As String)
+            MyBase.New(ForPatient("Billing - Manage Claims", patientId))
         End Sub
     End Class
-    Partial Public Class PatientListsErrorChecking
+    Public Class PatientListsErrorChecking
+        Inherits Global.Melralin.StandIn.PlainForm
         Public Sub New()
+            MyBase.New("Missing/Setup Checking")
         End Sub
     End Class
-    Partial Public Class PayClaims
-        Public Sub New(ByVal p0 As String, ByVal p1 As Integer)
+    Public Class PayClaims
+        Inherits Global.Melralin.StandIn.PlainForm
+        Public Sub New(ByVal payer As String, ByVal patientId As Integer)
+            MyBase.New(ForPatient("Billing - Pay Claims (" & payer & ")", patientId))
         End Sub
     End Class
-    Partial Public Class SubmitPrintClaims
+    Public Class SubmitPrintClaims
+        Inherits Global.Melralin.StandIn.PlainForm
         Public Sub New()
+            MyBase.New("Billing - Submit/Print Claims")
         End Sub
     End Class
-    Partial Public Class SuspendedBilling
+    Public Class SuspendedBilling
+        Inherits Global.Melralin.StandIn.PlainForm
         Public Sub New()
+            MyBase.New("Billing - Suspended Billing")
         End Sub
     End Class
-    Partial Public Class UnverifiedPatients
-        Public Sub New(ByVal p0 As SchedulerBilling.UnverifiedPatients.ReportType)
+    Public Class UnverifiedPatients
+        Inherits Global.Melralin.StandIn.PlainForm
+        Public Sub New(ByVal listType As ReportType)
+            MyBase.New("Billing - Verify Insurance")
         End Sub
-    End Class
-    Partial Public Class ViewBatchSubmissions
-        Public Sub New()
-        End Sub
-    End Class
-End Namespace
-Namespace Global.SchedulerBilling
-    Public Class AccountsReceivable : Inherits System.Windows.Forms.Form : End Class
-    Public Class BillingResponses : Inherits System.Windows.Forms.Form : End Class
-    Public Class InsurancePayment : Inherits System.Windows.Forms.Form : End Class
-    Public Class Insurance_Verification_Responses : Inherits System.Windows.Forms.Form : End Class
-    Public Class ManageClaims : Inherits System.Windows.Forms.Form : End Class
-    Public Class PatientListsErrorChecking : Inherits System.Windows.Forms.Form : End Class
-    Public Class PayClaims : Inherits System.Windows.Forms.Form : End Class
-    Public Class SubmitPrintClaims : Inherits System.Windows.Forms.Form : End Class
-    Public Class SuspendedBilling : Inherits System.Windows.Forms.Form : End Class
-    Public Class UnverifiedPatients : Inherits System.Windows.Forms.Form
         Public Enum ReportType
             Verification
         End Enum
     End Class
-    Public Class ViewBatchSubmissions : Inherits System.Windows.Forms.Form : End Class
+    Public Class ViewBatchSubmissions
+        Inherits Global.Melralin.StandIn.PlainForm
+        Public Sub New()
+            MyBase.New("Billing - View Batch Submissions")
+        End Sub
+    End Class
 End Namespace

@@ -1,9 +1,4 @@
-Namespace Global.administration2
-    Partial Public Class ObdatorPhrase
-        Public Sub New()
-        End Sub
-    End Class
-End Namespace
+' Stand-in for the maker's phrase library (administration2): Schedule creates an ObdatorPhrase at load and uses no member of it.
 Namespace Global.administration2
     Public Class ObdatorPhrase
     End Class

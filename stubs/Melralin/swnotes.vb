@@ -1,9 +1,9 @@
+' Stand-in for the maker's patient notes screen (swnotes): a plain window opened in a patient tab.
 Namespace Global.swnotes
-    Partial Public Class Notes
-        Public Sub New(ByVal p0 As Integer)
+    Public Class Notes
+        Inherits Global.Melralin.StandIn.PlainForm
+        Public Sub New(ByVal patientId As Integer)
+            MyBase.New(ForPatient("Notes", patientId))
         End Sub
     End Class
-End Namespace
-Namespace Global.swnotes
-    Public Class Notes : Inherits System.Windows.Forms.Form : End Class
 End Namespace
