@@ -111,11 +111,17 @@ Namespace Global.Melralin.Solutions.globals
             Catch
             End Try
         End Sub
+        ' Windows messages to another program can't be sent under Mono: PostMessage and SendMessage record them in window-messages.log in the program's folder.
+        Public ReadOnly Property WindowMessageLog As String = System.IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "window-messages.log")
+        Private Function RecordWindowMessage(ByVal how As String, ByVal hWnd As Integer, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As Object) As Integer
+            System.IO.File.AppendAllText(WindowMessageLog, Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & how & " hWnd=" & hWnd & " msg=" & msg & " wParam=" & wParam & " lParam=" & CStr(If(TypeOf lParam Is IntPtr, CType(lParam, IntPtr).ToInt64, lParam)) & Environment.NewLine)
+            Return 1
+        End Function
         Public Function PostMessage(ByVal hWnd As Integer, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As Object) As Integer
-            Return Nothing
+            Return RecordWindowMessage("PostMessage", hWnd, msg, wParam, lParam)
         End Function
         Public Function SendMessage(ByVal hWnd As Integer, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As Object) As Integer
-            Return Nothing
+            Return RecordWindowMessage("SendMessage", hWnd, msg, wParam, lParam)
         End Function
         Public Function CalcAge(ByVal birthDate As Date, ByVal asOf As Date) As Integer
             Dim age As Integer = asOf.Year - birthDate.Year
