@@ -226,25 +226,11 @@ Namespace Global.SchedulerGlobals
         Public Function IsInsuranceBenefitsExpired(ByVal caseId As Integer, ByVal dt As Date) As Boolean
             Return Nothing
         End Function
-        Public Sub QueueGoogleSyncAdd(ByVal email As String, ByVal appointmentId As String, ByVal startDt As String, ByVal endDt As String)
-        End Sub
-        Public Sub QueueGoogleSyncDelete(ByVal email As String, ByVal appointmentId As String, ByVal googleEventId As String)
-        End Sub
-        Public Sub QueueGoogleSyncUpdate(ByVal email As String, ByVal appointmentId As String, ByVal googleEventId As String, ByVal startDt As String, ByVal endDt As String)
-        End Sub
-        Public Sub RunGoogleSyncQueue()
-        End Sub
         Public Sub SetPatientCareTime(ByVal appointmentId As Integer, ByVal action As String, ByVal dt As Date)
         End Sub
         Public Sub CheckVisitsLeft(ByVal providerId As Integer, ByVal caseId As Integer)
         End Sub
         Public Sub SearchAppointment(ByVal lastName As String, ByVal firstName As String, ByVal patientId As String, ByVal startDate As String, ByVal endDate As String)
-        End Sub
-        Public Sub SendOffBirthdayTexts(ByVal conn As System.Data.SqlClient.SqlConnection)
-        End Sub
-        Public Sub SendTwilioConfirmationRequest(ByVal conn As System.Data.SqlClient.SqlConnection)
-        End Sub
-        Public Sub GetConfirmationRequestResponse(ByVal conn As System.Data.SqlClient.SqlConnection)
         End Sub
         Public Sub LoadTabColors()
         End Sub
