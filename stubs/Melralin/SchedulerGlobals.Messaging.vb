@@ -44,7 +44,7 @@ Namespace Global.SchedulerGlobals
         Private Function TwilioAccount(ByVal conn As System.Data.SqlClient.SqlConnection, ByRef fromNumber As String) As Administration.busobjTwilio.Twilio
             Dim account = Rows(conn, "select a.provider_user_name, a.provider_user_password, a.phone from online_interfaces a, online_vendor b where a.vendor_id = b.vendor_id and b.vendor_name = 'Twilio'").LastOrDefault()
             If account Is Nothing Then
-                Melralin.Solutions.globals.swglobals.LogErrorToFile("Text messaging: no Twilio account is set up.")
+                LogMessaging("Text messaging: no Twilio account is set up.")
                 Return Nothing
             End If
             fromNumber = Setting(account, "phone")
