@@ -23,16 +23,10 @@ Namespace Global.SchedulerInterface
             _conn.Dispose()
         End Sub
 
-        Private Function Fill(ByVal list As ArrayList, ByVal sql As String, ByVal ParamArray params() As System.Data.SqlClient.SqlParameter) As Integer
+        ' Errors go to the caller when noGui, otherwise they are shown and the call returns -1.
+        Private Function Guard(ByVal work As Func(Of Integer)) As Integer
             Try
-                Using rdr = Melralin.Solutions.swdbhelper.dbHelper.ExecuteReader(_conn, CommandType.Text, sql, params)
-                    While rdr.Read
-                        Dim row(rdr.FieldCount - 1) As Object
-                        rdr.GetValues(row)
-                        list.Add(row)
-                    End While
-                End Using
-                Return list.Count
+                Return work()
             Catch ex As Exception
                 If _noGui Then Throw
                 MessageBox.Show(ex.Message, "Scheduler Interface")
@@ -40,14 +34,21 @@ Namespace Global.SchedulerInterface
             End Try
         End Function
 
+        Private Function Fill(ByVal list As ArrayList, ByVal sql As String, ByVal ParamArray params() As System.Data.SqlClient.SqlParameter) As Integer
+            Return Guard(Function()
+                             Using rdr = Melralin.Solutions.swdbhelper.dbHelper.ExecuteReader(_conn, CommandType.Text, sql, params)
+                                 While rdr.Read
+                                     Dim row(rdr.FieldCount - 1) As Object
+                                     rdr.GetValues(row)
+                                     list.Add(row)
+                                 End While
+                             End Using
+                             Return list.Count
+                         End Function)
+        End Function
+
         Private Function Execute(ByVal sql As String, ByVal ParamArray params() As System.Data.SqlClient.SqlParameter) As Integer
-            Try
-                Return Melralin.Solutions.swdbhelper.dbHelper.ExecuteNonQuery(_conn, CommandType.Text, sql, params)
-            Catch ex As Exception
-                If _noGui Then Throw
-                MessageBox.Show(ex.Message, "Scheduler Interface")
-                Return -1
-            End Try
+            Return Guard(Function() Melralin.Solutions.swdbhelper.dbHelper.ExecuteNonQuery(_conn, CommandType.Text, sql, params))
         End Function
 
         Private Shared Function P(ByVal name As String, ByVal value As Object) As System.Data.SqlClient.SqlParameter
