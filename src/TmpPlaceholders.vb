@@ -28,8 +28,6 @@ Partial Public Class Schedule
     End Sub
     Private Sub ShowOfficeTasks()
     End Sub
-    Private Sub UpdateSMSMesagesPanel(ByRef conn As System.Data.SqlClient.SqlConnection)
-    End Sub
 End Class
 Partial Public Class ScheduleSettings
     Private Sub SaveForm()
