@@ -50,7 +50,7 @@ Namespace Global.Administration.busobjTwilio
             System.IO.Directory.CreateDirectory(OutboxFolder)
             System.IO.File.WriteAllText(System.IO.Path.Combine(OutboxFolder, sentDt.ToString("yyyyMMdd-HHmmss-") & sid & ".txt"),
                 "MessageSid: " & sid & vbCrLf & "Date: " & sentDt.ToString("yyyy-MM-dd HH:mm:ss") & vbCrLf & "From: " & NormalizePhone(fromNumber) & vbCrLf & "To: " & sTo & vbCrLf & vbCrLf & body)
-            Execute("insert into sms_messages (message_sid, direction, from_number, to_number, body, status, message_type, patient_id, appointment_id, sent_dt, status_dt, read_flag) values (@sid, 'outbound', @from, @to, @body, 'sent', @type, @patient, @appt, @dt, @dt, 'Y')",
+            Execute("insert into sms_messages (message_sid, direction, from_number, to_number, body, status, message_type, patient_id, appointment_id, sent_dt, status_dt, read_flag, phone, message, message_dt) values (@sid, 'outbound', @from, @to, @body, 'sent', @type, @patient, @appt, @dt, @dt, 'Y', @to, @body, @dt)",
                     P("@sid", sid), P("@from", NormalizePhone(fromNumber)), P("@to", sTo), P("@body", body), P("@type", messageType), P("@patient", patientId), P("@appt", appointmentId), P("@dt", sentDt))
             Return sid
         End Function
@@ -77,7 +77,7 @@ Namespace Global.Administration.busobjTwilio
                     Dim sFrom As String = NormalizePhone(msg("from"))
                     Dim receivedDt As Date = Now
                     If msg.ContainsKey("date") AndAlso IsDate(msg("date")) Then receivedDt = CDate(msg("date"))
-                    Execute("insert into sms_messages (message_sid, direction, from_number, to_number, body, status, message_type, patient_id, appointment_id, sent_dt, status_dt, read_flag) values (@sid, 'inbound', @from, @to, @body, 'received', 'Reply', @patient, 0, @dt, @dt, 'N')",
+                    Execute("insert into sms_messages (message_sid, direction, from_number, to_number, body, status, message_type, patient_id, appointment_id, sent_dt, status_dt, read_flag, phone, message, message_dt) values (@sid, 'inbound', @from, @to, @body, 'received', 'Reply', @patient, 0, @dt, @dt, 'N', @from, @body, @dt)",
                             P("@sid", If(msg.ContainsKey("messagesid"), msg("messagesid"), "SM" & Guid.NewGuid.ToString("N"))), P("@from", sFrom),
                             P("@to", NormalizePhone(If(msg.ContainsKey("to"), msg("to"), toNumber))), P("@body", msg("body")), P("@patient", PatientByPhone(sFrom)), P("@dt", receivedDt))
                     Processed(msg("file"))

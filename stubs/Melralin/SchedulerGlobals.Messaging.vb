@@ -99,34 +99,6 @@ Namespace Global.SchedulerGlobals
             Return sid
         End Function
 
-        ''' <summary>Texts a reminder for each appointment in the reminder window: the next time_before_reminder hours, or tomorrow (and next Monday on the chosen weekday) when reminders go at a set time.</summary>
-        Public Sub SendAppointmentReminders(ByVal conn As System.Data.SqlClient.SqlConnection)
-            Dim settings = SchedulerSettings(conn)
-            Dim template As String = Setting(settings, "reminder_msg")
-            If Setting(settings, "send_reminders") <> "Y" OrElse template.Trim = "" Then Exit Sub
-            Dim fromNumber As String = ""
-            Dim twilio = TwilioAccount(conn, fromNumber)
-            If twilio Is Nothing Then Exit Sub
-            Dim windows As New List(Of Date())
-            If Setting(settings, "reminders_default_time_method") = "Y" Then
-                windows.Add({Date.Today.AddDays(1), Date.Today.AddDays(2)})
-                If Setting(settings, "send_monday_reminders_on") = "Y" AndAlso String.Equals(Setting(settings, "monday_reminders_weekday"), Date.Today.DayOfWeek.ToString, StringComparison.OrdinalIgnoreCase) AndAlso Date.Today.DayOfWeek <> DayOfWeek.Sunday Then
-                    Dim monday As Date = Date.Today.AddDays((8 - CInt(Date.Today.DayOfWeek)) Mod 7)
-                    If monday <> Date.Today.AddDays(1) Then windows.Add({monday, monday.AddDays(1)})
-                End If
-            Else
-                Dim hours As Integer = Melralin.Solutions.globals.swglobals.intNullToEmpty(settings("time_before_reminder"))
-                windows.Add({Now, Now.AddHours(If(hours > 0, hours, 24))})
-            End If
-            For Each w In windows
-                For Each a In Rows(conn, ApptSelect & "and a.reminder_sent is null", Prm("@from", w(0)), Prm("@to", w(1)))
-                    If SendText(twilio, fromNumber, a, FillMessageTemplate(template, a), "Reminder", CInt(a("appointment_id"))) <> "" Then
-                        Exec(conn, "update appointments set reminder_sent = 'Y', sms_status = 'sent' where appointment_id = @id", Prm("@id", a("appointment_id")))
-                    End If
-                Next
-            Next
-        End Sub
-
         ''' <summary>Texts each patient with an unconfirmed appointment in the reminder window a request to reply YES, and records it in confirmation_request.</summary>
         Public Sub SendTwilioConfirmationRequest(ByVal conn As System.Data.SqlClient.SqlConnection)
             If gSendConfirmationTextIsRunning Then Exit Sub

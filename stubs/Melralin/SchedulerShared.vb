@@ -18,10 +18,6 @@ Namespace Global.SchedulerShared
         Public Sub New(ByVal p0 As Integer)
         End Sub
     End Class
-    Partial Public Class SchedulerReports
-        Public Sub New()
-        End Sub
-    End Class
 End Namespace
 Namespace Global.SchedulerShared
     Public Class AppointmentComments : Inherits System.Windows.Forms.Form : End Class
@@ -30,11 +26,6 @@ Namespace Global.SchedulerShared
     Public Class Messenger : Inherits System.Windows.Forms.Form
         Public Function IsOkToShowForm() As Boolean
             Return True
-        End Function
-    End Class
-    Public Class SchedulerReports
-        Public Function GetC1Report(ByVal reportType As ReportViewer.ReportType) As C1.C1Report.C1Report
-            Return Nothing
         End Function
     End Class
 End Namespace
@@ -263,5 +254,13 @@ Namespace Global.SchedulerShared
         Public Enum Method
             ADD
         End Enum
+    End Class
+    ''' <summary>The scheduler's report definitions, one per report type, made when first asked for and kept.</summary>
+    Public Class SchedulerReports
+        Private ReadOnly reports As New System.Collections.Generic.Dictionary(Of ReportViewer.ReportType, C1.C1Report.C1Report)
+        Public Function GetC1Report(ByVal reportType As ReportViewer.ReportType) As C1.C1Report.C1Report
+            If Not reports.ContainsKey(reportType) Then reports(reportType) = New C1.C1Report.C1Report()
+            Return reports(reportType)
+        End Function
     End Class
 End Namespace
