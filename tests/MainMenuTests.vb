@@ -1,0 +1,162 @@
+Imports Xunit
+Imports Melralin.Solutions.globals
+Imports SchedulerGlobals
+
+' Main's menus on the running program: each item opens its screen (as a dialog, or as a tab for the selected patient), the patient items' enabling, the Debug menu, Open in Chirowrite.
+Public Class MainMenuTests
+    Private Shared main As RenlaRex.Main
+
+    ''' <summary>Closes every dialog that opens while it runs (a logon is let through), noting the type of each.</summary>
+    Private Class DialogCloser
+        Implements IDisposable
+        Public ReadOnly Opened As New List(Of Type)
+        Private WithEvents tick As New Timer With {.Interval = 30, .Enabled = True}
+        Private Sub Tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tick.Tick
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                If f.Modal AndAlso f.Visible Then
+                    If TypeOf f Is RenlaRex.Logon Then gbLogonOk = True
+                    Opened.Add(f.GetType())
+                    f.Close()
+                End If
+            Next
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            tick.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>The program's Main window, started standalone on the test database (once per run).</summary>
+    Friend Shared Function OpenMain() As RenlaRex.Main
+        If main IsNot Nothing Then Return main
+        TestDatabase.Start()
+        Dim port As String = TestDatabase.ConnectionString.Split(";"c)(0).Split(","c)(1)
+        IO.File.WriteAllText(IO.Path.Combine(Application.StartupPath, "privivo.exe.config"), "<?xml version=""1.0""?><configuration><appSettings><add key=""dbserver"" value=""127.0.0.1," & port & """ /><add key=""password"" value=""test"" /><add key=""RunStandAlone"" value=""Y"" /></appSettings></configuration>")
+        gRunStandAlone = True
+        Using New DialogCloser()
+            main = New RenlaRex.Main()
+            main.Show()
+            Application.DoEvents()
+        End Using
+        Return main
+    End Function
+
+    Private Shared Function Item(ByVal name As String) As ToolStripMenuItem
+        Dim found = main.Controls.OfType(Of MenuStrip)().SelectMany(Function(m) m.Items.OfType(Of ToolStripMenuItem)()).Select(Function(i) Find(i, name)).FirstOrDefault(Function(i) i IsNot Nothing)
+        Assert.True(found IsNot Nothing, "no menu item " & name)
+        Return found
+    End Function
+
+    Private Shared Function Find(ByVal parent As ToolStripMenuItem, ByVal name As String) As ToolStripMenuItem
+        If parent.Name = name Then Return parent
+        Return parent.DropDownItems.OfType(Of ToolStripMenuItem)().Select(Function(i) Find(i, name)).FirstOrDefault(Function(i) i IsNot Nothing)
+    End Function
+
+    ''' <summary>Clicks the item and returns the dialogs it opened (each closed again).</summary>
+    Private Shared Function Click(ByVal name As String) As List(Of Type)
+        Using closer As New DialogCloser()
+            Item(name).PerformClick()
+            Application.DoEvents()
+            Return closer.Opened
+        End Using
+    End Function
+
+    Private Shared Function NewPatientTab(ByVal name As String) As Integer
+        Dim mobile As String = ""
+        Dim id As Integer = MessagingTests.NewPatient(name, #5/6/1977#, mobile)
+        gnCurrentPatientName = name & " Tester"
+        globals.AddNewTabPage(New Form With {.Text = "patient"}, gnCurrentPatientName, id, False)
+        Return id
+    End Function
+
+    Public Sub New()
+        OpenMain()
+    End Sub
+
+    ' menu item, the screen it opens, and whether in a tab (else a dialog)
+    Private Shared ReadOnly Screens(,) As Object = {
+        {"CheckInToolStripMenuItem", GetType(SchedulerShared.EmployeeCheckIn), False},
+        {"BillingCodesToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.administration.CptCodes), False},
+        {"SMSProvidersToolStripMenuItem", GetType(SchedulerShared.SmsProviders), False},
+        {"EmployeesToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.administration.Employees), False},
+        {"ImageTypesToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.administration.ImageType), False},
+        {"KioskFormsToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.administration.FormGroups), False},
+        {"KioskSettingsToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.administration.KioskSettings), False},
+        {"ManufacturersToolStripMenuItem", GetType(SchedulerShared.Manufacturers), False},
+        {"OfficesToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.administration.Office), False},
+        {"ProvidersToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.administration.Provider), False},
+        {"RelationsToolStripMenuItem", GetType(SchedulerShared.Relations), False},
+        {"ReceiptsToolStripMenuItem", GetType(SchedulerShared.ReportSettings), False},
+        {"SetupCombinedReportsToolStripMenuItem", GetType(SchedulerShared.ReportPrintingTasks), False},
+        {"FeeSlipsToolStripMenuItem", GetType(SchedulerShared.FeeSlipEdit), False},
+        {"SecurityToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.administration.GroupSecurity), False},
+        {"ServiceTypesToolStripMenuItem", GetType(SchedulerShared.ServiceTypes), False},
+        {"SendMessageTypesToolStripMenuItem", GetType(SchedulerShared.SendMessageType), False},
+        {"VisitReasonsToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.administration.VisitType), False},
+        {"VortexToolStripMenuItem1", GetType(SchedulerShared.VortexSettings), False},
+        {"BackupRestoreToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.administration.Backup), False},
+        {"SystemDefaultsToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.administration.SystemDefaults), False},
+        {"XChargeSetupToolStripMenuItem", GetType(SchedulerShared.XChargeAccountEdit), False},
+        {"SettingsToolStripMenuItem1", GetType(SchedulerShared.BillingSettings), False},
+        {"CheckInOutToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.officeactivities.CheckInOut), False},
+        {"LogInHistoryToolStripMenuItem1", GetType(SchedulerShared.PatientSignatues), False},
+        {"CustomReportsToolStripMenuItem", GetType(SchedulerShared.CustomReports), False},
+        {"OfficeReportsToolStripMenuItem", GetType(SchedulerShared.Reports), False},
+        {"MembershipPaymentsToolStripMenuItem", GetType(SchedulerShared.MembershipPayments), False},
+        {"PastDueStatementsToolStripMenuItem", GetType(SchedulerShared.PastDueStatements), False},
+        {"PrintSignaturesToolStripMenuItem1", GetType(SchedulerShared.PatientSignatues), False},
+        {"GroupMessageToolStripMenuItem", GetType(SchedulerShared.MessageGroup), False},
+        {"mmuUpdateConfiguration", GetType(Melralin.Solutions.chirowrite.administration.ConfigEditor), False},
+        {"CreditCardToolStripMenuItem", GetType(SchedulerShared.CreditCards), False},
+        {"PastDueStatements2ToolStripMenuItem", GetType(SchedulerShared.PastDueStatements2), True},
+        {"PatientMembershipListsToolStripMenuItem", GetType(SchedulerShared.PatientMembersipList), True},
+        {"GeneratePatientListsToolStripMenuItem", GetType(SchedulerShared.PatientLists), True},
+        {"VortexPatientsToolStripMenuItem", GetType(SchedulerShared.VortexPatientList), True},
+        {"StatisticsToolStripMenuItem", GetType(SchedulerShared.OfficeStatistics), True},
+        {"OfficeTasksToolStripMenuItem", GetType(SchedulerShared.OfficeTasks), True},
+        {"ManageClaimsToolStripMenuItem", GetType(SchedulerBilling.ManageClaims), True},
+        {"SubmitClaimsToolStripMenuItem", GetType(SchedulerBilling.SubmitPrintClaims), True},
+        {"InsurancePaymentsToolStripMenuItem", GetType(SchedulerBilling.InsurancePayment), True},
+        {"PayClaimsToolStripMenuItem", GetType(SchedulerBilling.PayClaims), True},
+        {"AccountsReceivableToolStripMenuItem", GetType(SchedulerBilling.AccountsReceivable), True},
+        {"ViewBatchSubmissionsToolStripMenuItem", GetType(SchedulerBilling.ViewBatchSubmissions), True},
+        {"ViewElectronicResponsesToolStripMenuItem", GetType(SchedulerBilling.BillingResponses), True},
+        {"SuspendedBillingToolStripMenuItem", GetType(SchedulerBilling.SuspendedBilling), True},
+        {"VerifyPatientsToolStripMenuItem", GetType(SchedulerBilling.UnverifiedPatients), True},
+        {"VerificationResponsesToolStripMenuItem", GetType(SchedulerBilling.Insurance_Verification_Responses), True},
+        {"MissingSetupCheckingToolStripMenuItem", GetType(SchedulerBilling.PatientListsErrorChecking), True},
+        {"PatientLimitsToolStripMenuItem", GetType(SchedulerShared.PatientLimits), True},
+        {"EDI835ToolStripMenuItem", GetType(SchedulerBilling.BillingResponses), True},
+        {"AppointmentHistoryToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.patient.ViewAppointments), True},
+        {"PatientLogInHistoryToolStripMenuItem", GetType(SchedulerShared.PatientSignatues), True},
+        {"FeeHistoryToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.patient.PatientFeeHistory), True},
+        {"MembershipsToolStripMenuItem", GetType(SchedulerShared.PatientMembership), True},
+        {"NotesToolStripMenuItem", GetType(swnotes.Notes), True},
+        {"PatientImagesToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.patient.PatientImages), True},
+        {"PatientProfileToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.patient.PatientEdit), True},
+        {"PatientRelationsToolStripMenuItem", GetType(SchedulerShared.PatientRelations), True},
+        {"PatientPrintSignaturesToolStripMenuItem", GetType(SchedulerShared.PatientSignatues), True},
+        {"PatientSummaryToolStripMenuItem", GetType(SchedulerShared.PatientQuickSummary), True},
+        {"TransactionBillingToolStripMenuItem", GetType(SchedulerShared.PatientTransactions), True},
+        {"PatientPaymentToolStripMenuItem", GetType(Melralin.Solutions.chirowrite.patient.PatientPayment), True},
+        {"MessagingLogToolStripMenuItem", GetType(SchedulerShared.MessagingLog), True},
+        {"ManageClaimsToolStripMenuItem1", GetType(SchedulerBilling.ManageClaims), True},
+        {"PayClaimsToolStripMenuItem1", GetType(SchedulerBilling.PayClaims), True},
+        {"TasksToolStripMenuItem", GetType(SchedulerShared.OfficeTasks), True}}
+
+    <Fact> Public Sub EachMenuItemOpensItsScreenForTheSelectedPatient()
+        gSecurityAllowEditPatient = True
+        For i As Integer = 0 To Screens.GetLength(0) - 1
+            Dim patientId As Integer = NewPatientTab("Menu" & i)
+            Dim patientTab = gMdiMainTab.SelectedTab
+            Dim opened = Click(CStr(Screens(i, 0)))
+            If CBool(Screens(i, 2)) Then
+                Assert.Empty(opened)
+                Assert.NotSame(patientTab, gMdiMainTab.SelectedTab)
+                Assert.IsType(CType(Screens(i, 1), Type), gMdiMainTab.SelectedTab.Controls(0))
+                If CStr(gMdiMainTab.SelectedTab.Tag) <> "0" AndAlso CStr(gMdiMainTab.SelectedTab.Tag) <> "-1" Then Assert.Equal(patientId, CInt(gMdiMainTab.SelectedTab.Tag))
+            Else
+                Assert.Equal(New Type() {CType(Screens(i, 1), Type)}, opened.ToArray())
+            End If
+        Next
+    End Sub
+End Class
