@@ -3,6 +3,7 @@ Imports Melralin.Solutions.globals
 Imports SchedulerGlobals
 
 ' Main's menus on the running program: each item opens its screen (as a dialog, or as a tab for the selected patient), the patient items' enabling, the Debug menu, Open in Chirowrite.
+<Collection("Main window")>
 Public Class MainMenuTests
     Private Shared main As RenlaRex.Main
 
@@ -10,13 +11,19 @@ Public Class MainMenuTests
     Private Class DialogCloser
         Implements IDisposable
         Public ReadOnly Opened As New List(Of Type)
+        Public ReadOnly Texts As New List(Of String)
+        ''' <summary>The button to press in a message box ("No"...); it is closed when not set.</summary>
+        Public Answer As String
         Private WithEvents tick As New Timer With {.Interval = 30, .Enabled = True}
         Private Sub Tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tick.Tick
             For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                 If f.Modal AndAlso f.Visible Then
                     If TypeOf f Is RenlaRex.Logon Then gbLogonOk = True
                     Opened.Add(f.GetType())
-                    f.Close()
+                    ' Mono's message box draws its text; it is in one of the box's string fields.
+                    Texts.Add(String.Join(" ", f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))))
+                    Dim button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = Answer)
+                    If button IsNot Nothing Then button.PerformClick() Else f.Close()
                 End If
             Next
         End Sub
@@ -52,11 +59,15 @@ Public Class MainMenuTests
     End Function
 
     ''' <summary>Clicks the item and returns the dialogs it opened (each closed again).</summary>
-    Private Shared Function Click(ByVal name As String) As List(Of Type)
-        Using closer As New DialogCloser()
+    Friend Shared Function Click(ByVal name As String) As List(Of Type)
+        Return Clicked(name).Opened
+    End Function
+
+    Private Shared Function Clicked(ByVal name As String, Optional ByVal answer As String = Nothing) As DialogCloser
+        Using closer As New DialogCloser With {.Answer = answer}
             Item(name).PerformClick()
             Application.DoEvents()
-            Return closer.Opened
+            Return closer
         End Using
     End Function
 
@@ -158,5 +169,129 @@ Public Class MainMenuTests
                 Assert.Equal(New Type() {CType(Screens(i, 1), Type)}, opened.ToArray())
             End If
         Next
+    End Sub
+    Private Shared ReadOnly PatientItems() As String = {"FeeHistoryToolStripMenuItem", "PatientPaymentToolStripMenuItem", "AppointmentHistoryToolStripMenuItem", "PatientImagesToolStripMenuItem", "PatientProfileToolStripMenuItem", "NotesToolStripMenuItem", "OpenInChirowriteToolStripMenuItem", "MessagingLogToolStripMenuItem", "TasksToolStripMenuItem"}
+
+    <Fact> Public Sub PatientItemsFollowTheSelectedTab()
+        NewPatientTab("Tab")
+        Assert.All(PatientItems, Sub(n) Assert.True(Item(n).Enabled, n))
+        gScheduler.SelectedAppointments.Clear()
+        gMdiMainTab.SelectedIndex = 0
+        Assert.All(PatientItems, Sub(n) Assert.False(Item(n).Enabled, n))
+        Assert.False(gMdiMainTab.CanCloseTabs)
+    End Sub
+
+    <Fact> Public Sub ClosingAPatientTabAsksFirstAndNoKeepsIt()
+        gPromptTabClosing = True
+        gDontAskToCloseTab = False
+        NewPatientTab("Close")
+        Dim page = gMdiMainTab.SelectedTab
+        Dim closePage = GetType(C1.Win.C1Command.C1DockingTab).GetMethod("ClosePage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using closer As New DialogCloser With {.Answer = "No"}
+            closePage.Invoke(gMdiMainTab, {page})
+            Assert.Contains("Do you wish to leave this patient and close this patient's tab?", Assert.Single(closer.Texts))
+        End Using
+        Assert.True(gMdiMainTab.TabPages.Contains(page))
+        Using closer As New DialogCloser With {.Answer = "Yes"}
+            closePage.Invoke(gMdiMainTab, {page})
+        End Using
+        Assert.False(gMdiMainTab.TabPages.Contains(page))
+    End Sub
+
+    <Fact> Public Sub KioskCheckInListeningToggles()
+        Dim was As Boolean = gEmployeeKioskCheckInAlertsEnabled
+        Click("ListenForKioskCheckinToolStripMenuItem")
+        Assert.Equal(Not was, gEmployeeKioskCheckInAlertsEnabled)
+        Assert.Equal(gEmployeeKioskCheckInAlertsEnabled, Item("ListenForKioskCheckinToolStripMenuItem").Checked)
+        Click("ListenForKioskCheckinToolStripMenuItem")
+        Assert.Equal(was, gEmployeeKioskCheckInAlertsEnabled)
+    End Sub
+
+    <Fact> Public Sub CtrlF12ShowsAndHidesTheDebugMenu()
+        Dim keyDown = GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim was As Boolean = gDebugOptionsToolStripMenuItem.Visible
+        keyDown.Invoke(main, {New KeyEventArgs(Keys.Control Or Keys.F12)})
+        Assert.Equal(Not was, gDebugOptionsToolStripMenuItem.Visible)
+        keyDown.Invoke(main, {New KeyEventArgs(Keys.Control Or Keys.Shift Or Keys.F12)})
+        Assert.Equal(Not was, gDebugOptionsToolStripMenuItem.Visible)
+        keyDown.Invoke(main, {New KeyEventArgs(Keys.Control Or Keys.F12)})
+        Assert.Equal(was, gDebugOptionsToolStripMenuItem.Visible)
+    End Sub
+
+    <Fact> Public Sub OpenInChirowriteRecordsTheWindowMessageForTheCurrentPatient()
+        gRunStandAlone = False
+        Try
+            gChirowriteHandle = 4242
+            Dim patientId As Integer = NewPatientTab("Chiro")
+            gUsePostMsgOpenPatCW = True
+            Click("OpenInChirowriteToolStripMenuItem")
+            gUsePostMsgOpenPatCW = False
+            Click("OpenInChirowriteToolStripMenuItem")
+            Dim log As String = IO.File.ReadAllText(WindowMessageLog)
+            Assert.Contains("PostMessage hWnd=4242 msg=123123 wParam=" & patientId & " ", log)
+            Assert.Contains("SendMessage hWnd=4242 msg=123123 wParam=" & patientId & " ", log)
+            gChirowriteHandle = 1
+            NewPatientTab("NoChiro")
+            Click("OpenInChirowriteToolStripMenuItem")
+            Assert.DoesNotContain("wParam=" & gnCurrentPatientId & " ", IO.File.ReadAllText(WindowMessageLog))
+        Finally
+            gRunStandAlone = True
+        End Try
+    End Sub
+
+    <Fact> Public Sub PatientProfileNeedsEditPermission()
+        gSecurityAllowEditPatient = False
+        Try
+            NewPatientTab("NoEdit")
+            Dim page = gMdiMainTab.SelectedTab
+            Dim closer = Clicked("PatientProfileToolStripMenuItem")
+            Assert.Contains("Access to this part of the system is not allowed.", Assert.Single(closer.Texts))
+            Assert.Same(page, gMdiMainTab.SelectedTab)
+        Finally
+            gSecurityAllowEditPatient = True
+        End Try
+    End Sub
+
+    <Fact> Public Sub SmsHistoryOpensTheEnabledProvidersHistory()
+        Dim touch As Boolean = gTouchSMSEnabled, twilio As Boolean = gTwilioEnabled
+        Try
+            gTouchSMSEnabled = False : gTwilioEnabled = True
+            Click("SMSHistoryToolStripMenuItem")
+            Assert.IsType(Of SchedulerShared.MessageHistory2)(gMdiMainTab.SelectedTab.Controls(0))
+            gTouchSMSEnabled = True
+            Click("SMSHistoryToolStripMenuItem")
+            Assert.IsType(Of SchedulerShared.MessageHistory)(gMdiMainTab.SelectedTab.Controls(0))
+            gTouchSMSEnabled = False : gTwilioEnabled = False
+            Dim count As Integer = gMdiMainTab.TabPages.Count
+            Click("SMSHistoryToolStripMenuItem")
+            Assert.Equal(count, gMdiMainTab.TabPages.Count)
+        Finally
+            gTouchSMSEnabled = touch : gTwilioEnabled = twilio
+        End Try
+    End Sub
+
+    <Fact> Public Sub UnexpectedErrorIsShownAndLogged()
+        gLogAllErrors = True
+        Using closer As New DialogCloser With {.Answer = "Ignore"}
+            Call New RenlaRex.CustomExceptionHandler().OnThreadException(Nothing, New Threading.ThreadExceptionEventArgs(New InvalidOperationException("menu test failure 77")))
+            Assert.Contains("menu test failure 77", Assert.Single(closer.Texts))
+        End Using
+        Assert.Contains("menu test failure 77", IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "errors.log")))
+    End Sub
+
+    <Fact> Public Sub ConfirmationTextsAreRefusedWhileARunIsGoingOn()
+        gSendConfirmationTextIsRunning = True
+        Try
+            Assert.Contains("SendConfirmationText is currently running", Assert.Single(Clicked("SendConfirmationTextsToolStripMenuItem").Texts))
+        Finally
+            gSendConfirmationTextIsRunning = False
+        End Try
+    End Sub
+
+    <Fact> Public Sub AboutOpensOnTop()
+        Click("AboutToolStripMenuItem")
+        Dim about = Application.OpenForms.OfType(Of RenlaRex.About)().Single()
+        Assert.True(about.TopMost)
+        about.Close()
     End Sub
 End Class

@@ -3,12 +3,13 @@ Imports Melralin.Solutions.globals
 Imports Melralin.Solutions.swdbhelper
 Imports Administration.busobjTwilio
 
-' Text messaging on the SMS stand-in: birthday texts, confirmation requests and the replies; Google sync into calendar files.
+' Text messaging on the SMS stand-in, run from Main's Debug > Tasks menu: birthday texts, confirmation requests and the replies; Google sync into calendar files.
+<Collection("Main window")>
 Public Class MessagingTests
     Private Shared ReadOnly Rnd As New Random()
 
     Public Sub New()
-        TestDatabase.Start()
+        MainMenuTests.OpenMain()
         SyncLock Rnd
             If Scalar("select count(*) from online_interfaces a, online_vendor b where a.vendor_id = b.vendor_id and b.vendor_name = 'Twilio'") = 0 Then
                 Sql("insert into online_interfaces (vendor_id, provider_user_name, provider_user_password, phone) select vendor_id, 'AC-test', 'token', '(555) 100-2000' from online_vendor where vendor_name = 'Twilio'")
@@ -59,19 +60,13 @@ Public Class MessagingTests
         IO.File.WriteAllText(IO.Path.Combine(Twilio.InboxFolder, Guid.NewGuid.ToString("N") & ".txt"), "From: " & mobile & vbCrLf & vbCrLf & text)
     End Sub
 
-    Private Shared Sub RunTask(ByVal task As Action(Of SqlClient.SqlConnection))
-        Using conn = NewConnection()
-            task(conn)
-        End Using
-    End Sub
-
     <Fact> Public Sub BirthdayTextGoesToTheOutboxFilledIn()
         Sql("update scheduler_settings set birthday_msg = 'Happy birthday <FirstName>! From <TitleLastName>''s friends'")
         Dim mobile As String = ""
         NewPatient("Bea", Today.AddYears(-40), mobile)
         Dim other As String = ""
         NewPatient("Ned", Today.AddYears(-40).AddDays(1), other)
-        RunTask(AddressOf SchedulerGlobals.globals.SendOffBirthdayTexts)
+        MainMenuTests.Click("SendOffBirthdayTextsToolStripMenuItem")
         Assert.Contains("Happy birthday Bea! From Ms. Tester's friends", Assert.Single(Outbox(mobile)))
         Assert.Empty(Outbox(other))
     End Sub
@@ -80,8 +75,8 @@ Public Class MessagingTests
         Sql("update scheduler_settings set birthday_msg = 'Happy birthday <FirstName>!'")
         Dim mobile As String = ""
         NewPatient("Ola", Today.AddYears(-30), mobile)
-        RunTask(AddressOf SchedulerGlobals.globals.SendOffBirthdayTexts)
-        RunTask(AddressOf SchedulerGlobals.globals.SendOffBirthdayTexts)
+        MainMenuTests.Click("SendOffBirthdayTextsToolStripMenuItem")
+        MainMenuTests.Click("SendOffBirthdayTextsToolStripMenuItem")
         Assert.Single(Outbox(mobile))
     End Sub
 
@@ -89,10 +84,10 @@ Public Class MessagingTests
         Sql("update scheduler_settings set enable_txt_confirmations = 'Y', reminder_msg = '<FirstName>, see you <AppointmentDate>.'")
         Dim mobile As String = ""
         Dim appt As Integer = NewAppointment(NewPatient("Cy", #1/2/1970#, mobile), Now.AddHours(2))
-        RunTask(AddressOf SchedulerGlobals.globals.SendTwilioConfirmationRequest)
+        MainMenuTests.Click("SendConfirmationTextsToolStripMenuItem")
         Assert.Contains("Reply YES to confirm.", Assert.Single(Outbox(mobile)))
         Reply(mobile, "Yes")
-        RunTask(AddressOf SchedulerGlobals.globals.GetConfirmationRequestResponse)
+        MainMenuTests.Click("GetConfirmationRepliesToolStripMenuItem")
         Assert.Equal("c", Scalar("select confirmed from appointments where appointment_id = @id", P("@id", appt)))
     End Sub
 
@@ -100,9 +95,9 @@ Public Class MessagingTests
         Sql("update scheduler_settings set enable_txt_confirmations = 'Y'")
         Dim mobile As String = ""
         Dim appt As Integer = NewAppointment(NewPatient("Di", #1/2/1970#, mobile), Now.AddHours(3))
-        RunTask(AddressOf SchedulerGlobals.globals.SendTwilioConfirmationRequest)
+        MainMenuTests.Click("SendConfirmationTextsToolStripMenuItem")
         Reply(mobile, "Can we make it later?")
-        RunTask(AddressOf SchedulerGlobals.globals.GetConfirmationRequestResponse)
+        MainMenuTests.Click("GetConfirmationRepliesToolStripMenuItem")
         Assert.True(IsDBNull(Scalar("select confirmed from appointments where appointment_id = @id", P("@id", appt))))
         Assert.Equal("Can we make it later?", Scalar("select response from confirmation_request where appointment_id = @id and status = 'Replied'", P("@id", appt)))
     End Sub
