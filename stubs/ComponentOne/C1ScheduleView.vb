@@ -14,6 +14,8 @@ Namespace Global.C1.Win.C1Schedule
         Private Const RulerW As Integer = 56
         Private WithEvents _scroll As New VScrollBar
         Private _firstRow As Integer
+        ' The time scrolled to; the first row shown follows it whatever the time scale.
+        Private _topTime As TimeSpan
         Private _measuring As Boolean
         Private ReadOnly _boxes As New List(Of KeyValuePair(Of Rectangle, Appointment))
         ' Geometry of the last layout.
@@ -43,7 +45,7 @@ Namespace Global.C1.Win.C1Schedule
             _colW = CSng(Math.Max(1, ClientSize.Width - RulerW * If(IsMonth, 0, 1) - If(_scroll.Visible, _scroll.Width, 0))) / Math.Max(1, cols)
             If _scroll.Visible = IsMonth Then _scroll.Visible = Not IsMonth
             Dim vis As Integer = Math.Max(1, (ClientSize.Height - _top) \ _rowH)
-            _firstRow = Math.Max(0, Math.Min(_firstRow, _rows - vis))
+            _firstRow = Math.Max(0, Math.Min(CInt(Math.Floor(_topTime.TotalMinutes / _scale.TotalMinutes)), _rows - vis))
             _measuring = True
             If _scroll.Maximum <> _rows - 1 Then _scroll.Maximum = _rows - 1
             If _scroll.LargeChange <> vis Then _scroll.LargeChange = vis
@@ -52,17 +54,16 @@ Namespace Global.C1.Win.C1Schedule
         End Sub
 
         Private Sub ScrollToTime(ByVal t As TimeSpan)
-            _firstRow = CInt(t.TotalMinutes / Math.Max(5, CalendarInfo.TimeScale.TotalMinutes))
+            _topTime = t
             Invalidate()
         End Sub
         Private Sub ScrollRows(ByVal n As Integer)
-            _firstRow += n
-            Invalidate()
+            Measure()
+            ScrollToTime(TimeSpan.FromMinutes(Math.Max(0, _firstRow + n) * _scale.TotalMinutes))
         End Sub
         Private Sub _scroll_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _scroll.ValueChanged
             If _measuring OrElse _scroll.Value = _firstRow Then Exit Sub
-            _firstRow = _scroll.Value
-            Invalidate()
+            ScrollToTime(TimeSpan.FromMinutes(_scroll.Value * _scale.TotalMinutes))
         End Sub
 
         Friend Function HitTest(ByVal p As Point) As HitInfo
