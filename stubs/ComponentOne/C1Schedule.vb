@@ -26,7 +26,7 @@ Namespace Global.C1.Win.C1Schedule
 
         Public Sub New()
             SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint Or ControlStyles.Selectable, True)
-            DataStorage = New C1ScheduleStorage
+            _storage = New C1ScheduleStorage
             InitView()
             _selStart = Date.Today + CalendarInfo.StartDayTime
             _selEnd = _selStart + CalendarInfo.TimeScale
@@ -39,15 +39,10 @@ Namespace Global.C1.Win.C1Schedule
         Public Property ShowContextMenu As Boolean = True
         Public Property VisualStyle As UI.VisualStyle = UI.VisualStyle.System
 
-        Public Property DataStorage As C1ScheduleStorage
+        Public ReadOnly Property DataStorage As C1ScheduleStorage
             Get
                 Return _storage
             End Get
-            Set(ByVal value As C1ScheduleStorage)
-                _storage = value
-                _groupsDirty = True
-                Invalidate()
-            End Set
         End Property
 
         Private Sub Storage_Changed(ByVal source As Object) Handles _storage.Changed
@@ -145,23 +140,16 @@ Namespace Global.C1.Win.C1Schedule
         End Sub
 
         ' The start of the selected time slot (the day and time a new appointment gets).
-        Public Property CurrentDate As Date
+        Public ReadOnly Property CurrentDate As Date
             Get
                 Return _selStart
             End Get
-            Set(ByVal value As Date)
-                GoToDate(value)
-                SetSlot(value, value + CalendarInfo.TimeScale, _selGroup)
-            End Set
         End Property
 
-        Public Property SelectedInterval As DateTimeInterval
+        Public ReadOnly Property SelectedInterval As DateTimeInterval
             Get
                 Return New DateTimeInterval(_selStart, _selEnd)
             End Get
-            Set(ByVal value As DateTimeInterval)
-                SetSlot(value.Start, value.End, _selGroup)
-            End Set
         End Property
 
         Private Sub SetSlot(ByVal s As Date, ByVal e As Date, ByVal g As ScheduleGroupItem)
@@ -190,13 +178,11 @@ Namespace Global.C1.Win.C1Schedule
             End Set
         End Property
 
-        Public Property GroupItems As ScheduleGroupItemCollection
+        Public ReadOnly Property GroupItems As ScheduleGroupItemCollection
             Get
                 If _groupsDirty Then SyncGroups()
                 Return _groupItems
             End Get
-            Set(ByVal value As ScheduleGroupItemCollection)
-            End Set
         End Property
 
         ' Rebuilds the group items from the grouped collection, keeping each owner's item (and its check) by key.
@@ -274,10 +260,6 @@ Namespace Global.C1.Win.C1Schedule
             End Get
         End Property
 
-        Friend Sub GroupChanged()
-            Invalidate()
-        End Sub
-
         ' Whether an appointment belongs in a group's column (the empty group takes those with no owner of that kind).
         Private Function InGroup(ByVal a As Appointment, ByVal g As ScheduleGroupItem) As Boolean
             If g Is _noGroup Then Return True
@@ -289,15 +271,10 @@ Namespace Global.C1.Win.C1Schedule
 #End Region
 
 #Region "Appointments and selection"
-        Public Property SelectedAppointments As AppointmentList
+        Public ReadOnly Property SelectedAppointments As AppointmentList
             Get
                 Return _selAppts
             End Get
-            Set(ByVal value As AppointmentList)
-                _selAppts.Clear()
-                If value IsNot Nothing Then _selAppts.AddRange(value)
-                Invalidate()
-            End Set
         End Property
 
         Public Sub SelectAppointment(ByVal appointment As Appointment, ByVal addToSelection As Boolean)
@@ -487,7 +464,7 @@ Namespace Global.C1.Win.C1Schedule
             End Get
             Set(ByVal value As Boolean)
                 _checked = value
-                If _sched IsNot Nothing Then _sched.GroupChanged()
+                If _sched IsNot Nothing Then _sched.Invalidate()
             End Set
         End Property
     End Class
