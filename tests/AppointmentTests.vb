@@ -4,76 +4,47 @@ Imports Melralin.Solutions.globals
 Imports Melralin.Solutions.swdbhelper
 Imports RenlaRex
 
-' The program's windows share the scheduler globals (gScheduler, gSchedulerForm, gMdiMainTab...): tests run one at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
-''' <summary>The running program for the Schedule and PopupMenu tests: Main opened as the program opens it
-''' (standalone, after its logon), with the Schedule tab loaded, a second provider and two patients.</summary>
+''' <summary>The running program for the Schedule and PopupMenu tests: Main as the tests open it (MainMenuTests.OpenMain),
+''' large enough to show the working day, logged on as the administrator, with a second provider and two patients.</summary>
 Public Class RunningProgram
-    Implements IDisposable
     Public ReadOnly Main As Main
     Public ReadOnly Schedule As Schedule
     ' A weekday well after today, so other rows of the shared database are not on it.
     Public Shared ReadOnly Day As Date = NextMonday(Today.AddDays(400))
 
     Public Sub New()
-        TestDatabase.Start()
-        Ui.Sql("if not exists (select 1 from providers where provider_id = 2) insert into providers (provider_id, first_name, last_name, status, seq_no) values (2, 'Jamie', 'Lee', 'Active', 2)")
-        Ui.Sql("if not exists (select 1 from patient where patient_id = 901) insert into patient (patient_id, first_name, last_name, address_1, city, state, zip, phone_1) values (901, 'Ann', 'Testsmith', '12 Oak Road', 'Springfield', 'IL', '62702', '(217) 555-0111')")
-        Ui.Sql("if not exists (select 1 from patient where patient_id = 902) insert into patient (patient_id, first_name, last_name) values (902, 'Bob', 'Testjones')")
-        Ui.Sql("if not exists (select 1 from cases where case_id = 901) insert into cases (case_id, patient_id, case_description, visits_allowed) values (901, 901, 'Back pain', 12)")
-        Ui.Sql("if not exists (select 1 from cases where case_id = 902) insert into cases (case_id, patient_id, case_description) values (902, 902, 'Knee')")
-        swglobals.gRunStandAlone = True
-        swglobals.gbLogonOk = True
+        Main = MainMenuTests.OpenMain()
+        Exec("if not exists (select 1 from providers where provider_id = 2) insert into providers (provider_id, first_name, last_name, status, seq_no) values (2, 'Jamie', 'Wells', 'Active', 2)")
+        Exec("if not exists (select 1 from patient where patient_id = 901) insert into patient (patient_id, first_name, last_name, address_1, city, state, zip, phone_1) values (901, 'Ann', 'Testsmith', '12 Oak Road', 'Springfield', 'IL', '62702', '(217) 555-0111')")
+        Exec("if not exists (select 1 from patient where patient_id = 902) insert into patient (patient_id, first_name, last_name) values (902, 'Bob', 'Testjones')")
+        Exec("if not exists (select 1 from cases where case_id = 901) insert into cases (case_id, patient_id, case_description, visits_allowed) values (901, 901, 'Back pain', 12)")
+        Exec("if not exists (select 1 from cases where case_id = 902) insert into cases (case_id, patient_id, case_description) values (902, 902, 'Knee')")
         swglobals.gnEmployeeId = 1
-        swglobals.gSecurityId = 1
-        swglobals.gSystemOfficeId = 1
-        Dim opened As Main = Nothing
-        Ui.Answering(Sub() opened = New Main(), other:=Sub(f) f.Close())
-        Main = opened
+        swglobals.gSecurityAllowAdmin = True
+        swglobals.gSecurityAllowEditPatient = True
         Schedule = CType(SchedulerGlobals.globals.gSchedulerForm, Schedule)
         Main.Size = New Size(1400, 900)
-        Dim errors = Ui.Answering(Sub() Main.Show())
-        Assert.Empty(errors)
+        swglobals.gMdiMainTab.SelectedIndex = 0
+        Dim loadProviders = GetType(Schedule).GetMethod("LoadSchedulerProviders", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If SchedulerGlobals.globals.gScheduler.DataStorage.ContactStorage.Contacts.Count < 2 Then loadProviders.Invoke(Schedule, Nothing)
         CType(Ui.Member(Schedule, "tRefreshTimer"), Timer).Stop()
         SchedulerGlobals.globals.gScheduler.GroupPageSize = 2
         SchedulerGlobals.globals.gScheduler.GoToDate(Day)
-        ' The day opens scrolled to early morning: wheel down to the working day, as a user would.
-        For i As Integer = 1 To 5
-            Ui.Raise(SchedulerGlobals.globals.gScheduler, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 100, 100, -120))
-        Next
     End Sub
 
     Private Shared Function NextMonday(ByVal d As Date) As Date
         Return d.AddDays((8 - d.DayOfWeek) Mod 7)
     End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Main.Dispose()
-    End Sub
 End Class
 
 ''' <summary>What the tests do as a user would: click, answer dialogs, read controls; and their own rows.</summary>
 Friend Module Ui
     Private Const Hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
 
-    Friend Sub Sql(ByVal text As String, ByVal ParamArray values() As Object)
-        dbHelper.ExecuteNonQuery(swglobals.gDBConnection3, CommandType.Text, text, values.Select(Function(v, i) New SqlClient.SqlParameter("@p" & i, If(v, DBNull.Value))).ToArray)
-    End Sub
-
-    Friend Function Value(ByVal text As String, ByVal ParamArray values() As Object) As Object
-        Using cmd As New SqlClient.SqlCommand(text, swglobals.gDBConnection3)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>A new appointments row (no status) for the patient and provider at the time, 30 minutes long; its id.</summary>
     Friend Function Booked(ByVal patientId As Integer, ByVal providerId As Integer, ByVal start As Date, Optional ByVal statusId As Object = Nothing) As Integer
         Dim id As Integer = swglobals.GetKey("appointments", "appointment_id")
-        Sql("insert into appointments (appointment_id, patient_id, case_id, provider_id, visit_type_id, service_type_id, start_dt, end_dt, subject, body, status_id, properties) " &
+        Exec("insert into appointments (appointment_id, patient_id, case_id, provider_id, visit_type_id, service_type_id, start_dt, end_dt, subject, body, status_id, properties) " &
             "values (@p0, @p1, @p1, @p2, 1, 1, @p3, @p4, @p5, 'notes', @p6, '<AppointmentProps><Label Index=""1"" /><BusyStatus Index=""-1"" /></AppointmentProps>')",
             id, patientId, providerId, start, start.AddMinutes(30), "Patient " & patientId, statusId)
         Return id
@@ -96,17 +67,13 @@ Friend Module Ui
         Loop
     End Function
 
-    Friend Function Find(ByVal f As Control, ByVal name As String) As Object
-        Return f.Controls.Find(name, True)(0)
-    End Function
-
     ''' <summary>Calls a control's protected On... method, as a user's mouse or key would.</summary>
     Friend Sub Raise(ByVal ctl As Object, ByVal method As String, ByVal e As EventArgs)
         ctl.GetType.GetMethod(method, Hidden, Nothing, {e.GetType}, Nothing).Invoke(ctl, {e})
     End Sub
 
     ''' <summary>Mouse on the schedule where the appointment is drawn, or the slot of a provider's column at a time.</summary>
-    Friend Sub Click(ByVal sched As C1.Win.C1Schedule.C1Schedule, ByVal target As Func(Of Object, Boolean), Optional ByVal button As MouseButtons = MouseButtons.Left, Optional ByVal twice As Boolean = False)
+    Friend Sub Press(ByVal sched As C1.Win.C1Schedule.C1Schedule, ByVal target As Func(Of Object, Boolean), Optional ByVal button As MouseButtons = MouseButtons.Left, Optional ByVal twice As Boolean = False)
         sched.Refresh()
         Dim hit = sched.GetType.GetMethod("HitTest", Hidden)
         For y As Integer = 0 To sched.Height - 1 Step 3
@@ -125,11 +92,11 @@ Friend Module Ui
     End Sub
 
     Friend Sub ClickAppointment(ByVal sched As C1.Win.C1Schedule.C1Schedule, ByVal appt As Appointment, Optional ByVal button As MouseButtons = MouseButtons.Left, Optional ByVal twice As Boolean = False)
-        Click(sched, Function(h) h.Appointment Is appt, button, twice)
+        Press(sched, Function(h) h.Appointment Is appt, button, twice)
     End Sub
 
     Friend Sub ClickSlot(ByVal sched As C1.Win.C1Schedule.C1Schedule, ByVal provider As String, ByVal start As Date, Optional ByVal button As MouseButtons = MouseButtons.Left, Optional ByVal twice As Boolean = False)
-        Click(sched, Function(h) h.Appointment Is Nothing AndAlso h.Start = start AndAlso h.Group IsNot Nothing AndAlso h.Group.DisplayName = provider, button, twice)
+        Press(sched, Function(h) h.Appointment Is Nothing AndAlso h.Start = start AndAlso h.Group IsNot Nothing AndAlso h.Group.DisplayName = provider, button, twice)
     End Sub
 
     ''' <summary>Runs act while a timer answers each dialog it opens: message boxes with reply (their texts are
@@ -183,20 +150,20 @@ Public Class AppointmentTests
 
     <Fact> Public Sub DoubleClickOnAnEmptySlotBooksThePatientInThatProvidersColumn()
         Dim start As Date = RunningProgram.Day.AddHours(9)
-        Ui.Answering(Sub() Ui.ClickSlot(sched, "Lee, Jamie", start, twice:=True), other:=
+        Ui.Answering(Sub() Ui.ClickSlot(sched, "Wells, Jamie", start, twice:=True), other:=
             Sub(f)
                 If f.Name = "PatientSearch" Then
-                    CType(Ui.Find(f, "txtSearch"), TextBox).Text = "Testsmith"
-                    CType(Ui.Find(f, "btnSearch"), Button).PerformClick()
-                    CType(Ui.Find(f, "btnSelect"), Button).PerformClick()
+                    Find(Of TextBox)(f, "txtSearch").Text = "Testsmith"
+                    Click(f, "btnSearch")
+                    Click(f, "btnSelect")
                 Else
-                    Assert.Equal("Lee, Jamie", CType(Ui.Find(f, "cmbProvider"), ComboBox).Text)
-                    CType(Ui.Find(f, "btnPatient"), Button).PerformClick()
-                    CType(Ui.Find(f, "btnOk"), Button).PerformClick()
+                    Assert.Equal("Wells, Jamie", Find(Of ComboBox)(f, "cmbProvider").Text)
+                    Click(f, "btnPatient")
+                    Click(f, "btnOk")
                 End If
             End Sub)
-        Dim id As Integer = CInt(Ui.Value("select appointment_id from appointments where patient_id = 901 and provider_id = 2 and start_dt = @p0", start))
-        Assert.Equal(901, CInt(Ui.Value("select case_id from appointments where appointment_id = @p0", id)))
+        Dim id As Integer = CInt(Scalar("select appointment_id from appointments where patient_id = 901 and provider_id = 2 and start_dt = @p0", start))
+        Assert.Equal(901, CInt(Scalar("select case_id from appointments where appointment_id = @p0", id)))
         Dim appt As Appointment = sched.DataStorage.AppointmentStorage.Appointments.Single(Function(a) Object.Equals(a.Key(0), id))
         Assert.Equal("Testsmith, Ann", appt.Subject)
         Assert.Equal(2, CInt(appt.Links(0).Key(0)))
@@ -206,11 +173,14 @@ Public Class AppointmentTests
         Dim holiday As Date = RunningProgram.Day.AddDays(2)
         SchedulerGlobals.globals.gCalendarHolidays.Add(holiday)
         Try
-            For Each slot As Date In {RunningProgram.Day.AddHours(12.25), RunningProgram.Day.AddHours(7), holiday.AddHours(9)}
-                sched.CurrentDate = slot
+            For Each slot As Date In {RunningProgram.Day.AddHours(12.25), RunningProgram.Day.AddHours(7.5), holiday.AddHours(9)}
+                sched.GoToDate(slot.Date)
                 Dim count As Integer = sched.DataStorage.AppointmentStorage.Appointments.Count
                 Dim opened As New List(Of String)
-                Assert.Empty(Ui.Answering(Sub() sched.CreateAppointment(), other:=Sub(f) opened.Add(f.Name)))
+                Dim wheel As Integer = If(slot.Hour < 8, 120, 0)
+                Ui.Raise(sched, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 100, 100, wheel))
+                Assert.Empty(Ui.Answering(Sub() Ui.ClickSlot(sched, "Morgan, Alex", slot, twice:=True), other:=Sub(f) opened.Add(f.Name)))
+                Ui.Raise(sched, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 100, 100, -wheel))
                 Assert.Empty(opened)
                 Assert.Equal(count, sched.DataStorage.AppointmentStorage.Appointments.Count)
             Next
@@ -224,11 +194,11 @@ Public Class AppointmentTests
         Ui.Answering(Sub() Ui.ClickAppointment(sched, appt, twice:=True), other:=
             Sub(f)
                 Assert.Equal("Edit Appointment", f.Text)
-                CType(Ui.Find(f, "cmbStart"), ComboBox).Text = "2:30 PM"
-                CType(Ui.Find(f, "btnOk"), Button).PerformClick()
+                Find(Of ComboBox)(f, "cmbStart").Text = "2:30 PM"
+                Click(f, "btnOk")
             End Sub)
-        Assert.Equal(RunningProgram.Day.AddHours(14.5), CDate(Ui.Value("select start_dt from appointments where appointment_id = @p0", appt.Key(0))))
-        Assert.Equal(RunningProgram.Day.AddHours(15), CDate(Ui.Value("select end_dt from appointments where appointment_id = @p0", appt.Key(0))))
+        Assert.Equal(RunningProgram.Day.AddHours(14.5), CDate(Scalar("select start_dt from appointments where appointment_id = @p0", appt.Key(0))))
+        Assert.Equal(RunningProgram.Day.AddHours(15), CDate(Scalar("select end_dt from appointments where appointment_id = @p0", appt.Key(0))))
         Assert.Equal(RunningProgram.Day.AddHours(14.5), appt.Start)
     End Sub
 
@@ -238,8 +208,8 @@ Public Class AppointmentTests
         Ui.Answering(Sub() sched.EditAppointment(appt), other:=
             Sub(f)
                 seen = f.Text
-                Assert.False(CType(Ui.Find(f, "btnOk"), Button).Visible)
-                Assert.False(CType(Ui.Find(f, "cmbStart"), ComboBox).Enabled)
+                Assert.False(Find(Of Button)(f, "btnOk").Visible)
+                Assert.False(Find(Of ComboBox)(f, "cmbStart").Enabled)
                 f.Close()
             End Sub)
         Assert.Equal("View Appointment", seen)
@@ -252,7 +222,7 @@ Public Class AppointmentTests
         Ui.Answering(Sub() sched.EditAppointment(appt), other:=
             Sub(f)
                 seen.Add(f.Text)
-                If TypeOf f Is OpenRecurringItem Then CType(Ui.Find(f, "OK_Button"), Button).PerformClick() Else f.Close()
+                If TypeOf f Is OpenRecurringItem Then Click(f, "OK_Button") Else f.Close()
             End Sub)
         Assert.Equal({"Open Recurring Item", "Edit Appointment"}, seen)
     End Sub
@@ -263,18 +233,18 @@ Public Class AppointmentTests
         Ui.ClickAppointment(sched, appt)
         Dim asked = Ui.Answering(Sub() Ui.Raise(sched, "OnKeyDown", New KeyEventArgs(Keys.Delete)), DialogResult.No)
         Assert.Equal({"Do you wish to remove the selected appointment?"}, asked)
-        Assert.Equal(1, CInt(Ui.Value("select count(*) from appointments where appointment_id = @p0", id)))
+        Assert.Equal(1, CInt(Scalar("select count(*) from appointments where appointment_id = @p0", id)))
         swglobals.gEnableAuditing = True
         Ui.Answering(Sub() Ui.Raise(sched, "OnKeyDown", New KeyEventArgs(Keys.Delete)), DialogResult.Yes)
-        Assert.Equal(0, CInt(Ui.Value("select count(*) from appointments where appointment_id = @p0", id)))
-        Assert.Equal(1, CInt(Ui.Value("select count(*) from audit_log where description = 'Deleted Appointment' and new_values like @p0", "Appointment ID: " & id & ",%")))
+        Assert.Equal(0, CInt(Scalar("select count(*) from appointments where appointment_id = @p0", id)))
+        Assert.Equal(1, CInt(Scalar("select count(*) from audit_log where description = 'Deleted Appointment' and new_values like @p0", "Appointment ID: " & id & ",%")))
     End Sub
 
     <Fact> Public Sub AnAppointmentWithAStatusIsNotRemoved()
         Dim id As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(16), 2)
         Dim asked = Ui.Answering(Sub() sched.RemoveAppointment(Ui.Shown(run, id)), DialogResult.Yes)
         Assert.Empty(asked)
-        Assert.Equal(1, CInt(Ui.Value("select count(*) from appointments where appointment_id = @p0", id)))
+        Assert.Equal(1, CInt(Scalar("select count(*) from appointments where appointment_id = @p0", id)))
     End Sub
 
     <Fact> Public Sub SelectingAnAppointmentFillsThePatientPanelAndSetsTheCurrentPatient()
@@ -282,8 +252,8 @@ Public Class AppointmentTests
         Ui.ClickAppointment(sched, appt)
         Assert.Equal(901, swglobals.gnCurrentPatientId)
         Assert.Equal("Ann Testsmith", swglobals.gnCurrentPatientName)
-        Assert.Equal("12 Oak Road" & vbCrLf & "Springfield, IL 62702", CType(Ui.Find(run.Schedule, "lblAddress"), Windows.Forms.Label).Text)
-        Assert.Equal("(217) 555-0111", CType(Ui.Find(run.Schedule, "lblPhone"), Windows.Forms.Label).Text)
+        Assert.Equal("12 Oak Road" & vbCrLf & "Springfield, IL 62702", Find(Of Windows.Forms.Label)(run.Schedule, "lblAddress").Text)
+        Assert.Equal("(217) 555-0111", Find(Of Windows.Forms.Label)(run.Schedule, "lblPhone").Text)
         Assert.True(SchedulerGlobals.globals.gPatientProfileStripItem.Enabled)
     End Sub
 End Class

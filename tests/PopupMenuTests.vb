@@ -41,11 +41,11 @@ Public Class PopupMenuTests
     End Sub
 
     Private Shared Function Status(ByVal id As Integer, ByVal column As String) As Object
-        Return Ui.Value("select " & column & " from appointments where appointment_id = @p0", id)
+        Return Scalar("select " & column & " from appointments where appointment_id = @p0", id)
     End Function
 
     Private Function Count(ByVal label As String) As Integer
-        Return CInt(CType(Ui.Find(run.Schedule, label), Windows.Forms.Label).Text)
+        Return CInt(Find(Of Windows.Forms.Label)(run.Schedule, label).Text)
     End Function
 
     <Fact> Public Sub ArrivedThenCompletedWriteTheStatusTimesAndVisitAndUpdateTheStatusBar()
@@ -55,7 +55,7 @@ Public Class PopupMenuTests
         Choose(Opened(Ui.Shown(run, id)), "miArrived")
         Assert.Equal(1, CInt(Status(id, "status_id")))
         Assert.False(IsDBNull(Status(id, "check_in_time")))
-        Assert.Equal(1, CInt(Ui.Value("select count(*) from visits where appointment_id = @p0", id)))
+        Assert.Equal(1, CInt(Scalar("select count(*) from visits where appointment_id = @p0", id)))
         Assert.Equal(checkedIn + 1, Count("lblCheckedInCount"))
         Dim appt As Appointment = Ui.Shown(run, id)
         Assert.Equal("Arrived", appt.BusyStatus.Text)
@@ -67,18 +67,18 @@ Public Class PopupMenuTests
     End Sub
 
     <Fact> Public Sub ArrivedShowsThePatientsArrivalAlert()
-        Ui.Sql("insert into patient_scheduler_alerts (patient_id, alert_type, alert_text, status) values (902, 1, 'Collect the new insurance card', 'Active')")
+        Exec("insert into patient_scheduler_alerts (patient_id, alert_type, alert_text, status) values (902, 1, 'Collect the new insurance card', 'Active')")
         Try
             Dim id As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(8.5))
             Dim shown As String = ""
             Ui.Answering(Sub() Choose(Opened(Ui.Shown(run, id)), "miArrived"), other:=
                 Sub(f)
-                    shown = f.Text & ": " & CType(Ui.Find(f, "txtComments"), TextBox).Text
+                    shown = f.Text & ": " & Find(Of TextBox)(f, "txtComments").Text
                     f.Close()
                 End Sub)
             Assert.Equal("Patient Alert - Arrived - Bob Testjones: Collect the new insurance card", shown)
         Finally
-            Ui.Sql("delete from patient_scheduler_alerts where patient_id = 902")
+            Exec("delete from patient_scheduler_alerts where patient_id = 902")
         End Try
     End Sub
 
@@ -96,7 +96,7 @@ Public Class PopupMenuTests
         For Each column As String In {"status_id", "check_in_time", "check_out_time", "care_start_time"}
             Assert.True(IsDBNull(Status(id, column)), column)
         Next
-        Assert.Equal(0, CInt(Ui.Value("select count(*) from visits where appointment_id = @p0", id)))
+        Assert.Equal(0, CInt(Scalar("select count(*) from visits where appointment_id = @p0", id)))
     End Sub
 
     <Fact> Public Sub CancelAndUndoCancel()
@@ -133,40 +133,40 @@ Public Class PopupMenuTests
         Dim id As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(8.75))
         Choose(Opened(Ui.Shown(run, id)), "miCopy")
         Dim slot As Date = RunningProgram.Day.AddHours(11.5)
-        Dim mnu As PopupMenu = Opened(Nothing, "Lee, Jamie", slot)
+        Dim mnu As PopupMenu = Opened(Nothing, "Wells, Jamie", slot)
         Assert.True(Item(mnu, "miPaste").Enabled)
         Choose(mnu, "miPaste")
-        Dim copy As Integer = CInt(Ui.Value("select max(appointment_id) from appointments where patient_id = 902 and provider_id = 2 and start_dt = @p0", slot))
+        Dim copy As Integer = CInt(Scalar("select max(appointment_id) from appointments where patient_id = 902 and provider_id = 2 and start_dt = @p0", slot))
         Assert.Equal(slot.AddMinutes(30), CDate(Status(copy, "end_dt")))
         Assert.True(IsDBNull(Status(copy, "status_id")))
         Assert.NotNull(sched.DataStorage.AppointmentStorage.Appointments.FirstOrDefault(Function(a) Object.Equals(a.Key(0), copy)))
     End Sub
 
     <Fact> Public Sub AssignRoomPutsTheArrivedPatientInTheChosenRoom()
-        Ui.Sql("if not exists (select 1 from rooms where room_id = 901) insert into rooms (room_id, room_code) values (901, 'Room 1')")
+        Exec("if not exists (select 1 from rooms where room_id = 901) insert into rooms (room_id, room_code) values (901, 'Room 1')")
         Dim id As Integer = Ui.Booked(901, 2, RunningProgram.Day.AddHours(10.5), 1)
         Choose(Opened(Ui.Shown(run, id)), "miAssignRoom")
         Dim assign As Form = Application.OpenForms("CheckInAssign")
-        CType(Ui.Find(assign, "cmbRoom"), ComboBox).Text = "Room 1"
-        CType(Ui.Find(assign, "btnOk"), Button).PerformClick()
+        Find(Of ComboBox)(assign, "cmbRoom").Text = "Room 1"
+        Click(assign, "btnOk")
         Assert.Equal(901, CInt(Status(id, "room_id")))
         Assert.Equal("Room 1", CType(Ui.Shown(run, id).Tag, SchedulerGlobals.globals.StructAppointmentDetails).RoomAssignment)
     End Sub
 
     <Fact> Public Sub ModifyACompletedAppointmentMovesItAndItsPaymentDate()
         Dim id As Integer = Ui.Booked(901, 1, RunningProgram.Day.AddHours(11), 2)
-        Ui.Sql("update appointments set payment_id = @p0 where appointment_id = @p0", id)
-        Ui.Sql("insert into patient_payment (payment_id, patient_id, appointment_id, payment_dt) values (@p0, 901, @p0, @p1)", id, RunningProgram.Day)
+        Exec("update appointments set payment_id = @p0 where appointment_id = @p0", id)
+        Exec("insert into patient_payment (payment_id, patient_id, appointment_id, payment_dt) values (@p0, 901, @p0, @p1)", id, RunningProgram.Day)
         Dim mnu As PopupMenu = Opened(Ui.Shown(run, id))
         Assert.True(Item(mnu, "miModifyAppointment").Visible)
         Ui.Answering(Sub() Choose(mnu, "miModifyAppointment"), other:=
             Sub(f)
                 Assert.Equal("Modify Appointment", f.Text)
-                CType(Ui.Find(f, "dtpDate"), DateTimePicker).Value = RunningProgram.Day.AddDays(1)
-                CType(Ui.Find(f, "btnOk"), Button).PerformClick()
+                Find(Of DateTimePicker)(f, "dtpDate").Value = RunningProgram.Day.AddDays(1)
+                Click(f, "btnOk")
             End Sub)
         Assert.Equal(RunningProgram.Day.AddDays(1).AddHours(11), CDate(Status(id, "start_dt")))
-        Assert.Equal(RunningProgram.Day.AddDays(1), CDate(Ui.Value("select payment_dt from patient_payment where payment_id = @p0", id)))
+        Assert.Equal(RunningProgram.Day.AddDays(1), CDate(Scalar("select payment_dt from patient_payment where payment_id = @p0", id)))
     End Sub
 
     <Theory>

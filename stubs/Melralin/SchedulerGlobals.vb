@@ -207,20 +207,6 @@ Namespace Global.SchedulerGlobals
         Public gPrevAppointmentSearchPatientID As String
         Public gPrevAppointmentSearchStartDate As String
         Public gPrevAppointmentSearchEndDate As String
-        Public Sub QueueGoogleSyncAdd(ByVal email As String, ByVal appointmentId As String, ByVal startDt As String, ByVal endDt As String)
-        End Sub
-        Public Sub QueueGoogleSyncDelete(ByVal email As String, ByVal appointmentId As String, ByVal googleEventId As String)
-        End Sub
-        Public Sub QueueGoogleSyncUpdate(ByVal email As String, ByVal appointmentId As String, ByVal googleEventId As String, ByVal startDt As String, ByVal endDt As String)
-        End Sub
-        Public Sub RunGoogleSyncQueue()
-        End Sub
-        Public Sub SendOffBirthdayTexts(ByVal conn As System.Data.SqlClient.SqlConnection)
-        End Sub
-        Public Sub SendTwilioConfirmationRequest(ByVal conn As System.Data.SqlClient.SqlConnection)
-        End Sub
-        Public Sub GetConfirmationRequestResponse(ByVal conn As System.Data.SqlClient.SqlConnection)
-        End Sub
         Public Sub CheckActiveWhenNotPaidMemberships(ByVal patientId As Integer)
         End Sub
         Public gMonday As Boolean
