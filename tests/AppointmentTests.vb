@@ -16,7 +16,7 @@ Public Class RunningProgram
         Main = MainMenuTests.OpenMain()
         Exec("if not exists (select 1 from providers where provider_id = 2) insert into providers (provider_id, first_name, last_name, status, seq_no) values (2, 'Jamie', 'Wells', 'Active', 2)")
         Exec("if not exists (select 1 from patient where patient_id = 901) insert into patient (patient_id, first_name, last_name, address_1, city, state, zip, phone_1) values (901, 'Ann', 'Testsmith', '12 Oak Road', 'Springfield', 'IL', '62702', '(217) 555-0111')")
-        Exec("if not exists (select 1 from patient where patient_id = 902) insert into patient (patient_id, first_name, last_name) values (902, 'Bob', 'Testjones')")
+        Exec("if not exists (select 1 from patient where patient_id = 902) insert into patient (patient_id, first_name, last_name, mobile_phone_1) values (902, 'Bob', 'Testjones', '(217) 555-0199')")
         Exec("if not exists (select 1 from cases where case_id = 901) insert into cases (case_id, patient_id, case_description, visits_allowed) values (901, 901, 'Back pain', 12)")
         Exec("if not exists (select 1 from cases where case_id = 902) insert into cases (case_id, patient_id, case_description) values (902, 902, 'Knee')")
         swglobals.gnEmployeeId = 1
@@ -255,5 +255,105 @@ Public Class AppointmentTests
         Assert.Equal("12 Oak Road" & vbCrLf & "Springfield, IL 62702", Find(Of Windows.Forms.Label)(run.Schedule, "lblAddress").Text)
         Assert.Equal("(217) 555-0111", Find(Of Windows.Forms.Label)(run.Schedule, "lblPhone").Text)
         Assert.True(SchedulerGlobals.globals.gPatientProfileStripItem.Enabled)
+    End Sub
+
+    <Fact> Public Sub TheOfficeMessageIsSavedWhenTheBoxIsLeft()
+        Dim box As Control = Find(Of Control)(run.Schedule, "tbMessageBox")
+        Dim note As String = Unique("Staff meeting at noon")
+        box.Text = note
+        Ui.Raise(box, "OnLeave", EventArgs.Empty)
+        Assert.Equal(note, CStr(Scalar("select msg_box from scheduler_settings where office_id = 1")))
+        Exec("update scheduler_settings set msg_box = ''")
+    End Sub
+
+    <Fact> Public Sub ThePendingTasksLabelOpensTheTasksAndLightsUpUnderTheMouse()
+        Dim label As Control = Find(Of Control)(run.Schedule, "mmuPendingTasks")
+        Dim before As Color = label.BackColor
+        Ui.Raise(label, "OnMouseEnter", EventArgs.Empty)
+        Assert.Equal(Color.PaleTurquoise, label.BackColor)
+        Ui.Raise(label, "OnMouseLeave", EventArgs.Empty)
+        Assert.Equal(before, label.BackColor)
+        Dim opened As New List(Of String)
+        Ui.Answering(Sub() Ui.Raise(label, "OnClick", EventArgs.Empty), other:=Sub(f)
+                                                                                 opened.Add(f.GetType.Name)
+                                                                                 f.Close()
+                                                                             End Sub)
+        Assert.Equal({"Tasks"}, opened)
+    End Sub
+
+    <Fact> Public Sub TheTooltipShowsNotesAndTheWaitCareAndTotalTimes()
+        Dim id As Integer = Ui.Booked(902, 2, RunningProgram.Day.AddHours(9.75))
+        Exec("update appointments set check_in_time = @p1, care_start_time = @p2, check_out_time = @p3 where appointment_id = @p0", id, RunningProgram.Day.AddHours(9.75), RunningProgram.Day.AddHours(10), RunningProgram.Day.AddHours(11.1))
+        SchedulerGlobals.globals.gEnablePatientCareTime = True
+        Try
+            Dim appt As Appointment = Ui.Shown(run, id)
+            Dim tip As String = run.Schedule.GetAppointmentToolTipData(New C1.Win.C1Schedule.BeforeAppointmentTooltipShowEventArgs(appt, appt.Subject))
+            For Each part As String In {"Patient 902", "notes", "09:45 AM", "10:15 AM", "Wait Time: </b><t>&nbsp;</parm></td><td><parm>15 min", "1 h 06 min", "1 h 21 min"}
+                Assert.Contains(part, tip)
+            Next
+        Finally
+            SchedulerGlobals.globals.gEnablePatientCareTime = False
+        End Try
+    End Sub
+
+    <Fact> Public Sub TheRefreshTimerShowsWhatAnotherStationBooked()
+        Dim id As Integer = Ui.Booked(901, 2, RunningProgram.Day.AddHours(16.5))
+        SchedulerGlobals.globals.gReloadData = True
+        Ui.Raise(Ui.Member(run.Schedule, "tRefreshTimer"), "OnTick", EventArgs.Empty)
+        Assert.Contains(sched.DataStorage.AppointmentStorage.Appointments, Function(a) Object.Equals(a.Key(0), id))
+    End Sub
+
+    <Fact> Public Sub AFreshKioskCheckInPopsUpAndAStaleOneIsCleared()
+        Dim fresh As Integer = Ui.Booked(901, 1, RunningProgram.Day.AddHours(17), 1)
+        Dim stale As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(17), 1)
+        Exec("update appointments set kiosk_checkin_alert = 'Checked in at the kiosk', server_time = @p1 where appointment_id = @p0", fresh, Now)
+        Exec("update appointments set kiosk_checkin_alert = 'Checked in at the kiosk', server_time = @p1 where appointment_id = @p0", stale, Now.AddHours(-1))
+        SchedulerGlobals.globals.gEmployeeKioskCheckInAlertsEnabled = True
+        Try
+            Ui.Shown(run, fresh)
+        Finally
+            SchedulerGlobals.globals.gEmployeeKioskCheckInAlertsEnabled = False
+        End Try
+        Dim alert As Form = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Text = "Kiosk Check-In - Ann Testsmith")
+        Assert.True(alert.TopMost)
+        Assert.Equal("Checked in at the kiosk", Find(Of TextBox)(alert, "txtComments").Text)
+        alert.Close()
+        Assert.True(IsDBNull(Scalar("select kiosk_checkin_alert from appointments where appointment_id = @p0", stale)))
+    End Sub
+
+    <Fact> Public Sub TheSearchButtonFindsThePatientsAppointmentsOneAfterAnother()
+        Ui.Booked(902, 2, RunningProgram.Day.AddHours(15))
+        Ui.Booked(902, 2, RunningProgram.Day.AddHours(15.5))
+        Ui.Shown(run, 0)
+        Dim theirs As List(Of Appointment) = sched.DataStorage.AppointmentStorage.Appointments.Where(Function(a) CType(a.Tag, SchedulerGlobals.globals.StructAppointmentDetails).PatientId = 902).OrderBy(Function(a) a.Start).ThenBy(Function(a) CInt(a.Key(0))).ToList
+        Ui.ClickSlot(sched, "Wells, Jamie", RunningProgram.Day.AddHours(13.25))
+        Dim search As Button = Find(Of Button)(run.Schedule, "btnSearch")
+        search.Visible = True
+        Ui.Answering(Sub() search.PerformClick(), other:=Sub(f)
+                                                             Find(Of TextBox)(f, "txtSearch").Text = "testjones"
+                                                             Click(f, "btnFind")
+                                                         End Sub)
+        Assert.Equal("testjones", Find(Of TextBox)(run.Schedule, "txtSearch").Text)
+        Assert.Same(theirs(0), sched.SelectedAppointments(0))
+        Assert.Equal(902, swglobals.gnCurrentPatientId)
+        search.PerformClick()
+        Assert.Same(theirs(1), sched.SelectedAppointments(0))
+    End Sub
+
+    <Fact> Public Sub TheStatusBarCountsTodaysMissedAppointmentsAndCanLeaveOutCancelledOnes()
+        sched.GoToDate(Today)
+        Dim count = Function(label As String) CInt(Find(Of Windows.Forms.Label)(run.Schedule, label).Text)
+        Ui.Shown(run, 0)
+        Dim missed As Integer = count("lblMissedCount"), booked As Integer = count("lblScheduledCount")
+        Ui.Booked(902, 2, Today.AddMinutes(1))
+        Ui.Booked(902, 2, Today.AddMinutes(2), 3)
+        SchedulerGlobals.globals.gExcludeCancelledApptsFromStats = True
+        Try
+            Ui.Shown(run, 0)
+        Finally
+            SchedulerGlobals.globals.gExcludeCancelledApptsFromStats = False
+        End Try
+        Assert.Equal(missed + 1, count("lblMissedCount"))
+        Assert.Equal(booked + 1, count("lblScheduledCount"))
     End Sub
 End Class

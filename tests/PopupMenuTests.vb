@@ -213,4 +213,31 @@ Public Class PopupMenuTests
         swglobals.gMdiMainTab.TabPages.RemoveAt(tabs)
         swglobals.gMdiMainTab.SelectedIndex = 0
     End Sub
+
+    <Fact> Public Sub SendMessageNowTextsThePatientFromATab()
+        swglobals.gTwilioEnabled = True
+        swglobals.gTwilioAccountSID = "AC-test"
+        swglobals.gTwilioAuthToken = "token"
+        swglobals.gTwilioNumber = "(217) 555-0100"
+        Dim tabs As Integer = swglobals.gMdiMainTab.TabPages.Count
+        Try
+            Choose(Opened(Ui.Shown(run, Ui.Booked(902, 2, RunningProgram.Day.AddHours(14)))), "miSendMessage")
+            Dim messenger As Form = swglobals.gMdiMainTab.TabPages(tabs).Controls.OfType(Of Form).Single
+            Dim text As String = Unique("Please bring your insurance card")
+            Find(Of TextBox)(messenger, "txtMessage").Text = text
+            Click(messenger, "btnSend")
+            Assert.Equal(1, CInt(Scalar("select count(*) from sms_messages where patient_id = 902 and to_number = '+12175550199' and body = @p0", text)))
+        Finally
+            swglobals.gTwilioEnabled = False
+            swglobals.gMdiMainTab.SelectedIndex = 0
+            If swglobals.gMdiMainTab.TabPages.Count > tabs Then swglobals.gMdiMainTab.TabPages.RemoveAt(tabs)
+        End Try
+    End Sub
+
+    <Fact> Public Sub SendMessageNowSaysWhenTextMessagingIsNotSetUp()
+        Dim tabs As Integer = swglobals.gMdiMainTab.TabPages.Count
+        Dim mnu As PopupMenu = Opened(Ui.Shown(run, Ui.Booked(902, 2, RunningProgram.Day.AddHours(14.25))))
+        Assert.Equal({"Text messaging is not set up for this office."}, Ui.Answering(Sub() Choose(mnu, "miSendMessage")))
+        Assert.Equal(tabs, swglobals.gMdiMainTab.TabPages.Count)
+    End Sub
 End Class
