@@ -356,4 +356,51 @@ Public Class AppointmentTests
         Assert.Equal(missed + 1, count("lblMissedCount"))
         Assert.Equal(booked + 1, count("lblScheduledCount"))
     End Sub
+
+    <Fact> Public Sub TheGoogleTimerSyncsABookingToTheProvidersCalendar()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "tokens-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        IO.File.WriteAllText(IO.Path.Combine(folder, "token-wells@example.com"), "")
+        Dim sync As New SchedulerGlobals.globals.SyncProvider With {.ProviderId = 2, .Email = "wells@example.com", .bCanSync = True}
+        SchedulerGlobals.globals.gSyncProviders.Add(sync)
+        Dim saved As String = SchedulerGlobals.globals.gAccessTokenPath
+        SchedulerGlobals.globals.gAccessTokenPath = folder
+        swglobals.gEnableGoogleSync = True
+        swglobals.gGoogleSyncMachine = True
+        Try
+            Ui.Answering(Sub() Ui.ClickSlot(sched, "Wells, Jamie", RunningProgram.Day.AddHours(13.75), twice:=True), other:=Sub(f)
+                                                                                                                            Find(Of TextBox)(f, "txtSubject").Text = "Staff training"
+                                                                                                                            Click(f, "btnOk")
+                                                                                                                        End Sub)
+            Ui.Raise(Ui.Member(run.Schedule, "tGoogleSyncTimer"), "OnTick", EventArgs.Empty)
+            Dim ics As String = IO.File.ReadAllText(IO.Path.Combine(folder, "wells@example.com.ics"))
+            Assert.Contains("SUMMARY:Staff training", ics)
+            Assert.Contains("DTSTART:" & RunningProgram.Day.ToString("yyyyMMdd") & "T134500", ics)
+        Finally
+            SchedulerGlobals.globals.gSyncProviders.Remove(sync)
+            SchedulerGlobals.globals.gAccessTokenPath = saved
+            swglobals.gEnableGoogleSync = False
+            swglobals.gGoogleSyncMachine = False
+        End Try
+    End Sub
+
+    <Fact> Public Sub TheTwilioTimerReadsRepliesIntoTheMessagesPanel()
+        swglobals.gTwilioEnabled = True
+        swglobals.gTwilioAccountSID = "AC-test"
+        swglobals.gTwilioAuthToken = "token"
+        SchedulerGlobals.globals.gSchedulerReminderMachine = True
+        Dim text As String = Unique("See you Monday")
+        IO.Directory.CreateDirectory(Administration.busobjTwilio.Twilio.InboxFolder)
+        IO.File.WriteAllText(IO.Path.Combine(Administration.busobjTwilio.Twilio.InboxFolder, Guid.NewGuid.ToString("N") & ".txt"), "From: (217) 555-0199" & vbCrLf & vbCrLf & text)
+        Try
+            Ui.Raise(Ui.Member(run.Schedule, "tTwilioRefreshTimer"), "OnTick", EventArgs.Empty)
+        Finally
+            swglobals.gTwilioEnabled = False
+            SchedulerGlobals.globals.gSchedulerReminderMachine = False
+        End Try
+        Assert.Equal(902, CInt(Scalar("select patient_id from sms_messages where direction = 'inbound' and body = @p0", text)))
+        Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(run.Schedule, "fgSMSMessages")
+        Assert.Contains(text, Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).Select(Function(r) CStr(grid(r, 2))))
+        Assert.False(IsDBNull(Scalar("select touch_sms_time_last from scheduler_settings where office_id = 1")))
+    End Sub
 End Class
