@@ -136,16 +136,25 @@ Friend Module Ui
     End Function
 End Module
 
-' The Schedule tab's appointment jobs (jobs.md section 2) on the running program.
-Public Class AppointmentTests
+''' <summary>Tests on the running program's schedule, which shows RunningProgram.Day when each starts.</summary>
+Public MustInherit Class OnTheSchedule
     Implements IClassFixture(Of RunningProgram)
-    Private ReadOnly run As RunningProgram
-    Private ReadOnly sched As C1.Win.C1Schedule.C1Schedule
+    Protected ReadOnly run As RunningProgram
+    Protected ReadOnly sched As C1.Win.C1Schedule.C1Schedule
 
-    Public Sub New(ByVal run As RunningProgram)
+    Protected Sub New(ByVal run As RunningProgram)
         Me.run = run
         sched = SchedulerGlobals.globals.gScheduler
         sched.GoToDate(RunningProgram.Day)
+    End Sub
+End Class
+
+' The Schedule tab's appointment jobs (jobs.md section 2) on the running program.
+Public Class AppointmentTests
+    Inherits OnTheSchedule
+
+    Public Sub New(ByVal run As RunningProgram)
+        MyBase.New(run)
     End Sub
 
     <Fact> Public Sub DoubleClickOnAnEmptySlotBooksThePatientInThatProvidersColumn()

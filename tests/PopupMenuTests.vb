@@ -5,14 +5,10 @@ Imports RenlaRex
 
 ' The schedule's right-click menu (jobs.md section 3): opened as the Schedule opens it on the clicked appointment or slot.
 Public Class PopupMenuTests
-    Implements IClassFixture(Of RunningProgram)
-    Private ReadOnly run As RunningProgram
-    Private ReadOnly sched As C1.Win.C1Schedule.C1Schedule
+    Inherits OnTheSchedule
 
     Public Sub New(ByVal run As RunningProgram)
-        Me.run = run
-        sched = SchedulerGlobals.globals.gScheduler
-        sched.GoToDate(RunningProgram.Day)
+        MyBase.New(run)
     End Sub
 
     ''' <summary>Clicks the appointment (or the slot: provider, time), then opens the menu as the Schedule's right-click does.</summary>

@@ -1,5 +1,6 @@
 ' Stand-in for the maker's appointment dialog (SchedulerShared.Appointments): books, edits or modifies one appointments row and the calendar appointment it stands for, or shows a saved row.
 Imports Melralin.Solutions.globals.swglobals
+Imports Melralin.StandIn
 Imports Melralin.StandIn.Db
 Imports SchedulerGlobals.globals
 
@@ -14,13 +15,6 @@ Namespace Global.SchedulerShared
         Private _apptId As Integer
         Private _patientId As Integer
         Private _row As DataRow
-
-        Private Class Item
-            Public Id As Integer, Text As String
-            Public Overrides Function ToString() As String
-                Return Text
-            End Function
-        End Class
 
         Friend WithEvents txtPatient As New TextBox With {.Name = "txtPatient", .ReadOnly = True}
         Friend WithEvents btnPatient As New Button With {.Name = "btnPatient", .Text = "Find...", .Width = 80}
@@ -158,10 +152,10 @@ Namespace Global.SchedulerShared
         Private Sub Fill(ByVal cmb As ComboBox, ByVal sql As String, ByVal id As Integer)
             cmb.Items.Clear()
             For Each r As DataRow In Table(sql, "@id", id, "@p", _patientId).Rows
-                cmb.Items.Add(New Item With {.Id = CInt(r(0)), .Text = sNullToEmpty(r(1))})
+                cmb.Items.Add(New IdText With {.Id = CInt(r(0)), .Text = sNullToEmpty(r(1))})
             Next
-            If cmb Is cmbCase Then cmb.Items.Add(New Item With {.Id = 0, .Text = "(no case)"})
-            cmb.SelectedItem = cmb.Items.Cast(Of Item).FirstOrDefault(Function(i) i.Id = id)
+            If cmb Is cmbCase Then cmb.Items.Add(New IdText With {.Id = 0, .Text = "(no case)"})
+            cmb.SelectedItem = cmb.Items.Cast(Of IdText).FirstOrDefault(Function(i) i.Id = id)
             If cmb.SelectedIndex < 0 AndAlso cmb.Items.Count > 0 Then cmb.SelectedIndex = 0
         End Sub
 
@@ -170,7 +164,7 @@ Namespace Global.SchedulerShared
         End Sub
 
         Private Function SelectedId(ByVal cmb As ComboBox) As Integer
-            Return If(cmb.SelectedItem Is Nothing, 0, CType(cmb.SelectedItem, Item).Id)
+            Return If(cmb.SelectedItem Is Nothing, 0, CType(cmb.SelectedItem, IdText).Id)
         End Function
 
         Private Sub btnPatient_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPatient.Click

@@ -1,4 +1,4 @@
-' Stand-in helper (no maker's counterpart): runs one parameterised statement on a connection of its own, for the stand-ins' own SQL.
+' Stand-in helpers (no maker's counterpart): one parameterised statement on a connection of its own, for the stand-ins' own SQL; a list entry of an id and its text.
 Namespace Global.Melralin.StandIn
     Friend Module Db
         ' values: parameter name, value, name, value... (Nothing is sent as NULL).
@@ -30,4 +30,12 @@ Namespace Global.Melralin.StandIn
             End Using
         End Function
     End Module
+
+    ''' <summary>An entry of a combo box: the row's id, shown as its text.</summary>
+    Friend Class IdText
+        Public Id As Integer, Text As String
+        Public Overrides Function ToString() As String
+            Return Text
+        End Function
+    End Class
 End Namespace
