@@ -63,13 +63,13 @@ Public Class Logon
         gDBConnection4 = New SqlConnection(connStr) : gDBConnection4.Open()
     End Sub
 
-    ''' <summary>An active employee with this user name whose stored password hash matches; sets the employee, security group and office.</summary>
+    ''' <summary>An active employee with this user name and password; sets the employee, security group and office.</summary>
     Private Shared Function CheckLogon(ByVal userName As String, ByVal password As String) As Boolean
         If userName = "" Then Return False
         Dim sql As String = "select employee_id, security_id, office_id, password from employees where user_name = @user and (status = 'Active' or status is null)"
         Using rdr As SqlDataReader = Melralin.Solutions.swdbhelper.dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sql, New SqlParameter("@user", userName))
             While rdr.Read()
-                If sNullToEmpty(rdr("password")) = CreateHash(password) Then
+                If sNullToEmpty(rdr("password")) = password Then
                     gnEmployeeId = intNullToEmpty(rdr("employee_id"))
                     gSecurityId = intNullToEmpty(rdr("security_id"))
                     gSystemOfficeId = intNullToEmpty(rdr("office_id"))

@@ -30,26 +30,28 @@ Partial Public Class Schedule
         End Set
     End Property
 
-    ''' <summary>The database look-up lists of the sw combo boxes: the office's providers (5) and the offices (6).</summary>
+    ''' <summary>The database look-up lists of the sw combo boxes: the office's providers (5), the offices (6) and the fee profiles (44).</summary>
     Private Sub LoadComboBoxValues()
         Dim sql As String = "select provider_id, last_name + ', ' + first_name from providers where (status = 'Active' or status is null) order by seq_no"
         If gEnableMultiOffice Then sql = "select a.provider_id, a.last_name + ', ' + a.first_name from providers a, office_provider_mapping b where b.provider_id = a.provider_id and b.office_id = @office_id and (a.status = 'Active' or a.status is null) order by b.sequence_no"
         SetComboBoxList(5, ReadList(sql))
         SetComboBoxList(6, ReadList("select office_id, name from offices order by name"))
+        SetComboBoxList(44, ReadList("select fee_profile_id, description from fee_profiles where (status = 'Active' or status is null) order by description"))
     End Sub
 
-    ''' <summary>The fixed look-up lists: statuses (-11) and weekdays (-143).</summary>
+    ''' <summary>The fixed look-up lists (combobox_static_values), by their negative combo-box ids.</summary>
     Private Sub LoadComboBoxStaticValues()
-        Dim statuses As New List(Of KeyValuePair(Of String, String))
-        For Each s As String In New String() {"Active", "InActive"}
-            statuses.Add(New KeyValuePair(Of String, String)(s, s))
+        Dim lists As New Dictionary(Of Integer, List(Of KeyValuePair(Of String, String)))
+        Using rdr As SqlDataReader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, "select combobox_id, item_value, item_text from combobox_static_values order by combobox_id, seq_no")
+            While rdr.Read()
+                Dim id As Integer = intNullToEmpty(rdr(0))
+                If Not lists.ContainsKey(id) Then lists(id) = New List(Of KeyValuePair(Of String, String))
+                lists(id).Add(New KeyValuePair(Of String, String)(sNullToEmpty(rdr(1)), sNullToEmpty(rdr(2))))
+            End While
+        End Using
+        For Each id As Integer In lists.Keys
+            SetComboBoxList(id, lists(id))
         Next
-        SetComboBoxList(-11, statuses)
-        Dim days As New List(Of KeyValuePair(Of String, String))
-        For Each d As DayOfWeek In New DayOfWeek() {DayOfWeek.Monday, DayOfWeek.Tuesday, DayOfWeek.Wednesday, DayOfWeek.Thursday, DayOfWeek.Friday, DayOfWeek.Saturday, DayOfWeek.Sunday}
-            days.Add(New KeyValuePair(Of String, String)(d.ToString(), d.ToString()))
-        Next
-        SetComboBoxList(-143, days)
     End Sub
 
     Private Function ReadList(ByVal sql As String) As List(Of KeyValuePair(Of String, String))
