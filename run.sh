@@ -6,7 +6,8 @@
 # DISPLAY set: the program shows there; otherwise xvfb-run starts a 1400x900 screen.
 set -euo pipefail
 cd "$(dirname "$0")"
-[ -f src/bin/Debug/net48/RenlaRex.exe ] && [ -f stubs/SqlServer/bin/Debug/net48/SqlServer.exe ] || dotnet build RenlaRex.slnx
+[ -f src/bin/Debug/net48/RenlaRex.exe ] || dotnet build src/RenlaRex.vbproj
+[ -f stubs/SqlServer/bin/Debug/net48/SqlServer.exe ] || dotnet build stubs/SqlServer/SqlServer.vbproj
 out=src/bin/Debug/net48
 mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe 14333 "$out/privivo.db" src/Database &
 db=$!

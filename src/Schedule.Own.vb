@@ -255,9 +255,9 @@ Partial Public Class Schedule
         fgSMSMessages.Rows.Count = fgSMSMessages.Rows.Fixed + shown
         For i As Integer = 0 To shown - 1
             Dim r As Integer = fgSMSMessages.Rows.Fixed + i
-            fgSMSMessages(r, 0) = CDate(rows.Rows(i)("message_dt")).ToString("g")
-            fgSMSMessages(r, 1) = sNullToEmpty(rows.Rows(i)("who"))
-            fgSMSMessages(r, 2) = sNullToEmpty(rows.Rows(i)("message"))
+            fgSMSMessages(r, "message_dt") = CDate(rows.Rows(i)("message_dt")).ToString("g")
+            fgSMSMessages(r, "who") = sNullToEmpty(rows.Rows(i)("who"))
+            fgSMSMessages(r, "message") = sNullToEmpty(rows.Rows(i)("message"))
         Next
     End Sub
 End Class

@@ -25,8 +25,12 @@ Namespace Global.SchedulerGlobals
                 page.Tag = patientId
             End If
             If tabColors.Count > 0 Then page.BackColor = tabColors(tabs.TabPages.Count Mod tabColors.Count)
+            ' A form keeps at least its designed size: a smaller page scrolls instead of squeezing it.
+            page.AutoScroll = True
+            page.AutoScrollMinSize = frm.ClientSize
             frm.TopLevel = False
             frm.FormBorderStyle = FormBorderStyle.None
+            frm.Size = page.AutoScrollMinSize
             frm.Dock = DockStyle.Fill
             page.Controls.Add(frm)
             tabs.TabPages.Add(page)
