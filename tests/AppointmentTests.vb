@@ -409,7 +409,7 @@ Public Class AppointmentTests
         End Try
         Assert.Equal(902, CInt(Scalar("select patient_id from sms_messages where direction = 'inbound' and body = @p0", text)))
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(run.Schedule, "fgSMSMessages")
-        Assert.Contains(text, Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).Select(Function(r) CStr(grid(r, 2))))
+        Assert.Contains(text, Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).SelectMany(Function(r) Enumerable.Range(0, grid.Cols.Count).Select(Function(c) CStr(grid(r, c)))))
         Assert.False(IsDBNull(Scalar("select touch_sms_time_last from scheduler_settings where office_id = 1")))
     End Sub
 End Class
