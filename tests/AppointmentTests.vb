@@ -412,4 +412,16 @@ Public Class AppointmentTests
         Assert.Contains(text, Enumerable.Range(grid.Rows.Fixed, grid.Rows.Count - grid.Rows.Fixed).SelectMany(Function(r) Enumerable.Range(0, grid.Cols.Count).Select(Function(c) CStr(grid(r, c)))))
         Assert.False(IsDBNull(Scalar("select touch_sms_time_last from scheduler_settings where office_id = 1")))
     End Sub
+
+    <Fact> Public Sub RemovingARecurringAppointmentAsksOccurrenceOrSeriesAndRemovesTheSeries()
+        Dim id As Integer = Ui.Booked(902, 2, RunningProgram.Day.AddHours(11.25))
+        Dim appt As Appointment = Ui.Shown(run, id)
+        appt.GetRecurrencePattern()
+        Ui.Answering(Sub() sched.RemoveAppointment(appt), other:=Sub(f)
+                                                                   Assert.Equal("Remove Recurring Item", f.Text)
+                                                                   Find(Of RadioButton)(f, "rbSeries").Checked = True
+                                                                   Click(f, "OK_Button")
+                                                               End Sub)
+        Assert.Equal(0, CInt(Scalar("select count(*) from appointments where appointment_id = @p0", id)))
+    End Sub
 End Class

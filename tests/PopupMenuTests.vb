@@ -236,4 +236,29 @@ Public Class PopupMenuTests
         Assert.Equal({"Text messaging is not set up for this office."}, Ui.Answering(Sub() Choose(mnu, "miSendMessage")))
         Assert.Equal(tabs, swglobals.gMdiMainTab.TabPages.Count)
     End Sub
+
+    <Fact> Public Sub AddAppointmentOnAnEmptySlotOpensTheBookingDialog()
+        Dim seen As String = ""
+        Dim mnu As PopupMenu = Opened(Nothing, "Wells, Jamie", RunningProgram.Day.AddHours(16))
+        Ui.Answering(Sub() Choose(mnu, "miOpen"), other:=Sub(f)
+                                                             seen = f.Text & " " & Find(Of ComboBox)(f, "cmbProvider").Text & " " & Find(Of ComboBox)(f, "cmbStart").Text
+                                                             f.Close()
+                                                         End Sub)
+        Assert.Equal("New Appointment Wells, Jamie 4:00 PM", seen)
+    End Sub
+
+    <Fact> Public Sub ViewAppointmentShowsAnArrivedOneReadOnly()
+        Choose(Opened(Ui.Shown(run, Ui.Booked(901, 2, RunningProgram.Day.AddHours(11.75), 1))), "miOpen")
+        Dim view As Form = Application.OpenForms("Appointments")
+        Assert.Equal("View Appointment", view.Text)
+        Assert.Equal("Status: Arrived", Find(Of Windows.Forms.Label)(view, "lblStatus").Text)
+        view.Close()
+    End Sub
+
+    <Fact> Public Sub RemoveAsksFirst()
+        Dim id As Integer = Ui.Booked(901, 2, RunningProgram.Day.AddHours(15.75))
+        Dim mnu As PopupMenu = Opened(Ui.Shown(run, id))
+        Assert.Equal({"Do you wish to remove the selected appointment?"}, Ui.Answering(Sub() Choose(mnu, "miRemove"), DialogResult.Yes))
+        Assert.Equal(0, CInt(Scalar("select count(*) from appointments where appointment_id = @p0", id)))
+    End Sub
 End Class

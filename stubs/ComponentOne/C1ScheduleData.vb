@@ -118,10 +118,10 @@ Namespace Global.C1.C1Schedule
                 Return _pattern IsNot Nothing
             End Get
         End Property
-        ' Occurrences are not expanded: an appointment is its own series, so it has no parent.
+        ' Occurrences are not expanded: a recurring appointment is its own series, so it is its own parent.
         Public ReadOnly Property ParentRecurrence As Appointment
             Get
-                Return Nothing
+                Return If(_pattern Is Nothing, Nothing, Me)
             End Get
         End Property
         Public ReadOnly Property RecurrenceState As RecurrenceStateEnum
