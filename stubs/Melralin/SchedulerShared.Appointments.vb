@@ -89,7 +89,7 @@ Namespace Global.SchedulerShared
 
         Protected Overrides Sub OnLoad(ByVal e As EventArgs)
             MyBase.OnLoad(e)
-            gAppointmentFormOpen = True
+            If _mode > 0 Then gAppointmentFormOpen = True
             If _apptId > 0 Then
                 Dim t As DataTable = Table("select a.patient_id, a.case_id, a.provider_id, a.visit_type_id, a.service_type_id, a.start_dt, a.end_dt, a.subject, a.body, a.properties, s.description status, p.last_name + ', ' + p.first_name patient_name " &
                     "from appointments a left join appointment_status s on s.status_id = a.status_id left join patient p on p.patient_id = a.patient_id where a.appointment_id = @id", "@id", _apptId)
@@ -123,7 +123,7 @@ Namespace Global.SchedulerShared
         End Sub
 
         Protected Overrides Sub OnFormClosed(ByVal e As FormClosedEventArgs)
-            gAppointmentFormOpen = False
+            If _mode > 0 Then gAppointmentFormOpen = False
             MyBase.OnFormClosed(e)
         End Sub
 
