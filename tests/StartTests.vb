@@ -46,7 +46,7 @@ Public Class StartTests
 
     ''' <summary>Types into the Logon and presses its Logon button (Cancel after a refusal); the press
     ''' comes after the timer's tick, so that a message box it opens is answered too.</summary>
-    Private Shared Function LogOn(ByVal userName As String, ByVal password As String) As Action(Of Form)
+    Friend Shared Function LogOn(ByVal userName As String, ByVal password As String) As Action(Of Form)
         Dim tried As Boolean = False
         Return Sub(f)
                    Dim button As String = If(tried, "btnCancel", "btnOk")
