@@ -4,8 +4,7 @@ Imports Melralin.Solutions.globals
 Imports Melralin.Solutions.swdbhelper
 Imports RenlaRex
 
-''' <summary>The program as a user starts it (standalone, logged on as admin) with the Scheduler tab
-''' loaded, two providers and today's appointments for them.</summary>
+''' <summary>The running program's Scheduler tab with two providers and today's appointments for them.</summary>
 Public Class OpenScheduler
     Implements IDisposable
     Public ReadOnly Main As Main
@@ -15,32 +14,23 @@ Public Class OpenScheduler
 
     Public Sub New()
         TestDatabase.Start()
-        TestDatabase.WriteProgramConfig(True)
-        Sql("if not exists (select 1 from providers where provider_id = 2) insert into providers (provider_id, first_name, last_name, status, seq_no) values (2, 'Jamie', 'Lee', 'Active', 2)")
-        Sql("if not exists (select 1 from patient where patient_id = 911) insert into patient (patient_id, first_name, last_name, phone_1) values (911, 'Cora', 'Startfield', '(217) 555-0191')")
-        Sql("if not exists (select 1 from cases where case_id = 911) insert into cases (case_id, patient_id, case_description) values (911, 911, 'Neck')")
+        FormsUi.Exec("if not exists (select 1 from providers where provider_id = 2) insert into providers (provider_id, first_name, last_name, status, seq_no) values (2, 'Jamie', 'Lee', 'Active', 2)")
+        FormsUi.Exec("if not exists (select 1 from patient where patient_id = 911) insert into patient (patient_id, first_name, last_name, phone_1) values (911, 'Cora', 'Startfield', '(217) 555-0191')")
+        FormsUi.Exec("if not exists (select 1 from cases where case_id = 911) insert into cases (case_id, patient_id, case_description) values (911, 911, 'Neck')")
         Today1 = Book(1, 1, Today.AddHours(9))
         Today2 = Book(2, 2, Today.AddHours(10))
         Other = Book(2, 1, OtherDay.AddHours(11))
-        swglobals.gRunStandAlone = True
-        swglobals.gbLogonOk = False
-        Dim opened As Main = Nothing
-        StartTests.Answering(Sub() opened = New Main(), StartTests.LogOn("admin", "admin"))
-        Main = opened
+        Main = MainMenuTests.OpenMain()
         Main.Size = New Size(1400, 900)
-        Assert.Empty(StartTests.Answering(Sub() Main.Show()))
         Schedule = CType(SchedulerGlobals.globals.gSchedulerForm, Schedule)
+        Schedule.LoadAppointments(Today.ToString(), Today.AddDays(1).ToString(), 1)
         CType(Schedule.GetType().GetProperty("tRefreshTimer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Schedule), Timer).Stop()
-    End Sub
-
-    Public Shared Sub Sql(ByVal text As String, ByVal ParamArray values() As Object)
-        dbHelper.ExecuteNonQuery(swglobals.gDBConnection3, CommandType.Text, text, values.Select(Function(v, i) New SqlClient.SqlParameter("@p" & i, v)).ToArray())
     End Sub
 
     ''' <summary>A 30-minute appointment of patient 911 (case 911) in a provider's column, with a service type; its id.</summary>
     Private Shared Function Book(ByVal providerId As Integer, ByVal serviceTypeId As Integer, ByVal start As Date) As Integer
         Dim id As Integer = swglobals.GetKey("appointments", "appointment_id")
-        Sql("insert into appointments (appointment_id, patient_id, case_id, provider_id, visit_type_id, service_type_id, office_id, start_dt, end_dt, subject, body) values (@p0, 911, 911, @p1, 1, @p2, 1, @p3, @p4, 'Startfield, Cora', '')",
+        FormsUi.Exec("insert into appointments (appointment_id, patient_id, case_id, provider_id, visit_type_id, service_type_id, office_id, start_dt, end_dt, subject, body) values (@p0, 911, 911, @p1, 1, @p2, 1, @p3, @p4, 'Startfield, Cora', '')",
             id, providerId, serviceTypeId, start, start.AddMinutes(30))
         Return id
     End Function
@@ -58,11 +48,12 @@ Public Class OpenScheduler
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Main.Dispose()
+        SchedulerGlobals.globals.gScheduler.GoToDate(Today)
     End Sub
 End Class
 
 ' The Schedule tab's load, patient panel, navigation, views, grouping and provider filter (Schedule.2/3/4/9.vb).
+<Collection("Main window")>
 Public Class ScheduleTests
     Implements IClassFixture(Of OpenScheduler)
     Private ReadOnly run As OpenScheduler
@@ -85,10 +76,7 @@ Public Class ScheduleTests
         Assert.Equal(2, CInt(run.Shown(run.Today2).Links(0).Key(0)))
         Assert.Null(run.Shown(run.Other))
         Assert.Contains("Lee, Jamie", sched.GroupItems.Select(Function(g) g.DisplayName))
-        Dim scheduled = dbHelper.ExecuteReader(swglobals.gDBConnection3, CommandType.Text, "select count(*) from appointments where start_dt between @p0 and @p1", New SqlClient.SqlParameter("@p0", Today), New SqlClient.SqlParameter("@p1", Today.AddDays(1)))
-        scheduled.Read()
-        Dim count As Integer = scheduled.GetInt32(0)
-        scheduled.Close()
+        Dim count = FormsUi.Scalar("select count(*) from appointments where start_dt between @p0 and @p1", Today, Today.AddDays(1))
         Assert.Equal(count.ToString(), run.Control(Of Windows.Forms.Label)("lblScheduledCount").Text)
     End Sub
 

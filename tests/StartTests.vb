@@ -4,9 +4,12 @@ Imports RenlaRex
 
 ' The two ways the program starts (Main.New): standalone through its own Logon, and as the host
 ' program launches it with Mode4x4 arguments; and their refusals.
+<Collection("Main window")>
 Public Class StartTests
     Implements IDisposable
     Private main As Main
+    ' The globals a start sets (windows, menus, connections...), put back afterwards for the other tests' running program.
+    Private ReadOnly saved As List(Of Tuple(Of Reflection.FieldInfo, Object)) = {GetType(swglobals), GetType(SchedulerGlobals.globals)}.SelectMany(Function(t) t.GetFields(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static)).Select(Function(f) Tuple.Create(f, f.GetValue(Nothing))).ToList()
 
     Public Sub New()
         TestDatabase.Start()
@@ -15,6 +18,9 @@ Public Class StartTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If main IsNot Nothing Then main.Dispose()
+        For Each s In saved
+            s.Item1.SetValue(Nothing, s.Item2)
+        Next
     End Sub
 
     ''' <summary>Runs act while a timer answers the dialogs it opens: a message box is closed and its
