@@ -49,19 +49,17 @@ Namespace Global.SchedulerGlobals
 
         ''' <summary>A copy of the visit-type label with this id, so that colouring one appointment leaves the others as they are.</summary>
         Public Function GetLabelCollectionItem(ByVal id As Integer, ByVal labels As C1.C1Schedule.LabelCollection) As C1.C1Schedule.Label
-            Dim found As C1.C1Schedule.Label = GetCollectionItem(id, labels)
-            If found Is Nothing Then Return Nothing
-            Dim copy As New C1.C1Schedule.Label(id)
-            copy.Text = found.Text
-            copy.Color = found.Color
-            Return copy
+            Return CopyOf(GetCollectionItem(id, labels), New C1.C1Schedule.Label(id))
         End Function
 
         ''' <summary>A copy of the appointment status with this id (see GetLabelCollectionItem).</summary>
         Public Function GetStatusCollectionItem(ByVal id As Integer, ByVal statuses As C1.C1Schedule.StatusCollection) As C1.C1Schedule.Status
-            Dim found As C1.C1Schedule.Status = GetCollectionItem(id, statuses)
+            Return CopyOf(GetCollectionItem(id, statuses), New C1.C1Schedule.Status(id))
+        End Function
+
+        Private Function CopyOf(Of T As C1.C1Schedule.BasePersistableObject)(ByVal item As Object, ByVal copy As T) As T
+            Dim found As C1.C1Schedule.BasePersistableObject = item
             If found Is Nothing Then Return Nothing
-            Dim copy As New C1.C1Schedule.Status(id)
             copy.Text = found.Text
             copy.Color = found.Color
             Return copy
