@@ -273,10 +273,10 @@ Partial Public Class ScheduleSettings
                 cmbEndTime.Text = dtNullToEmpty(dr.Item("end_time")).ToString("hh:mm tt")
                 cmbStartTime.Text = dtNullToEmpty(dr.Item("start_time")).ToString("hh:mm tt")
 
-                ' Ordinal 82 is payment_category_id. The stored number is applied directly as the
-                ' combo's SelectedIndex. NULL gives -1, which clears the selection.
+                ' Ordinal 82 is payment_category_id. Its position in CategoryId is the combo's
+                ' SelectedIndex. NULL, or an id not listed, gives -1, which clears the selection.
                 If Not dr.IsDBNull(82) Then
-                    cmbCategories.SelectedIndex = intNullToEmpty(dr.Item("payment_category_id"))
+                    cmbCategories.SelectedIndex = CategoryId.IndexOf(dr.Item("payment_category_id"))
                 Else
                     cmbCategories.SelectedIndex = -1
                 End If

@@ -18,7 +18,7 @@ Partial Public Class Schedule
     End Sub
     Private Sub LoadComboBoxStaticValues()
     End Sub
-    Private Sub InitScheduleSettings()
+    Friend Sub InitScheduleSettings()
     End Sub
     Private Sub InitMainProvider()
     End Sub
@@ -31,10 +31,6 @@ Partial Public Class Schedule
     Private Sub CheckForReminders()
     End Sub
     Private Sub UpdateSMSMesagesPanel(ByRef conn As System.Data.SqlClient.SqlConnection)
-    End Sub
-End Class
-Partial Public Class ScheduleSettings
-    Private Sub SaveForm()
     End Sub
 End Class
 Partial Public Class ENotifyRegister
