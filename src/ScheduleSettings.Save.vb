@@ -90,9 +90,12 @@ Partial Public Class ScheduleSettings
         s("enable_txt_confirmations") = yn(cbEnableTextConfirmations.Checked)
         s("reminder_subject") = txtReminderSubject.Text
         s("reminder_msg") = txtReminderMessage.Text
-        s("birthday_subject") = txtBirthdaySubject.Text
-        s("birthday_msg") = txtBirthdayMessage.Text
-        s("send_bday_text_on") = cmbSendBdayTextOn.Text
+        ' The Birthdays sub-tab is there only with Twilio (see New).
+        If gTwilioEnabled Then
+            s("birthday_subject") = txtBirthdaySubject.Text
+            s("birthday_msg") = txtBirthdayMessage.Text
+            s("send_bday_text_on") = cmbSendBdayTextOn.Text
+        End If
 
         'Panel display: the hidden boxes first, then the grid's ticks for the columns it lists
         s("address_in_panel") = yn(cbPatientAddress.Checked)

@@ -1,0 +1,184 @@
+Imports System.Data.SqlClient
+Imports Xunit
+Imports Melralin.Solutions.globals
+Imports Melralin.Solutions.swdbhelper
+Imports RenlaRex
+
+' Schedule Settings (jobs.md section 4), opened as Main's Administration > Schedule > Settings opens it.
+' Each test puts office 1's settings row and the panel order back as it found them.
+Public Class ScheduleSettingsTests
+    Implements IDisposable
+
+    Private ReadOnly saved As New DataTable
+    Private ReadOnly sched As New Schedule
+
+    Public Sub New()
+        TestDatabase.Start()
+        Using dr = dbHelper.ExecuteReader(swglobals.gDBConnection3, CommandType.Text, "select * from scheduler_settings where office_id = 1")
+            saved.Load(dr)
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim cols = saved.Columns.Cast(Of DataColumn).Where(Function(c) c.ColumnName <> "office_id").ToList
+        dbHelper.ExecuteNonQuery(swglobals.gDBConnection3, CommandType.Text, "update scheduler_settings set " & String.Join(", ", cols.Select(Function(c, i) c.ColumnName & " = @p" & i)) & " where office_id = 1",
+                                 cols.Select(Function(c, i) New SqlParameter("@p" & i, saved.Rows(0)(c))).ToArray)
+        sched.Dispose()
+    End Sub
+
+    ''' <summary>New ScheduleSettings(gScheduler) with the Schedule's calendar, shown so its Load runs.</summary>
+    Private Function Open() As Form
+        SchedulerGlobals.globals.gScheduler = C(sched, "C1Schedule1")
+        Dim f As New ScheduleSettings(SchedulerGlobals.globals.gScheduler)
+        f.Show()
+        Return f
+    End Function
+
+    Private Shared Function C(ByVal f As Control, ByVal name As String) As Object
+        Return f.Controls.Find(name, True)(0)
+    End Function
+
+    ''' <summary>Brings the button's tab to the front, as a user does before clicking it, and clicks it.</summary>
+    Private Shared Sub Click(ByVal f As Form, ByVal name As String)
+        Dim b As Button = C(f, name)
+        Dim p As Control = b
+        Do Until p Is f
+            If TypeOf p Is C1.Win.C1Command.C1DockingTabPage Then CType(p.Parent, Object).SelectedTab = p
+            p = p.Parent
+        Loop
+        b.PerformClick()
+    End Sub
+
+    ''' <summary>Calls a control's protected On... method, as a user's key or click would.</summary>
+    Private Shared Sub Raise(ByVal ctl As Control, ByVal method As String, ByVal e As EventArgs)
+        ctl.GetType.GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType}, Nothing).Invoke(ctl, {e})
+    End Sub
+
+    ''' <summary>Runs act while a timer answers each dialog it opens: message boxes with reply (their texts are
+    ''' returned), any other modal form with other.</summary>
+    Private Shared Function Answering(ByVal act As Action, Optional ByVal reply As DialogResult = DialogResult.OK, Optional ByVal other As Action(Of Form) = Nothing) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each d As Form In Application.OpenForms.Cast(Of Form).ToList.Where(Function(x) x.Modal)
+                                   Dim text = d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                   If text IsNot Nothing Then
+                                       texts.Add(CStr(text.GetValue(d)))
+                                       d.DialogResult = reply
+                                   ElseIf other IsNot Nothing Then
+                                       other(d)
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            act()
+        Finally
+            t.Dispose()
+        End Try
+        Return texts
+    End Function
+
+    Private Shared Function Value(ByVal sql As String, ByVal ParamArray p() As SqlParameter) As Object
+        Using dr = dbHelper.ExecuteReader(swglobals.gDBConnection3, CommandType.Text, sql, p)
+            dr.Read()
+            Return dr(0)
+        End Using
+    End Function
+
+    Private Shared Function Setting(ByVal col As String) As Object
+        Return Value("select " & col & " from scheduler_settings where office_id = 1")
+    End Function
+
+    Private Shared Function Save(ByVal f As Form) As List(Of String)
+        Return Answering(Sub() CType(C(f, "swButtonSave"), Button).PerformClick())
+    End Function
+
+    <Fact> Public Sub ChangedSettingsAreSavedAndShownOnReopenAndOnTheSchedule()
+        Dim f = Open()
+        C(f, "cmbStartTime").Text = "07:00 AM"
+        C(f, "cmbEndTime").Text = "08:00 PM"
+        C(f, "cmbScheduleTimeInterval").Text = "30"
+        C(f, "cmbMondayStartTime").Text = "09:00 AM"
+        C(f, "cmbMondayEndTime").Text = "05:00 PM"
+        C(f, "txtReminderMessage").Text = "See you soon, <FirstName>"
+        Assert.Empty(Save(f))
+        f.Close()
+        f = Open()
+        Assert.Equal("07:00 AM", C(f, "cmbStartTime").Text)
+        Assert.Equal("08:00 PM", C(f, "cmbEndTime").Text)
+        Assert.Equal("30", C(f, "cmbScheduleTimeInterval").Text)
+        Assert.Equal("09:00 AM", C(f, "cmbMondayStartTime").Text)
+        Assert.Equal("05:00 PM", C(f, "cmbMondayEndTime").Text)
+        Assert.Equal("See you soon, <FirstName>", C(f, "txtReminderMessage").Text)
+        f.Close()
+        Assert.Equal(TimeSpan.FromHours(7), SchedulerGlobals.globals.gScheduler.CalendarInfo.StartDayTime)
+        Assert.Equal(TimeSpan.FromMinutes(30), SchedulerGlobals.globals.gScheduler.CalendarInfo.TimeScale)
+    End Sub
+
+    <Fact> Public Sub RefreshIntervalUnder15SecondsIsRefused()
+        Dim f = Open()
+        C(f, "txtSchedulerRefreshTimer").Text = "10"
+        Assert.Equal({"Please enter a scheduler refresh time at 15 seconds or greater before proceeding."}, Save(f))
+        f.Close()
+        Assert.Equal(saved.Rows(0)("scheduler_refresh_timer"), Setting("scheduler_refresh_timer"))
+    End Sub
+
+    <Fact> Public Sub CheckedWeekdayWithoutItsEndTimeIsRefused()
+        Dim f = Open()
+        C(f, "cbSaturday").Checked = True
+        C(f, "cmbSaturdayStartTime").Text = "09:00 AM"
+        Assert.Equal({"Please select an end time for Saturday before proceeding."}, Save(f))
+        f.Close()
+        Assert.Equal("N", Setting("saturday"))
+    End Sub
+
+    <Fact> Public Sub TemplateVariableGoesInAtTheCaret()
+        Dim f = Open()
+        Dim msg As TextBox = C(f, "txtReminderMessage")
+        msg.Text = "Dear , see you soon"
+        Raise(msg, "OnEnter", EventArgs.Empty)
+        msg.Select(5, 0)
+        Dim link As LinkLabel = C(f, "LnkFirstLastName")
+        Raise(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0)))
+        Assert.Equal("Dear <FirstLastName>, see you soon", msg.Text)
+        f.Close()
+    End Sub
+
+    <Fact> Public Sub PanelItemsMoveAtOnceAndTicksAreSaved()
+        Dim seq = Function(col As String) Value("select seq_no from scheduler_panel_seq where col_name = @c", New SqlParameter("@c", col))
+        Dim f = Open()
+        Dim grid As Object = C(f, "fgPanelInformation")
+        Assert.Equal("address_in_panel", grid(1, "col_name"))
+        grid.Select(1, 0)
+        Click(f, "btnDown")
+        Assert.Equal("phone_in_panel", grid(1, "col_name"))
+        Assert.Equal(2, seq("address_in_panel"))
+        Assert.Equal(1, seq("phone_in_panel"))
+        grid.Select(2, 0)
+        Click(f, "btnUp")
+        Assert.Equal(1, seq("address_in_panel"))
+        grid.Select(1, 0)
+        Raise(grid, "OnKeyDown", New KeyEventArgs(Keys.Space))
+        Assert.Equal("Y", Setting("address_in_panel"))
+        Assert.Empty(Save(f))
+        f.Close()
+        Assert.Equal("N", Setting("address_in_panel"))
+    End Sub
+
+    <Fact> Public Sub MiscPurchasePatientIsChosenThroughPatientSearch()
+        Dim id As Integer = swglobals.GetKey("patient", "patient_id")
+        dbHelper.ExecuteNonQuery(swglobals.gDBConnection3, CommandType.Text, "insert into patient (patient_id, first_name, last_name) values (@id, 'Walk', 'Inbuyer')", New SqlParameter("@id", id))
+        Dim f = Open()
+        Answering(Sub() Click(f, "pbPatientSearch"), other:=Sub(search)
+                                                                                          C(search, "txtSearch").Text = "Inbuyer, Walk"
+                                                                                          CType(C(search, "btnSearch"), Button).PerformClick()
+                                                                                          CType(C(search, "btnSelect"), Button).PerformClick()
+                                                                                      End Sub)
+        Assert.Equal("Inbuyer, Walk", C(f, "txtMiscPatientName").Text)
+        Assert.Empty(Save(f))
+        f.Close()
+        Assert.Equal(id, Setting("misc_patient_id"))
+    End Sub
+
+End Class
