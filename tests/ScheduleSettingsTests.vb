@@ -181,4 +181,24 @@ Public Class ScheduleSettingsTests
         Assert.Equal(id, Setting("misc_patient_id"))
     End Sub
 
+    <Fact> Public Sub WithMultiOfficeTheOfficesOwnRowIsSaved()
+        Dim office As Integer = swglobals.gSystemOfficeId
+        swglobals.gEnableMultiOffice = True
+        swglobals.gSystemOfficeId = 902
+        Try
+            Dim f = Open()
+            C(f, "cmbStartTime").Text = "09:00 AM"
+            C(f, "cmbEndTime").Text = "03:00 PM"
+            C(f, "cmbWalkInVisitType").SelectedIndex = 0
+            Assert.Empty(Save(f))
+            f.Close()
+            Assert.Equal(#9:00:00 AM#.TimeOfDay, CDate(Value("select start_time from scheduler_settings where office_id = 902")).TimeOfDay)
+            Assert.Equal(saved.Rows(0)("start_time"), Setting("start_time"))
+        Finally
+            swglobals.gEnableMultiOffice = False
+            swglobals.gSystemOfficeId = office
+            dbHelper.ExecuteNonQuery(swglobals.gDBConnection3, CommandType.Text, "delete from scheduler_settings where office_id = 902")
+        End Try
+    End Sub
+
 End Class
