@@ -4,16 +4,16 @@ Imports Melralin.Solutions.globals
 Imports Melralin.Solutions.swdbhelper
 Imports RenlaRex
 
-' Schedule Settings (jobs.md section 4), opened as Main's Administration > Schedule > Settings opens it.
-' Each test puts office 1's settings row and the panel order back as it found them.
+' Schedule Settings (jobs.md section 4), opened from the running Main's Administration > Schedule > Settings.
+' Each test puts office 1's settings row back as it found it and has the Schedule read it again.
+<Collection("Main window")>
 Public Class ScheduleSettingsTests
     Implements IDisposable
 
     Private ReadOnly saved As New DataTable
-    Private ReadOnly sched As New Schedule
 
     Public Sub New()
-        TestDatabase.Start()
+        MainMenuTests.OpenMain()
         Using dr = dbHelper.ExecuteReader(swglobals.gDBConnection3, CommandType.Text, "select * from scheduler_settings where office_id = 1")
             saved.Load(dr)
         End Using
@@ -23,16 +23,35 @@ Public Class ScheduleSettingsTests
         Dim cols = saved.Columns.Cast(Of DataColumn).Where(Function(c) c.ColumnName <> "office_id").ToList
         dbHelper.ExecuteNonQuery(swglobals.gDBConnection3, CommandType.Text, "update scheduler_settings set " & String.Join(", ", cols.Select(Function(c, i) c.ColumnName & " = @p" & i)) & " where office_id = 1",
                                  cols.Select(Function(c, i) New SqlParameter("@p" & i, saved.Rows(0)(c))).ToArray)
-        sched.Dispose()
+        Dim sched As Object = SchedulerGlobals.globals.gSchedulerForm
+        sched.GetType.GetMethod("InitScheduleSettings", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(sched, Nothing)
     End Sub
 
-    ''' <summary>New ScheduleSettings(gScheduler) with the Schedule's calendar, shown so its Load runs.</summary>
-    Private Function Open() As Form
-        SchedulerGlobals.globals.gScheduler = C(sched, "C1Schedule1")
-        Dim f As New ScheduleSettings(SchedulerGlobals.globals.gScheduler)
-        f.Show()
-        Return f
-    End Function
+    ''' <summary>Clicks Main's Administration > Schedule > Settings; use works on the Settings dialog, which is closed after.</summary>
+    Private Shared Sub OpenSettings(ByVal use As Action(Of Form))
+        Dim failure As Exception = Nothing
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim f = Application.OpenForms.OfType(Of ScheduleSettings).FirstOrDefault(Function(x) x.Visible)
+                               If f Is Nothing Then Return
+                               t.Stop()
+                               Try
+                                   use(f)
+                               Catch ex As Exception
+                                   failure = ex
+                               Finally
+                                   f.Close()
+                               End Try
+                           End Sub
+        t.Start()
+        Dim menu = MainMenuTests.OpenMain().Controls.OfType(Of MenuStrip).SelectMany(Function(m) m.Items.OfType(Of ToolStripMenuItem))
+        For Each name In {"AdministrationToolStripMenuItem", "ScheduleSettingsToolStripMenuItem", "SettingsToolStripMenuItem"}
+            Dim item = menu.Single(Function(i) i.Name = name)
+            If name = "SettingsToolStripMenuItem" Then item.PerformClick() Else menu = item.DropDownItems.OfType(Of ToolStripMenuItem)()
+        Next
+        t.Dispose()
+        If failure IsNot Nothing Then Throw New Exception("In Settings: " & failure.Message, failure)
+    End Sub
 
     Private Shared Function C(ByVal f As Control, ByVal name As String) As Object
         Return f.Controls.Find(name, True)(0)
@@ -60,7 +79,7 @@ Public Class ScheduleSettingsTests
         Dim texts As New List(Of String)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
-                               For Each d As Form In Application.OpenForms.Cast(Of Form).ToList.Where(Function(x) x.Modal)
+                               For Each d As Form In Application.OpenForms.Cast(Of Form).ToList.Where(Function(x) x.Modal AndAlso Not TypeOf x Is ScheduleSettings)
                                    Dim text = d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                    If text IsNot Nothing Then
                                        texts.Add(CStr(text.GetValue(d)))
@@ -95,89 +114,95 @@ Public Class ScheduleSettingsTests
     End Function
 
     <Fact> Public Sub ChangedSettingsAreSavedAndShownOnReopenAndOnTheSchedule()
-        Dim f = Open()
-        C(f, "cmbStartTime").Text = "07:00 AM"
-        C(f, "cmbEndTime").Text = "08:00 PM"
-        C(f, "cmbScheduleTimeInterval").Text = "30"
-        C(f, "cmbMondayStartTime").Text = "09:00 AM"
-        C(f, "cmbMondayEndTime").Text = "05:00 PM"
-        C(f, "txtReminderMessage").Text = "See you soon, <FirstName>"
-        Assert.Empty(Save(f))
-        f.Close()
-        f = Open()
-        Assert.Equal("07:00 AM", C(f, "cmbStartTime").Text)
-        Assert.Equal("08:00 PM", C(f, "cmbEndTime").Text)
-        Assert.Equal("30", C(f, "cmbScheduleTimeInterval").Text)
-        Assert.Equal("09:00 AM", C(f, "cmbMondayStartTime").Text)
-        Assert.Equal("05:00 PM", C(f, "cmbMondayEndTime").Text)
-        Assert.Equal("See you soon, <FirstName>", C(f, "txtReminderMessage").Text)
-        f.Close()
+        Dim messages As List(Of String) = Nothing
+        OpenSettings(Sub(f)
+                         C(f, "cmbStartTime").Text = "07:00 AM"
+                         C(f, "cmbEndTime").Text = "08:00 PM"
+                         C(f, "cmbScheduleTimeInterval").Text = "30"
+                         C(f, "cmbMondayStartTime").Text = "09:00 AM"
+                         C(f, "cmbMondayEndTime").Text = "05:00 PM"
+                         C(f, "txtReminderMessage").Text = "See you soon, <FirstName>"
+                         messages = Save(f)
+                     End Sub)
+        Assert.Empty(messages)
+        OpenSettings(Sub(f)
+                         Assert.Equal("07:00 AM", C(f, "cmbStartTime").Text)
+                         Assert.Equal("08:00 PM", C(f, "cmbEndTime").Text)
+                         Assert.Equal("30", C(f, "cmbScheduleTimeInterval").Text)
+                         Assert.Equal("09:00 AM", C(f, "cmbMondayStartTime").Text)
+                         Assert.Equal("05:00 PM", C(f, "cmbMondayEndTime").Text)
+                         Assert.Equal("See you soon, <FirstName>", C(f, "txtReminderMessage").Text)
+                     End Sub)
         Assert.Equal(TimeSpan.FromHours(7), SchedulerGlobals.globals.gScheduler.CalendarInfo.StartDayTime)
         Assert.Equal(TimeSpan.FromMinutes(30), SchedulerGlobals.globals.gScheduler.CalendarInfo.TimeScale)
     End Sub
 
     <Fact> Public Sub RefreshIntervalUnder15SecondsIsRefused()
-        Dim f = Open()
-        C(f, "txtSchedulerRefreshTimer").Text = "10"
-        Assert.Equal({"Please enter a scheduler refresh time at 15 seconds or greater before proceeding."}, Save(f))
-        f.Close()
+        Dim messages As List(Of String) = Nothing
+        OpenSettings(Sub(f)
+                         C(f, "txtSchedulerRefreshTimer").Text = "10"
+                         messages = Save(f)
+                     End Sub)
+        Assert.Equal({"Please enter a scheduler refresh time at 15 seconds or greater before proceeding."}, messages)
         Assert.Equal(saved.Rows(0)("scheduler_refresh_timer"), Setting("scheduler_refresh_timer"))
     End Sub
 
     <Fact> Public Sub CheckedWeekdayWithoutItsEndTimeIsRefused()
-        Dim f = Open()
-        C(f, "cbSaturday").Checked = True
-        C(f, "cmbSaturdayStartTime").Text = "09:00 AM"
-        Assert.Equal({"Please select an end time for Saturday before proceeding."}, Save(f))
-        f.Close()
+        Dim messages As List(Of String) = Nothing
+        OpenSettings(Sub(f)
+                         C(f, "cbSaturday").Checked = True
+                         C(f, "cmbSaturdayStartTime").Text = "09:00 AM"
+                         messages = Save(f)
+                     End Sub)
+        Assert.Equal({"Please select an end time for Saturday before proceeding."}, messages)
         Assert.Equal("N", Setting("saturday"))
     End Sub
 
     <Fact> Public Sub TemplateVariableGoesInAtTheCaret()
-        Dim f = Open()
-        Dim msg As TextBox = C(f, "txtReminderMessage")
-        msg.Text = "Dear , see you soon"
-        Raise(msg, "OnEnter", EventArgs.Empty)
-        msg.Select(5, 0)
-        Dim link As LinkLabel = C(f, "LnkFirstLastName")
-        Raise(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0)))
-        Assert.Equal("Dear <FirstLastName>, see you soon", msg.Text)
-        f.Close()
+        OpenSettings(Sub(f)
+                         Dim msg As TextBox = C(f, "txtReminderMessage")
+                         msg.Text = "Dear , see you soon"
+                         Raise(msg, "OnEnter", EventArgs.Empty)
+                         msg.Select(5, 0)
+                         Dim link As LinkLabel = C(f, "LnkFirstLastName")
+                         Raise(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0)))
+                         Assert.Equal("Dear <FirstLastName>, see you soon", msg.Text)
+                     End Sub)
     End Sub
 
     <Fact> Public Sub PanelItemsMoveAtOnceAndTicksAreSaved()
         Dim seq = Function(col As String) Value("select seq_no from scheduler_panel_seq where col_name = @c", New SqlParameter("@c", col))
-        Dim f = Open()
-        Dim grid As Object = C(f, "fgPanelInformation")
-        Assert.Equal("address_in_panel", grid(1, "col_name"))
-        grid.Select(1, 0)
-        Click(f, "btnDown")
-        Assert.Equal("phone_in_panel", grid(1, "col_name"))
-        Assert.Equal(2, seq("address_in_panel"))
-        Assert.Equal(1, seq("phone_in_panel"))
-        grid.Select(2, 0)
-        Click(f, "btnUp")
-        Assert.Equal(1, seq("address_in_panel"))
-        grid.Select(1, 0)
-        Raise(grid, "OnKeyDown", New KeyEventArgs(Keys.Space))
-        Assert.Equal("Y", Setting("address_in_panel"))
-        Assert.Empty(Save(f))
-        f.Close()
+        OpenSettings(Sub(f)
+                         Dim grid As Object = C(f, "fgPanelInformation")
+                         Assert.Equal("address_in_panel", grid(1, "col_name"))
+                         grid.Select(1, 0)
+                         Click(f, "btnDown")
+                         Assert.Equal("phone_in_panel", grid(1, "col_name"))
+                         Assert.Equal(2, seq("address_in_panel"))
+                         Assert.Equal(1, seq("phone_in_panel"))
+                         grid.Select(2, 0)
+                         Click(f, "btnUp")
+                         Assert.Equal(1, seq("address_in_panel"))
+                         grid.Select(1, 0)
+                         Raise(grid, "OnKeyDown", New KeyEventArgs(Keys.Space))
+                         Assert.Equal("Y", Setting("address_in_panel"))
+                         Assert.Empty(Save(f))
+                     End Sub)
         Assert.Equal("N", Setting("address_in_panel"))
     End Sub
 
     <Fact> Public Sub MiscPurchasePatientIsChosenThroughPatientSearch()
         Dim id As Integer = swglobals.GetKey("patient", "patient_id")
         dbHelper.ExecuteNonQuery(swglobals.gDBConnection3, CommandType.Text, "insert into patient (patient_id, first_name, last_name) values (@id, 'Walk', 'Inbuyer')", New SqlParameter("@id", id))
-        Dim f = Open()
-        Answering(Sub() Click(f, "pbPatientSearch"), other:=Sub(search)
-                                                                                          C(search, "txtSearch").Text = "Inbuyer, Walk"
-                                                                                          CType(C(search, "btnSearch"), Button).PerformClick()
-                                                                                          CType(C(search, "btnSelect"), Button).PerformClick()
-                                                                                      End Sub)
-        Assert.Equal("Inbuyer, Walk", C(f, "txtMiscPatientName").Text)
-        Assert.Empty(Save(f))
-        f.Close()
+        OpenSettings(Sub(f)
+                         Answering(Sub() Click(f, "pbPatientSearch"), other:=Sub(search)
+                                                                                 C(search, "txtSearch").Text = "Inbuyer, Walk"
+                                                                                 CType(C(search, "btnSearch"), Button).PerformClick()
+                                                                                 CType(C(search, "btnSelect"), Button).PerformClick()
+                                                                             End Sub)
+                         Assert.Equal("Inbuyer, Walk", C(f, "txtMiscPatientName").Text)
+                         Assert.Empty(Save(f))
+                     End Sub)
         Assert.Equal(id, Setting("misc_patient_id"))
     End Sub
 
@@ -186,12 +211,12 @@ Public Class ScheduleSettingsTests
         swglobals.gEnableMultiOffice = True
         swglobals.gSystemOfficeId = 902
         Try
-            Dim f = Open()
-            C(f, "cmbStartTime").Text = "09:00 AM"
-            C(f, "cmbEndTime").Text = "03:00 PM"
-            C(f, "cmbWalkInVisitType").SelectedIndex = 0
-            Assert.Empty(Save(f))
-            f.Close()
+            OpenSettings(Sub(f)
+                             C(f, "cmbStartTime").Text = "09:00 AM"
+                             C(f, "cmbEndTime").Text = "03:00 PM"
+                             C(f, "cmbWalkInVisitType").SelectedIndex = 0
+                             Assert.Empty(Save(f))
+                         End Sub)
             Assert.Equal(#9:00:00 AM#.TimeOfDay, CDate(Value("select start_time from scheduler_settings where office_id = 902")).TimeOfDay)
             Assert.Equal(saved.Rows(0)("start_time"), Setting("start_time"))
         Finally
