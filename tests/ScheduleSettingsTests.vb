@@ -226,4 +226,54 @@ Public Class ScheduleSettingsTests
         End Try
     End Sub
 
+    ''' <summary>A provider with an e-mail and an appointment of theirs tomorrow, removed (with their queue rows) after use.</summary>
+    Private Shared Sub WithFutureAppointment(ByVal use As Action(Of Integer, String))
+        Dim prov As Integer = swglobals.GetKey("providers", "provider_id"), appt As Integer = swglobals.GetKey("appointments", "appointment_id")
+        Dim email As String = "sync" & prov & "@renlarex.example"
+        dbHelper.ExecuteNonQuery(swglobals.gDBConnection3, CommandType.Text, "insert into providers (provider_id, first_name, last_name, status, email_address) values (@p, 'Sync', 'Tester', 'InActive', @e)", New SqlParameter("@p", prov), New SqlParameter("@e", email))
+        dbHelper.ExecuteNonQuery(swglobals.gDBConnection3, CommandType.Text, "insert into appointments (appointment_id, provider_id, start_dt, end_dt, subject) values (@a, @p, @s, @e, 'Sync check')",
+                                 New SqlParameter("@a", appt), New SqlParameter("@p", prov), New SqlParameter("@s", Today.AddDays(1).AddHours(10)), New SqlParameter("@e", Today.AddDays(1).AddHours(11)))
+        swglobals.gSystemDebugLevel = 1
+        swglobals.gGoogleSyncMachine = True
+        Try
+            use(appt, email)
+        Finally
+            swglobals.gSystemDebugLevel = 0
+            swglobals.gGoogleSyncMachine = False
+            For Each cmd In {"delete from google_sync_queue where appointment_id = @a", "delete from appointments where appointment_id = @a", "delete from providers where provider_id = @p"}
+                dbHelper.ExecuteNonQuery(swglobals.gDBConnection3, CommandType.Text, cmd, New SqlParameter("@a", appt), New SqlParameter("@p", prov))
+            Next
+        End Try
+    End Sub
+
+    <Fact> Public Sub SyncFutureAppointmentsQueuesThemForGoogle()
+        WithFutureAppointment(Sub(appt, email)
+                                  Dim messages As List(Of String) = Nothing
+                                  OpenSettings(Sub(f) messages = Answering(Sub() Click(f, "pbSyncFutureAppointments"), DialogResult.Yes))
+                                  Assert.Equal(1, messages.Count)
+                                  Assert.Equal(email, Value("select email from google_sync_queue where appointment_id = @a and action = 'Add' and status = 'Pending'", New SqlParameter("@a", appt)))
+                              End Sub)
+    End Sub
+
+    <Fact> Public Sub SyncRunsTheQueueOnceGoogleSyncIsEnabled()
+        Dim tokens = IO.Path.Combine(IO.Path.GetTempPath(), "renlarex-tokens-" & Guid.NewGuid.ToString("N"))
+        WithFutureAppointment(Sub(appt, email)
+                                  IO.Directory.CreateDirectory(tokens)
+                                  IO.File.WriteAllText(IO.Path.Combine(tokens, "token-" & email), "")
+                                  SchedulerGlobals.globals.QueueGoogleSyncAdd(email, appt.ToString, Today.AddDays(1).AddHours(10).ToString("yyyy/MM/dd HH:mm:ss tt"), Today.AddDays(1).AddHours(11).ToString("yyyy/MM/dd HH:mm:ss tt"))
+                                  Dim refused As List(Of String) = Nothing
+                                  OpenSettings(Sub(f)
+                                                   refused = Answering(Sub() Click(f, "pbSync"))
+                                                   C(f, "cbEnableGoogleSync").Checked = True
+                                                   C(f, "txtAccessTokenPath").Text = tokens
+                                                   Assert.Empty(Save(f))
+                                                   Click(f, "pbSync")
+                                               End Sub)
+                                  Assert.Equal({"Sorry but Google Sync is either now in the middle of syncing or the feature is not yet enabled."}, refused)
+                                  Assert.Equal("Done", Value("select status from google_sync_queue where appointment_id = @a", New SqlParameter("@a", appt)))
+                                  Assert.Contains("SUMMARY:Sync check", IO.File.ReadAllText(IO.Path.Combine(tokens, email & ".ics")))
+                              End Sub)
+        IO.Directory.Delete(tokens, True)
+    End Sub
+
 End Class
