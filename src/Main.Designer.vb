@@ -867,8 +867,8 @@ Dim resources As System.ComponentModel.ComponentResourceManager = New System.Com
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(510, 357)
-        Me.Controls.Add(Me.MdiMainTab)
         Me.Controls.Add(Me.MenuStrip2)
+        Me.Controls.Add(Me.MdiMainTab)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.KeyPreview = True
         Me.Name = "Main"

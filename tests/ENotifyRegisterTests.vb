@@ -12,7 +12,7 @@ Public Class ENotifyRegisterTests
         Assert.Equal("InActive", Find(Of Label)(frm, "lblStatus").Text)
         Find(Of ComboBox)(frm, "cmbOffice").SelectedIndex = 0
         Assert.Equal("(217) 555-0100", Find(Of TextBox)(frm, "txtPhone").Text)
-        Find(Of ComboBox)(frm, "cmbProvider").SelectedIndex = 0
+        Find(Of ComboBox)(frm, "cmbProvider").SelectedValue = 1
         Find(Of TextBox)(frm, "txtAccountName").Text = "RenlaRex Medical"
         Click(frm, "swButtonSave")
         Assert.Equal("Pending", Find(Of Label)(frm, "lblStatus").Text)

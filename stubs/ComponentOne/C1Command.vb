@@ -22,7 +22,13 @@ Namespace Global.C1.Win.C1Command
 
         Public Property CloseBox As CloseBoxPositionEnum
         Public Property KeepClosedPages As Boolean = True
+        ''' <summary>Room above the tabs (Main leaves it for its menu strip, which lies over the tab control).</summary>
         Public Property TabAreaSpacing As Integer
+        Private ReadOnly Property AreaH As Integer
+            Get
+                Return TabAreaSpacing + StripH
+            End Get
+        End Property
         Public Property TabLayout As ButtonLayoutEnum
         Public Property TabsSpacing As Integer
         Public Property TabStyle As TabStyleEnum
@@ -61,7 +67,7 @@ Namespace Global.C1.Win.C1Command
 
         Public Overrides ReadOnly Property DisplayRectangle As Rectangle
             Get
-                Return New Rectangle(0, StripH, ClientSize.Width, Math.Max(0, ClientSize.Height - StripH))
+                Return New Rectangle(0, AreaH, ClientSize.Width, Math.Max(0, ClientSize.Height - AreaH))
             End Get
         End Property
 
@@ -141,9 +147,9 @@ Namespace Global.C1.Win.C1Command
             Dim x As Integer = 2
             For Each w As Integer In ws
                 If total > avail AndAlso total > 0 Then w = Math.Max(30, CInt(w * avail / total))
-                tabRects.Add(New Rectangle(x, 3, w, StripH - 3)) : x += w
+                tabRects.Add(New Rectangle(x, TabAreaSpacing + 3, w, StripH - 3)) : x += w
             Next
-            closeRect = New Rectangle(Width - 22, 5, 16, 16)
+            closeRect = New Rectangle(Width - 22, TabAreaSpacing + 5, 16, 16)
         End Sub
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
@@ -163,8 +169,8 @@ Namespace Global.C1.Win.C1Command
                 g.DrawLines(SystemPens.ControlDark, New Point() {New Point(rc.Left, rc.Bottom), New Point(rc.Left, rc.Top), New Point(rc.Right - 1, rc.Top), New Point(rc.Right - 1, rc.Bottom)})
                 TextRenderer.DrawText(g, _pages(i).Text, Font, rc, SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or TextFormatFlags.SingleLine Or TextFormatFlags.NoPrefix)
             Next
-            g.DrawLine(SystemPens.ControlDark, 0, StripH - 1, Width, StripH - 1)
-            If _index >= 0 AndAlso _index < tabRects.Count Then g.DrawLine(SystemPens.Window, tabRects(_index).Left + 1, StripH - 1, tabRects(_index).Right - 2, StripH - 1)
+            g.DrawLine(SystemPens.ControlDark, 0, AreaH - 1, Width, AreaH - 1)
+            If _index >= 0 AndAlso _index < tabRects.Count Then g.DrawLine(SystemPens.Window, tabRects(_index).Left + 1, AreaH - 1, tabRects(_index).Right - 2, AreaH - 1)
             If _canClose AndAlso _index >= 0 Then
                 Using p As New Pen(SystemColors.ControlText, 2)
                     g.DrawLine(p, closeRect.Left + 4, closeRect.Top + 4, closeRect.Right - 4, closeRect.Bottom - 4)
@@ -176,7 +182,7 @@ Namespace Global.C1.Win.C1Command
 
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             MyBase.OnMouseDown(e)
-            If e.Y >= StripH Then Return
+            If e.Y >= AreaH Then Return
             LayoutTabs()
             If e.Button = MouseButtons.Left AndAlso _canClose AndAlso closeRect.Contains(e.Location) Then ClosePage(SelectedTab) : Return
             Dim i As Integer = tabRects.FindIndex(Function(r) r.Contains(e.Location))
