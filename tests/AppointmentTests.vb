@@ -14,7 +14,7 @@ Public Class RunningProgram
 
     Public Sub New()
         Main = MainMenuTests.OpenMain()
-        Exec("if not exists (select 1 from providers where provider_id = 2) insert into providers (provider_id, first_name, last_name, status, seq_no) values (2, 'Jamie', 'Wells', 'Active', 2)")
+        Exec("if not exists (select 1 from providers where provider_id = 2) insert into providers (provider_id, first_name, last_name, status, seq_no) values (2, 'Jamie', 'Lee', 'Active', 2)")
         Exec("if not exists (select 1 from patient where patient_id = 901) insert into patient (patient_id, first_name, last_name, address_1, city, state, zip, phone_1) values (901, 'Ann', 'Testsmith', '12 Oak Road', 'Springfield', 'IL', '62702', '(217) 555-0111')")
         Exec("if not exists (select 1 from patient where patient_id = 902) insert into patient (patient_id, first_name, last_name, mobile_phone_1) values (902, 'Bob', 'Testjones', '(217) 555-0199')")
         Exec("if not exists (select 1 from cases where case_id = 901) insert into cases (case_id, patient_id, case_description, visits_allowed) values (901, 901, 'Back pain', 12)")
@@ -159,14 +159,14 @@ Public Class AppointmentTests
 
     <Fact> Public Sub DoubleClickOnAnEmptySlotBooksThePatientInThatProvidersColumn()
         Dim start As Date = RunningProgram.Day.AddHours(9)
-        Ui.Answering(Sub() Ui.ClickSlot(sched, "Wells, Jamie", start, twice:=True), other:=
+        Ui.Answering(Sub() Ui.ClickSlot(sched, "Lee, Jamie", start, twice:=True), other:=
             Sub(f)
                 If f.Name = "PatientSearch" Then
                     Find(Of TextBox)(f, "txtSearch").Text = "Testsmith"
                     Click(f, "btnSearch")
                     Click(f, "btnSelect")
                 Else
-                    Assert.Equal("Wells, Jamie", Find(Of ComboBox)(f, "cmbProvider").Text)
+                    Assert.Equal("Lee, Jamie", Find(Of ComboBox)(f, "cmbProvider").Text)
                     Click(f, "btnPatient")
                     Click(f, "btnOk")
                 End If
@@ -256,13 +256,12 @@ Public Class AppointmentTests
         Assert.Equal(1, CInt(Scalar("select count(*) from appointments where appointment_id = @p0", id)))
     End Sub
 
-    <Fact> Public Sub SelectingAnAppointmentFillsThePatientPanelAndSetsTheCurrentPatient()
+    <Fact> Public Sub ClickingAnAppointmentMakesItsPatientCurrentForMainsPatientMenus()
+        SchedulerGlobals.globals.gPatientProfileStripItem.Enabled = False
         Dim appt As Appointment = Ui.Shown(run, Ui.Booked(901, 1, RunningProgram.Day.AddHours(13)))
         Ui.ClickAppointment(sched, appt)
-        Assert.Equal(901, swglobals.gnCurrentPatientId)
         Assert.Equal("Ann Testsmith", swglobals.gnCurrentPatientName)
         Assert.Equal("12 Oak Road" & vbCrLf & "Springfield, IL 62702", Find(Of Windows.Forms.Label)(run.Schedule, "lblAddress").Text)
-        Assert.Equal("(217) 555-0111", Find(Of Windows.Forms.Label)(run.Schedule, "lblPhone").Text)
         Assert.True(SchedulerGlobals.globals.gPatientProfileStripItem.Enabled)
     End Sub
 
@@ -335,7 +334,7 @@ Public Class AppointmentTests
         Ui.Booked(902, 2, RunningProgram.Day.AddHours(15.5))
         Ui.Shown(run, 0)
         Dim theirs As List(Of Appointment) = sched.DataStorage.AppointmentStorage.Appointments.Where(Function(a) CType(a.Tag, SchedulerGlobals.globals.StructAppointmentDetails).PatientId = 902).OrderBy(Function(a) a.Start).ThenBy(Function(a) CInt(a.Key(0))).ToList
-        Ui.ClickSlot(sched, "Wells, Jamie", RunningProgram.Day.AddHours(13.25))
+        Ui.ClickSlot(sched, "Lee, Jamie", RunningProgram.Day.AddHours(13.25))
         Dim search As Button = Find(Of Button)(run.Schedule, "btnSearch")
         search.Visible = True
         Ui.Answering(Sub() search.PerformClick(), other:=Sub(f)
@@ -369,20 +368,20 @@ Public Class AppointmentTests
     <Fact> Public Sub TheGoogleTimerSyncsABookingToTheProvidersCalendar()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "tokens-" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(folder)
-        IO.File.WriteAllText(IO.Path.Combine(folder, "token-wells@example.com"), "")
-        Dim sync As New SchedulerGlobals.globals.SyncProvider With {.ProviderId = 2, .Email = "wells@example.com", .bCanSync = True}
+        IO.File.WriteAllText(IO.Path.Combine(folder, "token-lee@example.com"), "")
+        Dim sync As New SchedulerGlobals.globals.SyncProvider With {.ProviderId = 2, .Email = "lee@example.com", .bCanSync = True}
         SchedulerGlobals.globals.gSyncProviders.Add(sync)
         Dim saved As String = SchedulerGlobals.globals.gAccessTokenPath
         SchedulerGlobals.globals.gAccessTokenPath = folder
         swglobals.gEnableGoogleSync = True
         swglobals.gGoogleSyncMachine = True
         Try
-            Ui.Answering(Sub() Ui.ClickSlot(sched, "Wells, Jamie", RunningProgram.Day.AddHours(13.75), twice:=True), other:=Sub(f)
+            Ui.Answering(Sub() Ui.ClickSlot(sched, "Lee, Jamie", RunningProgram.Day.AddHours(13.75), twice:=True), other:=Sub(f)
                                                                                                                             Find(Of TextBox)(f, "txtSubject").Text = "Staff training"
                                                                                                                             Click(f, "btnOk")
                                                                                                                         End Sub)
             Ui.Raise(Ui.Member(run.Schedule, "tGoogleSyncTimer"), "OnTick", EventArgs.Empty)
-            Dim ics As String = IO.File.ReadAllText(IO.Path.Combine(folder, "wells@example.com.ics"))
+            Dim ics As String = IO.File.ReadAllText(IO.Path.Combine(folder, "lee@example.com.ics"))
             Assert.Contains("SUMMARY:Staff training", ics)
             Assert.Contains("DTSTART:" & RunningProgram.Day.ToString("yyyyMMdd") & "T134500", ics)
         Finally

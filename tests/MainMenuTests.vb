@@ -34,7 +34,7 @@ Public Class MainMenuTests
 
     ''' <summary>The program's Main window, started standalone on the test database (once per run).</summary>
     Friend Shared Function OpenMain() As RenlaRex.Main
-        If main IsNot Nothing Then Return main
+        If main IsNot Nothing AndAlso Not main.IsDisposed Then Return main
         TestDatabase.Start()
         Dim port As String = TestDatabase.ConnectionString.Split(";"c)(0).Split(","c)(1)
         IO.File.WriteAllText(IO.Path.Combine(Application.StartupPath, "privivo.exe.config"), "<?xml version=""1.0""?><configuration><appSettings><add key=""dbserver"" value=""127.0.0.1," & port & """ /><add key=""password"" value=""test"" /><add key=""RunStandAlone"" value=""Y"" /></appSettings></configuration>")

@@ -129,7 +129,7 @@ Public Class PopupMenuTests
         Dim id As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(8.75))
         Choose(Opened(Ui.Shown(run, id)), "miCopy")
         Dim slot As Date = RunningProgram.Day.AddHours(11.5)
-        Dim mnu As PopupMenu = Opened(Nothing, "Wells, Jamie", slot)
+        Dim mnu As PopupMenu = Opened(Nothing, "Lee, Jamie", slot)
         Assert.True(Item(mnu, "miPaste").Enabled)
         Choose(mnu, "miPaste")
         Dim copy As Integer = CInt(Scalar("select max(appointment_id) from appointments where patient_id = 902 and provider_id = 2 and start_dt = @p0", slot))
@@ -239,12 +239,12 @@ Public Class PopupMenuTests
 
     <Fact> Public Sub AddAppointmentOnAnEmptySlotOpensTheBookingDialog()
         Dim seen As String = ""
-        Dim mnu As PopupMenu = Opened(Nothing, "Wells, Jamie", RunningProgram.Day.AddHours(16))
+        Dim mnu As PopupMenu = Opened(Nothing, "Lee, Jamie", RunningProgram.Day.AddHours(16))
         Ui.Answering(Sub() Choose(mnu, "miOpen"), other:=Sub(f)
                                                              seen = f.Text & " " & Find(Of ComboBox)(f, "cmbProvider").Text & " " & Find(Of ComboBox)(f, "cmbStart").Text
                                                              f.Close()
                                                          End Sub)
-        Assert.Equal("New Appointment Wells, Jamie 4:00 PM", seen)
+        Assert.Equal("New Appointment Lee, Jamie 4:00 PM", seen)
     End Sub
 
     <Fact> Public Sub ViewAppointmentShowsAnArrivedOneReadOnly()
