@@ -9,10 +9,11 @@ Public Class StartTests
     Implements IDisposable
     Private main As Main
     ' The globals a start sets (windows, menus, connections...), put back afterwards for the other tests' running program.
-    Private ReadOnly saved As List(Of Tuple(Of Reflection.FieldInfo, Object)) = {GetType(swglobals), GetType(SchedulerGlobals.globals)}.SelectMany(Function(t) t.GetFields(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static)).Select(Function(f) Tuple.Create(f, f.GetValue(Nothing))).ToList()
+    Private ReadOnly saved As List(Of Tuple(Of Reflection.FieldInfo, Object))
 
     Public Sub New()
         TestDatabase.Start()
+        saved = {GetType(swglobals), GetType(SchedulerGlobals.globals)}.SelectMany(Function(t) t.GetFields(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static)).Select(Function(f) Tuple.Create(f, f.GetValue(Nothing))).ToList()
         swglobals.gbLogonOk = False
     End Sub
 
