@@ -150,6 +150,7 @@ Public MustInherit Class OnTheSchedule
 End Class
 
 ' The Schedule tab's appointment jobs (jobs.md section 2) on the running program.
+<Collection("Program")>
 Public Class AppointmentTests
     Inherits OnTheSchedule
 

@@ -1,9 +1,6 @@
 Imports Melralin.Solutions.globals
 Imports Melralin.Solutions.swdbhelper
 
-' The forms share one message loop's open-forms list, so the test classes run one after another.
-<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
-
 ' Drives the program's forms as a user does: find a control by name, click it, act on a dialog once it is shown, read the database.
 Public Module FormsUi
     Public Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T

@@ -3,6 +3,7 @@ Imports Melralin.Solutions.globals
 Imports Melralin.Solutions.swdbhelper
 
 ' LicenceMgr's jobs on the seeded database: an office whose licence has never been obtained.
+<Collection("Program")>
 Public Class LicenceMgrTests
     Public Sub New()
         TestDatabase.Start()

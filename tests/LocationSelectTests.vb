@@ -2,6 +2,7 @@ Imports Xunit
 Imports Melralin.Solutions.globals
 
 ' The office sign-in choice Schedule shows at start when multi-office is on (Schedule.2.vb).
+<Collection("Program")>
 Public Class LocationSelectTests
     Public Sub New()
         TestDatabase.Start()

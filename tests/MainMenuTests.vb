@@ -3,7 +3,7 @@ Imports Melralin.Solutions.globals
 Imports SchedulerGlobals
 
 ' Main's menus on the running program: each item opens its screen (as a dialog, or as a tab for the selected patient), the patient items' enabling, the Debug menu, Open in Chirowrite.
-<Collection("Main window")>
+<Collection("Program")>
 Public Class MainMenuTests
     Private Shared main As RenlaRex.Main
 

@@ -2,6 +2,7 @@ Imports Xunit
 Imports C1.Win.C1FlexGrid
 
 ' A membership's fee per CPT code, as membership.vb's pbConfig_Click opens it (no menu or button reaches it).
+<Collection("Program")>
 Public Class MembershipFeeConfigTests
     Private ReadOnly membershipId As Integer
     Private ReadOnly cptCodeId As Integer

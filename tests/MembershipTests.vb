@@ -1,6 +1,7 @@
 Imports Xunit
 
 ' Administration > Memberships (Main.3.vb): the plan list and its modeless editor.
+<Collection("Program")>
 Public Class MembershipTests
     Private ReadOnly cptCodeId As Integer
     Private ReadOnly cptCode As String = Unique("97").Substring(0, 8)

@@ -4,7 +4,7 @@ Imports Melralin.Solutions.swdbhelper
 Imports Administration.busobjTwilio
 
 ' Text messaging on the SMS stand-in, run from Main's Debug > Tasks menu: birthday texts, confirmation requests and the replies; Google sync into calendar files.
-<Collection("Main window")>
+<Collection("Program")>
 Public Class MessagingTests
     Private Shared ReadOnly Rnd As New Random()
 

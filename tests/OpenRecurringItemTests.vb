@@ -1,6 +1,7 @@
 Imports Xunit
 
 ' The occurrence-or-series question Schedule asks before opening or removing a recurring appointment (Schedule.2.vb).
+<Collection("Program")>
 Public Class OpenRecurringItemTests
     <Fact> Public Sub ChooseTheSeriesToOpen()
         Dim dlg As New RenlaRex.OpenRecurringItem("Physio", False)

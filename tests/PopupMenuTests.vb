@@ -4,6 +4,7 @@ Imports Melralin.Solutions.globals
 Imports RenlaRex
 
 ' The schedule's right-click menu (jobs.md section 3): opened as the Schedule opens it on the clicked appointment or slot.
+<Collection("Program")>
 Public Class PopupMenuTests
     Inherits OnTheSchedule
 

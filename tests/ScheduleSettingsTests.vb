@@ -5,7 +5,7 @@ Imports RenlaRex
 
 ' Schedule Settings (jobs.md section 4), opened from the running Main's Administration > Schedule > Settings.
 ' Each test puts office 1's settings row back as it found it and has the Schedule read it again.
-<Collection("Main window")>
+<Collection("Program")>
 Public Class ScheduleSettingsTests
     Implements IDisposable
 

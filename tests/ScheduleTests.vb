@@ -53,7 +53,7 @@ Public Class OpenScheduler
 End Class
 
 ' The Schedule tab's load, patient panel, navigation, views, grouping and provider filter (Schedule.2/3/4/9.vb).
-<Collection("Main window")>
+<Collection("Program")>
 Public Class ScheduleTests
     Implements IClassFixture(Of OpenScheduler)
     Private ReadOnly run As OpenScheduler

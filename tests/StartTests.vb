@@ -4,7 +4,7 @@ Imports RenlaRex
 
 ' The two ways the program starts (Main.New): standalone through its own Logon, and as the host
 ' program launches it with Mode4x4 arguments; and their refusals.
-<Collection("Main window")>
+<Collection("Program")>
 Public Class StartTests
     Implements IDisposable
     Private main As Main

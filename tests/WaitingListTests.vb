@@ -1,6 +1,7 @@
 Imports Xunit
 
 ' Administration > Wish List (Main.3.vb): the waiting list, its edit dialog and the patient search it uses.
+<Collection("Program")>
 Public Class WaitingListTests
     Private ReadOnly patientId As Integer
     Private ReadOnly lastName As String = Unique("Waitley")
