@@ -4,139 +4,7 @@ Imports Melralin.Solutions.globals
 Imports Melralin.Solutions.swdbhelper
 Imports RenlaRex
 
-''' <summary>The running program for the Schedule and PopupMenu tests: Main as the tests open it (MainMenuTests.OpenMain),
-''' large enough to show the working day, logged on as the administrator, with a second provider and two patients.</summary>
-Public Class RunningProgram
-    Public ReadOnly Main As Main
-    Public ReadOnly Schedule As Schedule
-    ' A weekday well after today, so other rows of the shared database are not on it.
-    Public Shared ReadOnly Day As Date = NextMonday(Today.AddDays(400))
-
-    Public Sub New()
-        Main = MainMenuTests.OpenMain()
-        Exec("if not exists (select 1 from providers where provider_id = 2) insert into providers (provider_id, first_name, last_name, status, seq_no) values (2, 'Jamie', 'Lee', 'Active', 2)")
-        Exec("if not exists (select 1 from patient where patient_id = 901) insert into patient (patient_id, first_name, last_name, address_1, city, state, zip, phone_1) values (901, 'Ann', 'Testsmith', '12 Oak Road', 'Springfield', 'IL', '62702', '(217) 555-0111')")
-        Exec("if not exists (select 1 from patient where patient_id = 902) insert into patient (patient_id, first_name, last_name, mobile_phone_1) values (902, 'Bob', 'Testjones', '(217) 555-0199')")
-        Exec("if not exists (select 1 from cases where case_id = 901) insert into cases (case_id, patient_id, case_description, visits_allowed) values (901, 901, 'Back pain', 12)")
-        Exec("if not exists (select 1 from cases where case_id = 902) insert into cases (case_id, patient_id, case_description) values (902, 902, 'Knee')")
-        swglobals.gnEmployeeId = 1
-        swglobals.gSecurityAllowAdmin = True
-        swglobals.gSecurityAllowEditPatient = True
-        Schedule = CType(SchedulerGlobals.globals.gSchedulerForm, Schedule)
-        Main.Size = New Size(1400, 900)
-        swglobals.gMdiMainTab.SelectedIndex = 0
-        Dim loadProviders = GetType(Schedule).GetMethod("LoadSchedulerProviders", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        If SchedulerGlobals.globals.gScheduler.DataStorage.ContactStorage.Contacts.Count < 2 Then loadProviders.Invoke(Schedule, Nothing)
-        CType(Ui.Member(Schedule, "tRefreshTimer"), Timer).Stop()
-        SchedulerGlobals.globals.gScheduler.GroupPageSize = 2
-        SchedulerGlobals.globals.gScheduler.GoToDate(Day)
-    End Sub
-
-    Private Shared Function NextMonday(ByVal d As Date) As Date
-        Return d.AddDays((8 - d.DayOfWeek) Mod 7)
-    End Function
-End Class
-
-''' <summary>What the tests do as a user would: click, answer dialogs, read controls; and their own rows.</summary>
-Friend Module Ui
-    Private Const Hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
-
-    ''' <summary>A new appointments row (no status) for the patient and provider at the time, 30 minutes long; its id.</summary>
-    Friend Function Booked(ByVal patientId As Integer, ByVal providerId As Integer, ByVal start As Date, Optional ByVal statusId As Object = Nothing) As Integer
-        Dim id As Integer = swglobals.GetKey("appointments", "appointment_id")
-        Exec("insert into appointments (appointment_id, patient_id, case_id, provider_id, visit_type_id, service_type_id, start_dt, end_dt, subject, body, status_id, properties) " &
-            "values (@p0, @p1, @p1, @p2, 1, 1, @p3, @p4, @p5, 'notes', @p6, '<AppointmentProps><Label Index=""1"" /><BusyStatus Index=""-1"" /></AppointmentProps>')",
-            id, patientId, providerId, start, start.AddMinutes(30), "Patient " & patientId, statusId)
-        Return id
-    End Function
-
-    ''' <summary>The calendar's appointment of a row, after the schedule has (re)loaded its dates.</summary>
-    Friend Function Shown(ByVal run As RunningProgram, ByVal id As Integer) As Appointment
-        run.Schedule.LoadAppointments(SchedulerGlobals.globals.gScheduler.SelectedDates(0).ToString, SchedulerGlobals.globals.gScheduler.SelectedDates(0).AddDays(1).ToString, 1)
-        Return SchedulerGlobals.globals.gScheduler.DataStorage.AppointmentStorage.Appointments.FirstOrDefault(Function(a) Object.Equals(a.Key(0), id))
-    End Function
-
-    Friend Function Member(ByVal owner As Object, ByVal name As String) As Object
-        Dim t As Type = owner.GetType
-        Do
-            Dim p = t.GetProperty(name, Hidden)
-            If p IsNot Nothing Then Return p.GetValue(owner)
-            Dim f = t.GetField(name, Hidden)
-            If f IsNot Nothing Then Return f.GetValue(owner)
-            t = t.BaseType
-        Loop
-    End Function
-
-    ''' <summary>Calls a control's protected On... method, as a user's mouse or key would.</summary>
-    Friend Sub Raise(ByVal ctl As Object, ByVal method As String, ByVal e As EventArgs)
-        ctl.GetType.GetMethod(method, Hidden, Nothing, {e.GetType}, Nothing).Invoke(ctl, {e})
-    End Sub
-
-    ''' <summary>Mouse on the schedule where the appointment is drawn, or the slot of a provider's column at a time.</summary>
-    Friend Sub Press(ByVal sched As C1.Win.C1Schedule.C1Schedule, ByVal target As Func(Of Object, Boolean), Optional ByVal button As MouseButtons = MouseButtons.Left, Optional ByVal twice As Boolean = False)
-        sched.Refresh()
-        Dim hit = sched.GetType.GetMethod("HitTest", Hidden)
-        For y As Integer = 0 To sched.Height - 1 Step 3
-            For x As Integer = 0 To sched.Width - 1 Step 25
-                Dim h As Object = hit.Invoke(sched, {New Point(x + 5, y)})
-                If h IsNot Nothing AndAlso target(h) Then
-                    Dim e As New MouseEventArgs(button, 1, x + 5, y, 0)
-                    Raise(sched, "OnMouseDown", e)
-                    Raise(sched, "OnMouseUp", e)
-                    If twice Then Raise(sched, "OnMouseDoubleClick", New MouseEventArgs(button, 2, x + 5, y, 0))
-                    Return
-                End If
-            Next
-        Next
-        Throw New InvalidOperationException("not on the schedule")
-    End Sub
-
-    Friend Sub ClickAppointment(ByVal sched As C1.Win.C1Schedule.C1Schedule, ByVal appt As Appointment, Optional ByVal button As MouseButtons = MouseButtons.Left, Optional ByVal twice As Boolean = False)
-        Press(sched, Function(h) h.Appointment Is appt, button, twice)
-    End Sub
-
-    Friend Sub ClickSlot(ByVal sched As C1.Win.C1Schedule.C1Schedule, ByVal provider As String, ByVal start As Date, Optional ByVal button As MouseButtons = MouseButtons.Left, Optional ByVal twice As Boolean = False)
-        Press(sched, Function(h) h.Appointment Is Nothing AndAlso h.Start = start AndAlso h.Group IsNot Nothing AndAlso h.Group.DisplayName = provider, button, twice)
-    End Sub
-
-    ''' <summary>Runs act while a timer answers each dialog it opens: message boxes with reply (their texts are
-    ''' returned), any other modal form with other (closed when there is none), each after the timer's tick.</summary>
-    Friend Function Answering(ByVal act As Action, Optional ByVal reply As DialogResult = DialogResult.OK, Optional ByVal other As Action(Of Form) = Nothing) As List(Of String)
-        Dim texts As New List(Of String)
-        Dim seen As New HashSet(Of Form)
-        Dim failure As Exception = Nothing
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each d As Form In Application.OpenForms.Cast(Of Form).ToList.Where(Function(x) x.Modal AndAlso x.Visible AndAlso Not seen.Contains(x))
-                                   seen.Add(d)
-                                   Dim text = d.GetType.GetField("msgbox_text", Hidden)
-                                   If text IsNot Nothing Then
-                                       texts.Add(CStr(text.GetValue(d)))
-                                       d.DialogResult = reply
-                                   Else
-                                       d.BeginInvoke(New Action(Sub()
-                                                                    Try
-                                                                        If other Is Nothing Then d.Close() Else other(d)
-                                                                    Catch ex As Exception
-                                                                        If failure Is Nothing Then failure = ex
-                                                                        d.Close()
-                                                                    End Try
-                                                                End Sub))
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Dispose()
-        End Try
-        If failure IsNot Nothing Then Throw New Exception("while answering a dialog: " & failure.Message, failure)
-        Return texts
-    End Function
-End Module
-
-''' <summary>Tests on the running program's schedule, which shows RunningProgram.Day when each starts.</summary>
+''' <summary>Tests on the running program's schedule, which shows both providers' columns on RunningProgram.Day when each starts.</summary>
 Public MustInherit Class OnTheSchedule
     Implements IClassFixture(Of RunningProgram)
     Protected ReadOnly run As RunningProgram
@@ -145,6 +13,7 @@ Public MustInherit Class OnTheSchedule
     Protected Sub New(ByVal run As RunningProgram)
         Me.run = run
         sched = SchedulerGlobals.globals.gScheduler
+        sched.GroupPageSize = 2
         sched.GoToDate(RunningProgram.Day)
     End Sub
 End Class
@@ -160,7 +29,7 @@ Public Class AppointmentTests
 
     <Fact> Public Sub DoubleClickOnAnEmptySlotBooksThePatientInThatProvidersColumn()
         Dim start As Date = RunningProgram.Day.AddHours(9)
-        Ui.Answering(Sub() Ui.ClickSlot(sched, "Lee, Jamie", start, twice:=True), other:=
+        Answering(Sub() ClickSlot(sched, "Lee, Jamie", start, twice:=True), other:=
             Sub(f)
                 If f.Name = "PatientSearch" Then
                     Find(Of TextBox)(f, "txtSearch").Text = "Testsmith"
@@ -188,9 +57,9 @@ Public Class AppointmentTests
                 Dim count As Integer = sched.DataStorage.AppointmentStorage.Appointments.Count
                 Dim opened As New List(Of String)
                 Dim wheel As Integer = If(slot.Hour < 8, 120, 0)
-                Ui.Raise(sched, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 100, 100, wheel))
-                Assert.Empty(Ui.Answering(Sub() Ui.ClickSlot(sched, "Morgan, Alex", slot, twice:=True), other:=Sub(f) opened.Add(f.Name)))
-                Ui.Raise(sched, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 100, 100, -wheel))
+                Raise(sched, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 100, 100, wheel))
+                Assert.Empty(Answering(Sub() ClickSlot(sched, "Morgan, Alex", slot, twice:=True), other:=Sub(f) opened.Add(f.Name)))
+                Raise(sched, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 100, 100, -wheel))
                 Assert.Empty(opened)
                 Assert.Equal(count, sched.DataStorage.AppointmentStorage.Appointments.Count)
             Next
@@ -200,8 +69,8 @@ Public Class AppointmentTests
     End Sub
 
     <Fact> Public Sub DoubleClickOnAnAppointmentEditsItsTimeAndMovesIt()
-        Dim appt As Appointment = Ui.Shown(run, Ui.Booked(902, 1, RunningProgram.Day.AddHours(10)))
-        Ui.Answering(Sub() Ui.ClickAppointment(sched, appt, twice:=True), other:=
+        Dim appt As Appointment = run.Shown(Booked(902, 1, RunningProgram.Day.AddHours(10)))
+        Answering(Sub() ClickAppointment(sched, appt, twice:=True), other:=
             Sub(f)
                 Assert.Equal("Edit Appointment", f.Text)
                 Find(Of ComboBox)(f, "cmbStart").Text = "2:30 PM"
@@ -213,9 +82,9 @@ Public Class AppointmentTests
     End Sub
 
     <Fact> Public Sub AnAppointmentWithAStatusOpensReadOnly()
-        Dim appt As Appointment = Ui.Shown(run, Ui.Booked(902, 1, RunningProgram.Day.AddHours(8), 1))
+        Dim appt As Appointment = run.Shown(Booked(902, 1, RunningProgram.Day.AddHours(8), 1))
         Dim seen As String = ""
-        Ui.Answering(Sub() sched.EditAppointment(appt), other:=
+        Answering(Sub() sched.EditAppointment(appt), other:=
             Sub(f)
                 seen = f.Text
                 Assert.False(Find(Of Button)(f, "btnOk").Visible)
@@ -226,10 +95,10 @@ Public Class AppointmentTests
     End Sub
 
     <Fact> Public Sub ARecurringAppointmentAsksOccurrenceOrSeriesBeforeEditing()
-        Dim appt As Appointment = Ui.Shown(run, Ui.Booked(902, 1, RunningProgram.Day.AddHours(11)))
+        Dim appt As Appointment = run.Shown(Booked(902, 1, RunningProgram.Day.AddHours(11)))
         appt.GetRecurrencePattern()
         Dim seen As New List(Of String)
-        Ui.Answering(Sub() sched.EditAppointment(appt), other:=
+        Answering(Sub() sched.EditAppointment(appt), other:=
             Sub(f)
                 seen.Add(f.Text)
                 If TypeOf f Is OpenRecurringItem Then Click(f, "OK_Button") Else f.Close()
@@ -238,29 +107,29 @@ Public Class AppointmentTests
     End Sub
 
     <Fact> Public Sub DeleteKeyRemovesTheAppointmentOnlyWhenConfirmed()
-        Dim id As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(10.5))
-        Dim appt As Appointment = Ui.Shown(run, id)
-        Ui.ClickAppointment(sched, appt)
-        Dim asked = Ui.Answering(Sub() Ui.Raise(sched, "OnKeyDown", New KeyEventArgs(Keys.Delete)), DialogResult.No)
+        Dim id As Integer = Booked(902, 1, RunningProgram.Day.AddHours(10.5))
+        Dim appt As Appointment = run.Shown(id)
+        ClickAppointment(sched, appt)
+        Dim asked = Answering(Sub() Raise(sched, "OnKeyDown", New KeyEventArgs(Keys.Delete)), DialogResult.No)
         Assert.Equal({"Do you wish to remove the selected appointment?"}, asked)
         Assert.Equal(1, CInt(Scalar("select count(*) from appointments where appointment_id = @p0", id)))
         swglobals.gEnableAuditing = True
-        Ui.Answering(Sub() Ui.Raise(sched, "OnKeyDown", New KeyEventArgs(Keys.Delete)), DialogResult.Yes)
+        Answering(Sub() Raise(sched, "OnKeyDown", New KeyEventArgs(Keys.Delete)), DialogResult.Yes)
         Assert.Equal(0, CInt(Scalar("select count(*) from appointments where appointment_id = @p0", id)))
         Assert.Equal(1, CInt(Scalar("select count(*) from audit_log where description = 'Deleted Appointment' and new_values like @p0", "Appointment ID: " & id & ",%")))
     End Sub
 
     <Fact> Public Sub AnAppointmentWithAStatusIsNotRemoved()
-        Dim id As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(16), 2)
-        Dim asked = Ui.Answering(Sub() sched.RemoveAppointment(Ui.Shown(run, id)), DialogResult.Yes)
+        Dim id As Integer = Booked(902, 1, RunningProgram.Day.AddHours(16), 2)
+        Dim asked = Answering(Sub() sched.RemoveAppointment(run.Shown(id)), DialogResult.Yes)
         Assert.Empty(asked)
         Assert.Equal(1, CInt(Scalar("select count(*) from appointments where appointment_id = @p0", id)))
     End Sub
 
     <Fact> Public Sub ClickingAnAppointmentMakesItsPatientCurrentForMainsPatientMenus()
         SchedulerGlobals.globals.gPatientProfileStripItem.Enabled = False
-        Dim appt As Appointment = Ui.Shown(run, Ui.Booked(901, 1, RunningProgram.Day.AddHours(13)))
-        Ui.ClickAppointment(sched, appt)
+        Dim appt As Appointment = run.Shown(Booked(901, 1, RunningProgram.Day.AddHours(13)))
+        ClickAppointment(sched, appt)
         Assert.Equal("Ann Testsmith", swglobals.gnCurrentPatientName)
         Assert.Equal("12 Oak Road" & vbCrLf & "Springfield, IL 62702", Find(Of Windows.Forms.Label)(run.Schedule, "lblAddress").Text)
         Assert.True(SchedulerGlobals.globals.gPatientProfileStripItem.Enabled)
@@ -270,7 +139,7 @@ Public Class AppointmentTests
         Dim box As Control = Find(Of Control)(run.Schedule, "tbMessageBox")
         Dim note As String = Unique("Staff meeting at noon")
         box.Text = note
-        Ui.Raise(box, "OnLeave", EventArgs.Empty)
+        Raise(box, "OnLeave", EventArgs.Empty)
         Assert.Equal(note, CStr(Scalar("select msg_box from scheduler_settings where office_id = 1")))
         Exec("update scheduler_settings set msg_box = ''")
     End Sub
@@ -278,12 +147,12 @@ Public Class AppointmentTests
     <Fact> Public Sub ThePendingTasksLabelOpensTheTasksAndLightsUpUnderTheMouse()
         Dim label As Control = Find(Of Control)(run.Schedule, "mmuPendingTasks")
         Dim before As Color = label.BackColor
-        Ui.Raise(label, "OnMouseEnter", EventArgs.Empty)
+        Raise(label, "OnMouseEnter", EventArgs.Empty)
         Assert.Equal(Color.PaleTurquoise, label.BackColor)
-        Ui.Raise(label, "OnMouseLeave", EventArgs.Empty)
+        Raise(label, "OnMouseLeave", EventArgs.Empty)
         Assert.Equal(before, label.BackColor)
         Dim opened As New List(Of String)
-        Ui.Answering(Sub() Ui.Raise(label, "OnClick", EventArgs.Empty), other:=Sub(f)
+        Answering(Sub() Raise(label, "OnClick", EventArgs.Empty), other:=Sub(f)
                                                                                  opened.Add(f.GetType.Name)
                                                                                  f.Close()
                                                                              End Sub)
@@ -291,11 +160,11 @@ Public Class AppointmentTests
     End Sub
 
     <Fact> Public Sub TheTooltipShowsNotesAndTheWaitCareAndTotalTimes()
-        Dim id As Integer = Ui.Booked(902, 2, RunningProgram.Day.AddHours(9.75))
+        Dim id As Integer = Booked(902, 2, RunningProgram.Day.AddHours(9.75))
         Exec("update appointments set check_in_time = @p1, care_start_time = @p2, check_out_time = @p3 where appointment_id = @p0", id, RunningProgram.Day.AddHours(9.75), RunningProgram.Day.AddHours(10), RunningProgram.Day.AddHours(11.1))
         SchedulerGlobals.globals.gEnablePatientCareTime = True
         Try
-            Dim appt As Appointment = Ui.Shown(run, id)
+            Dim appt As Appointment = run.Shown(id)
             Dim tip As String = run.Schedule.GetAppointmentToolTipData(New C1.Win.C1Schedule.BeforeAppointmentTooltipShowEventArgs(appt, appt.Subject))
             For Each part As String In {"Patient 902", "notes", "09:45 AM", "10:15 AM", "Wait Time: </b><t>&nbsp;</parm></td><td><parm>15 min", "1 h 06 min", "1 h 21 min"}
                 Assert.Contains(part, tip)
@@ -306,20 +175,20 @@ Public Class AppointmentTests
     End Sub
 
     <Fact> Public Sub TheRefreshTimerShowsWhatAnotherStationBooked()
-        Dim id As Integer = Ui.Booked(901, 2, RunningProgram.Day.AddHours(16.5))
+        Dim id As Integer = Booked(901, 2, RunningProgram.Day.AddHours(16.5))
         SchedulerGlobals.globals.gReloadData = True
-        Ui.Raise(Ui.Member(run.Schedule, "tRefreshTimer"), "OnTick", EventArgs.Empty)
+        Raise(Member(run.Schedule, "tRefreshTimer"), "OnTick", EventArgs.Empty)
         Assert.Contains(sched.DataStorage.AppointmentStorage.Appointments, Function(a) Object.Equals(a.Key(0), id))
     End Sub
 
     <Fact> Public Sub AFreshKioskCheckInPopsUpAndAStaleOneIsCleared()
-        Dim fresh As Integer = Ui.Booked(901, 1, RunningProgram.Day.AddHours(17), 1)
-        Dim stale As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(17), 1)
+        Dim fresh As Integer = Booked(901, 1, RunningProgram.Day.AddHours(17), 1)
+        Dim stale As Integer = Booked(902, 1, RunningProgram.Day.AddHours(17), 1)
         Exec("update appointments set kiosk_checkin_alert = 'Checked in at the kiosk', server_time = @p1 where appointment_id = @p0", fresh, Now)
         Exec("update appointments set kiosk_checkin_alert = 'Checked in at the kiosk', server_time = @p1 where appointment_id = @p0", stale, Now.AddHours(-1))
         SchedulerGlobals.globals.gEmployeeKioskCheckInAlertsEnabled = True
         Try
-            Ui.Shown(run, fresh)
+            run.Shown(fresh)
         Finally
             SchedulerGlobals.globals.gEmployeeKioskCheckInAlertsEnabled = False
         End Try
@@ -331,14 +200,14 @@ Public Class AppointmentTests
     End Sub
 
     <Fact> Public Sub TheSearchButtonFindsThePatientsAppointmentsOneAfterAnother()
-        Ui.Booked(902, 2, RunningProgram.Day.AddHours(15))
-        Ui.Booked(902, 2, RunningProgram.Day.AddHours(15.5))
-        Ui.Shown(run, 0)
+        Booked(902, 2, RunningProgram.Day.AddHours(15))
+        Booked(902, 2, RunningProgram.Day.AddHours(15.5))
+        run.Shown(0)
         Dim theirs As List(Of Appointment) = sched.DataStorage.AppointmentStorage.Appointments.Where(Function(a) CType(a.Tag, SchedulerGlobals.globals.StructAppointmentDetails).PatientId = 902).OrderBy(Function(a) a.Start).ThenBy(Function(a) CInt(a.Key(0))).ToList
-        Ui.ClickSlot(sched, "Lee, Jamie", RunningProgram.Day.AddHours(13.25))
+        ClickSlot(sched, "Lee, Jamie", RunningProgram.Day.AddHours(13.25))
         Dim search As Button = Find(Of Button)(run.Schedule, "btnSearch")
         search.Visible = True
-        Ui.Answering(Sub() search.PerformClick(), other:=Sub(f)
+        Answering(Sub() search.PerformClick(), other:=Sub(f)
                                                              Find(Of TextBox)(f, "txtSearch").Text = "testjones"
                                                              Click(f, "btnFind")
                                                          End Sub)
@@ -352,18 +221,18 @@ Public Class AppointmentTests
     <Fact> Public Sub TheStatusBarCountsTodaysMissedAppointmentsAndCanLeaveOutCancelledOnes()
         sched.GoToDate(Today)
         Dim count = Function(label As String) CInt(Find(Of Windows.Forms.Label)(run.Schedule, label).Text)
-        Ui.Shown(run, 0)
-        Dim missed As Integer = count("lblMissedCount"), booked As Integer = count("lblScheduledCount")
-        Ui.Booked(902, 2, Today.AddMinutes(1))
-        Ui.Booked(902, 2, Today.AddMinutes(2), 3)
+        run.Shown(0)
+        Dim missed As Integer = count("lblMissedCount"), scheduled As Integer = count("lblScheduledCount")
+        Booked(902, 2, Today.AddMinutes(1))
+        Booked(902, 2, Today.AddMinutes(2), 3)
         SchedulerGlobals.globals.gExcludeCancelledApptsFromStats = True
         Try
-            Ui.Shown(run, 0)
+            run.Shown(0)
         Finally
             SchedulerGlobals.globals.gExcludeCancelledApptsFromStats = False
         End Try
         Assert.Equal(missed + 1, count("lblMissedCount"))
-        Assert.Equal(booked + 1, count("lblScheduledCount"))
+        Assert.Equal(scheduled + 1, count("lblScheduledCount"))
     End Sub
 
     <Fact> Public Sub TheGoogleTimerSyncsABookingToTheProvidersCalendar()
@@ -377,11 +246,11 @@ Public Class AppointmentTests
         swglobals.gEnableGoogleSync = True
         swglobals.gGoogleSyncMachine = True
         Try
-            Ui.Answering(Sub() Ui.ClickSlot(sched, "Lee, Jamie", RunningProgram.Day.AddHours(13.75), twice:=True), other:=Sub(f)
+            Answering(Sub() ClickSlot(sched, "Lee, Jamie", RunningProgram.Day.AddHours(13.75), twice:=True), other:=Sub(f)
                                                                                                                             Find(Of TextBox)(f, "txtSubject").Text = "Staff training"
                                                                                                                             Click(f, "btnOk")
                                                                                                                         End Sub)
-            Ui.Raise(Ui.Member(run.Schedule, "tGoogleSyncTimer"), "OnTick", EventArgs.Empty)
+            Raise(Member(run.Schedule, "tGoogleSyncTimer"), "OnTick", EventArgs.Empty)
             Dim ics As String = IO.File.ReadAllText(IO.Path.Combine(folder, "lee@example.com.ics"))
             Assert.Contains("SUMMARY:Staff training", ics)
             Assert.Contains("DTSTART:" & RunningProgram.Day.ToString("yyyyMMdd") & "T134500", ics)
@@ -402,7 +271,7 @@ Public Class AppointmentTests
         IO.Directory.CreateDirectory(Administration.busobjTwilio.Twilio.InboxFolder)
         IO.File.WriteAllText(IO.Path.Combine(Administration.busobjTwilio.Twilio.InboxFolder, Guid.NewGuid.ToString("N") & ".txt"), "From: (217) 555-0199" & vbCrLf & vbCrLf & text)
         Try
-            Ui.Raise(Ui.Member(run.Schedule, "tTwilioRefreshTimer"), "OnTick", EventArgs.Empty)
+            Raise(Member(run.Schedule, "tTwilioRefreshTimer"), "OnTick", EventArgs.Empty)
         Finally
             swglobals.gTwilioEnabled = False
             SchedulerGlobals.globals.gSchedulerReminderMachine = False
@@ -414,10 +283,10 @@ Public Class AppointmentTests
     End Sub
 
     <Fact> Public Sub RemovingARecurringAppointmentAsksOccurrenceOrSeriesAndRemovesTheSeries()
-        Dim id As Integer = Ui.Booked(902, 2, RunningProgram.Day.AddHours(11.25))
-        Dim appt As Appointment = Ui.Shown(run, id)
+        Dim id As Integer = Booked(902, 2, RunningProgram.Day.AddHours(11.25))
+        Dim appt As Appointment = run.Shown(id)
         appt.GetRecurrencePattern()
-        Ui.Answering(Sub() sched.RemoveAppointment(appt), other:=Sub(f)
+        Answering(Sub() sched.RemoveAppointment(appt), other:=Sub(f)
                                                                    Assert.Equal("Remove Recurring Item", f.Text)
                                                                    Find(Of RadioButton)(f, "rbSeries").Checked = True
                                                                    Click(f, "OK_Button")

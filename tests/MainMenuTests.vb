@@ -5,83 +5,15 @@ Imports SchedulerGlobals
 ' Main's menus on the running program: each item opens its screen (as a dialog, or as a tab for the selected patient), the patient items' enabling, the Debug menu, Open in Chirowrite.
 <Collection("Program")>
 Public Class MainMenuTests
-    Private Shared main As RenlaRex.Main
-
-    ''' <summary>Closes every dialog that opens while it runs (a logon is let through), noting the type of each.</summary>
-    Private Class DialogCloser
-        Implements IDisposable
-        Public ReadOnly Opened As New List(Of Type)
-        Public ReadOnly Texts As New List(Of String)
-        ''' <summary>The button to press in a message box ("No"...); it is closed when not set.</summary>
-        Public Answer As String
-        Private WithEvents tick As New Timer With {.Interval = 30, .Enabled = True}
-        Private Sub Tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tick.Tick
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                If f.Modal AndAlso f.Visible Then
-                    If TypeOf f Is RenlaRex.Logon Then gbLogonOk = True
-                    Opened.Add(f.GetType())
-                    ' Mono's message box draws its text; it is in one of the box's string fields.
-                    Texts.Add(String.Join(" ", f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))))
-                    Dim button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = Answer)
-                    If button IsNot Nothing Then button.PerformClick() Else f.Close()
-                End If
-            Next
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tick.Dispose()
-        End Sub
-    End Class
-
-    ''' <summary>The program's Main window, started standalone on the test database (once per run).</summary>
-    Friend Shared Function OpenMain() As RenlaRex.Main
-        If main IsNot Nothing AndAlso Not main.IsDisposed Then Return main
-        TestDatabase.Start()
-        Dim port As String = TestDatabase.ConnectionString.Split(";"c)(0).Split(","c)(1)
-        IO.File.WriteAllText(IO.Path.Combine(Application.StartupPath, "privivo.exe.config"), "<?xml version=""1.0""?><configuration><appSettings><add key=""dbserver"" value=""127.0.0.1," & port & """ /><add key=""password"" value=""test"" /><add key=""RunStandAlone"" value=""Y"" /></appSettings></configuration>")
-        gRunStandAlone = True
-        Using New DialogCloser()
-            main = New RenlaRex.Main()
-            main.Show()
-            Application.DoEvents()
-        End Using
-        Return main
-    End Function
-
-    Private Shared Function Item(ByVal name As String) As ToolStripMenuItem
-        Dim found = main.Controls.OfType(Of MenuStrip)().SelectMany(Function(m) m.Items.OfType(Of ToolStripMenuItem)()).Select(Function(i) Find(i, name)).FirstOrDefault(Function(i) i IsNot Nothing)
-        Assert.True(found IsNot Nothing, "no menu item " & name)
-        Return found
-    End Function
-
-    Private Shared Function Find(ByVal parent As ToolStripMenuItem, ByVal name As String) As ToolStripMenuItem
-        If parent.Name = name Then Return parent
-        Return parent.DropDownItems.OfType(Of ToolStripMenuItem)().Select(Function(i) Find(i, name)).FirstOrDefault(Function(i) i IsNot Nothing)
-    End Function
-
-    ''' <summary>Clicks the item and returns the dialogs it opened (each closed again).</summary>
-    Friend Shared Function Click(ByVal name As String) As List(Of Type)
-        Return Clicked(name).Opened
-    End Function
-
-    Private Shared Function Clicked(ByVal name As String, Optional ByVal answer As String = Nothing) As DialogCloser
-        Using closer As New DialogCloser With {.Answer = answer}
-            Item(name).PerformClick()
-            Application.DoEvents()
-            Return closer
-        End Using
-    End Function
-
     Private Shared Function NewPatientTab(ByVal name As String) As Integer
         Dim mobile As String = ""
-        Dim id As Integer = MessagingTests.NewPatient(name, #5/6/1977#, mobile)
+        Dim id As Integer = NewPatient(name, #5/6/1977#, mobile)
         gnCurrentPatientName = name & " Tester"
         globals.AddNewTabPage(New Form With {.Text = "patient"}, gnCurrentPatientName, id, False)
         Return id
     End Function
 
-    Public Sub New()
-        OpenMain()
-    End Sub
+    Private ReadOnly main As RenlaRex.Main = OpenMain()
 
     ' menu item, the screen it opens, and whether in a tab (else a dialog)
     Private Shared ReadOnly Screens(,) As Object = {
@@ -159,7 +91,7 @@ Public Class MainMenuTests
         For i As Integer = 0 To Screens.GetLength(0) - 1
             Dim patientId As Integer = NewPatientTab("Menu" & i)
             Dim patientTab = gMdiMainTab.SelectedTab
-            Dim opened = Click(CStr(Screens(i, 0)))
+            Dim opened = ClickMenu(CStr(Screens(i, 0)))
             If CBool(Screens(i, 2)) Then
                 Assert.Empty(opened)
                 Assert.NotSame(patientTab, gMdiMainTab.SelectedTab)
@@ -174,10 +106,10 @@ Public Class MainMenuTests
 
     <Fact> Public Sub PatientItemsFollowTheSelectedTab()
         NewPatientTab("Tab")
-        Assert.All(PatientItems, Sub(n) Assert.True(Item(n).Enabled, n))
+        Assert.All(PatientItems, Sub(n) Assert.True(MenuItem(n).Enabled, n))
         gScheduler.SelectedAppointments.Clear()
         gMdiMainTab.SelectedIndex = 0
-        Assert.All(PatientItems, Sub(n) Assert.False(Item(n).Enabled, n))
+        Assert.All(PatientItems, Sub(n) Assert.False(MenuItem(n).Enabled, n))
         Assert.False(gMdiMainTab.CanCloseTabs)
     End Sub
 
@@ -187,23 +119,19 @@ Public Class MainMenuTests
         NewPatientTab("Close")
         Dim page = gMdiMainTab.SelectedTab
         Dim closePage = GetType(C1.Win.C1Command.C1DockingTab).GetMethod("ClosePage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Using closer As New DialogCloser With {.Answer = "No"}
-            closePage.Invoke(gMdiMainTab, {page})
-            Assert.Contains("Do you wish to leave this patient and close this patient's tab?", Assert.Single(closer.Texts))
-        End Using
+        Dim asked = Answering(Sub() closePage.Invoke(gMdiMainTab, {page}), DialogResult.No)
+        Assert.Contains("Do you wish to leave this patient and close this patient's tab?", Assert.Single(asked))
         Assert.True(gMdiMainTab.TabPages.Contains(page))
-        Using closer As New DialogCloser With {.Answer = "Yes"}
-            closePage.Invoke(gMdiMainTab, {page})
-        End Using
+        Answering(Sub() closePage.Invoke(gMdiMainTab, {page}), DialogResult.Yes)
         Assert.False(gMdiMainTab.TabPages.Contains(page))
     End Sub
 
     <Fact> Public Sub KioskCheckInListeningToggles()
         Dim was As Boolean = gEmployeeKioskCheckInAlertsEnabled
-        Click("ListenForKioskCheckinToolStripMenuItem")
+        ClickMenu("ListenForKioskCheckinToolStripMenuItem")
         Assert.Equal(Not was, gEmployeeKioskCheckInAlertsEnabled)
-        Assert.Equal(gEmployeeKioskCheckInAlertsEnabled, Item("ListenForKioskCheckinToolStripMenuItem").Checked)
-        Click("ListenForKioskCheckinToolStripMenuItem")
+        Assert.Equal(gEmployeeKioskCheckInAlertsEnabled, MenuItem("ListenForKioskCheckinToolStripMenuItem").Checked)
+        ClickMenu("ListenForKioskCheckinToolStripMenuItem")
         Assert.Equal(was, gEmployeeKioskCheckInAlertsEnabled)
     End Sub
 
@@ -224,15 +152,15 @@ Public Class MainMenuTests
             gChirowriteHandle = 4242
             Dim patientId As Integer = NewPatientTab("Chiro")
             gUsePostMsgOpenPatCW = True
-            Click("OpenInChirowriteToolStripMenuItem")
+            ClickMenu("OpenInChirowriteToolStripMenuItem")
             gUsePostMsgOpenPatCW = False
-            Click("OpenInChirowriteToolStripMenuItem")
+            ClickMenu("OpenInChirowriteToolStripMenuItem")
             Dim log As String = IO.File.ReadAllText(WindowMessageLog)
             Assert.Contains("PostMessage hWnd=4242 msg=123123 wParam=" & patientId & " ", log)
             Assert.Contains("SendMessage hWnd=4242 msg=123123 wParam=" & patientId & " ", log)
             gChirowriteHandle = 1
             NewPatientTab("NoChiro")
-            Click("OpenInChirowriteToolStripMenuItem")
+            ClickMenu("OpenInChirowriteToolStripMenuItem")
             Assert.DoesNotContain("wParam=" & gnCurrentPatientId & " ", IO.File.ReadAllText(WindowMessageLog))
         Finally
             gRunStandAlone = True
@@ -244,8 +172,7 @@ Public Class MainMenuTests
         Try
             NewPatientTab("NoEdit")
             Dim page = gMdiMainTab.SelectedTab
-            Dim closer = Clicked("PatientProfileToolStripMenuItem")
-            Assert.Contains("Access to this part of the system is not allowed.", Assert.Single(closer.Texts))
+            Assert.Contains("Access to this part of the system is not allowed.", Assert.Single(Answering(Sub() MenuItem("PatientProfileToolStripMenuItem").PerformClick())))
             Assert.Same(page, gMdiMainTab.SelectedTab)
         Finally
             gSecurityAllowEditPatient = True
@@ -256,14 +183,14 @@ Public Class MainMenuTests
         Dim touch As Boolean = gTouchSMSEnabled, twilio As Boolean = gTwilioEnabled
         Try
             gTouchSMSEnabled = False : gTwilioEnabled = True
-            Click("SMSHistoryToolStripMenuItem")
+            ClickMenu("SMSHistoryToolStripMenuItem")
             Assert.IsType(Of SchedulerShared.MessageHistory2)(gMdiMainTab.SelectedTab.Controls(0))
             gTouchSMSEnabled = True
-            Click("SMSHistoryToolStripMenuItem")
+            ClickMenu("SMSHistoryToolStripMenuItem")
             Assert.IsType(Of SchedulerShared.MessageHistory)(gMdiMainTab.SelectedTab.Controls(0))
             gTouchSMSEnabled = False : gTwilioEnabled = False
             Dim count As Integer = gMdiMainTab.TabPages.Count
-            Click("SMSHistoryToolStripMenuItem")
+            ClickMenu("SMSHistoryToolStripMenuItem")
             Assert.Equal(count, gMdiMainTab.TabPages.Count)
         Finally
             gTouchSMSEnabled = touch : gTwilioEnabled = twilio
@@ -272,24 +199,22 @@ Public Class MainMenuTests
 
     <Fact> Public Sub UnexpectedErrorIsShownAndLogged()
         gLogAllErrors = True
-        Using closer As New DialogCloser With {.Answer = "Ignore"}
-            Call New RenlaRex.CustomExceptionHandler().OnThreadException(Nothing, New Threading.ThreadExceptionEventArgs(New InvalidOperationException("menu test failure 77")))
-            Assert.Contains("menu test failure 77", Assert.Single(closer.Texts))
-        End Using
+        Dim shown = Answering(Sub() Call New RenlaRex.CustomExceptionHandler().OnThreadException(Nothing, New Threading.ThreadExceptionEventArgs(New InvalidOperationException("menu test failure 77"))), DialogResult.Ignore)
+        Assert.Contains("menu test failure 77", Assert.Single(shown))
         Assert.Contains("menu test failure 77", IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "errors.log")))
     End Sub
 
     <Fact> Public Sub ConfirmationTextsAreRefusedWhileARunIsGoingOn()
         gSendConfirmationTextIsRunning = True
         Try
-            Assert.Contains("SendConfirmationText is currently running", Assert.Single(Clicked("SendConfirmationTextsToolStripMenuItem").Texts))
+            Assert.Contains("SendConfirmationText is currently running", Assert.Single(Answering(Sub() MenuItem("SendConfirmationTextsToolStripMenuItem").PerformClick())))
         Finally
             gSendConfirmationTextIsRunning = False
         End Try
     End Sub
 
     <Fact> Public Sub AboutOpensOnTop()
-        Click("AboutToolStripMenuItem")
+        ClickMenu("AboutToolStripMenuItem")
         Dim about = Application.OpenForms.OfType(Of RenlaRex.About)().Single()
         Assert.True(about.TopMost)
         about.Close()

@@ -16,25 +16,25 @@ Public Class PopupMenuTests
     Private Function Opened(ByVal appt As Appointment, Optional ByVal provider As String = Nothing, Optional ByVal slot As Date = Nothing) As PopupMenu
         Dim mnu As PopupMenu
         If appt Is Nothing Then
-            Ui.ClickSlot(sched, provider, slot)
+            ClickSlot(sched, provider, slot)
             mnu = New PopupMenu(Nothing, sched, 0, vbNullString)
         Else
-            Ui.ClickAppointment(sched, appt)
+            ClickAppointment(sched, appt)
             mnu = New PopupMenu(appt, sched, swglobals.gnCurrentPatientId, swglobals.gnCurrentPatientName)
         End If
-        CType(Ui.Member(mnu, "cmPopupMenu"), ContextMenuStrip).Show(sched, Point.Empty)
+        CType(Member(mnu, "cmPopupMenu"), ContextMenuStrip).Show(sched, Point.Empty)
         Return mnu
     End Function
 
     Private Shared Function Item(ByVal mnu As PopupMenu, ByVal name As String) As ToolStripMenuItem
-        Return CType(Ui.Member(mnu, name), ToolStripMenuItem)
+        Return CType(Member(mnu, name), ToolStripMenuItem)
     End Function
 
     ''' <summary>Clicks an item of the open menu, as the mouse does (the menu's ItemClicked); it must be there to click.</summary>
     Private Shared Sub Choose(ByVal mnu As PopupMenu, ByVal name As String)
         Dim mi As ToolStripMenuItem = Item(mnu, name)
         Assert.True(mi.Enabled AndAlso mi.Available, name)
-        Ui.Raise(Ui.Member(mnu, "cmPopupMenu"), "OnItemClicked", New ToolStripItemClickedEventArgs(mi))
+        Raise(Member(mnu, "cmPopupMenu"), "OnItemClicked", New ToolStripItemClickedEventArgs(mi))
     End Sub
 
     Private Shared Function Status(ByVal id As Integer, ByVal column As String) As Object
@@ -47,14 +47,14 @@ Public Class PopupMenuTests
 
     <Fact> Public Sub ArrivedThenCompletedWriteTheStatusTimesAndVisitAndUpdateTheStatusBar()
         sched.GoToDate(Today)
-        Dim id As Integer = Ui.Booked(901, 1, Today.AddHours(8.25))
+        Dim id As Integer = Booked(901, 1, Today.AddHours(8.25))
         Dim checkedIn As Integer = Count("lblCheckedInCount"), completed As Integer = Count("lblCompleteCount")
-        Choose(Opened(Ui.Shown(run, id)), "miArrived")
+        Choose(Opened(run.Shown(id)), "miArrived")
         Assert.Equal(1, CInt(Status(id, "status_id")))
         Assert.False(IsDBNull(Status(id, "check_in_time")))
         Assert.Equal(1, CInt(Scalar("select count(*) from visits where appointment_id = @p0", id)))
         Assert.Equal(checkedIn + 1, Count("lblCheckedInCount"))
-        Dim appt As Appointment = Ui.Shown(run, id)
+        Dim appt As Appointment = run.Shown(id)
         Assert.Equal("Arrived", appt.BusyStatus.Text)
         Choose(Opened(appt), "miCompleted")
         Assert.Equal(2, CInt(Status(id, "status_id")))
@@ -66,9 +66,9 @@ Public Class PopupMenuTests
     <Fact> Public Sub ArrivedShowsThePatientsArrivalAlert()
         Exec("insert into patient_scheduler_alerts (patient_id, alert_type, alert_text, status) values (902, 1, 'Collect the new insurance card', 'Active')")
         Try
-            Dim id As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(8.5))
+            Dim id As Integer = Booked(902, 1, RunningProgram.Day.AddHours(8.5))
             Dim shown As String = ""
-            Ui.Answering(Sub() Choose(Opened(Ui.Shown(run, id)), "miArrived"), other:=
+            Answering(Sub() Choose(Opened(run.Shown(id)), "miArrived"), other:=
                 Sub(f)
                     shown = f.Text & ": " & Find(Of TextBox)(f, "txtComments").Text
                     f.Close()
@@ -80,13 +80,13 @@ Public Class PopupMenuTests
     End Sub
 
     <Fact> Public Sub UndoArrivedClearsTheStatusTimesVisitAndCareTime()
-        Dim id As Integer = Ui.Booked(901, 1, RunningProgram.Day.AddHours(9.5))
-        Choose(Opened(Ui.Shown(run, id)), "miArrived")
+        Dim id As Integer = Booked(901, 1, RunningProgram.Day.AddHours(9.5))
+        Choose(Opened(run.Shown(id)), "miArrived")
         SchedulerGlobals.globals.gEnablePatientCareTime = True
         Try
-            Choose(Opened(Ui.Shown(run, id)), "miStartPatientCare")
+            Choose(Opened(run.Shown(id)), "miStartPatientCare")
             Assert.False(IsDBNull(Status(id, "care_start_time")))
-            Choose(Opened(Ui.Shown(run, id)), "miUndoArrived")
+            Choose(Opened(run.Shown(id)), "miUndoArrived")
         Finally
             SchedulerGlobals.globals.gEnablePatientCareTime = False
         End Try
@@ -97,19 +97,19 @@ Public Class PopupMenuTests
     End Sub
 
     <Fact> Public Sub CancelAndUndoCancel()
-        Dim id As Integer = Ui.Booked(902, 2, RunningProgram.Day.AddHours(8))
-        Choose(Opened(Ui.Shown(run, id)), "miCancel")
+        Dim id As Integer = Booked(902, 2, RunningProgram.Day.AddHours(8))
+        Choose(Opened(run.Shown(id)), "miCancel")
         Assert.Equal(3, CInt(Status(id, "status_id")))
-        Choose(Opened(Ui.Shown(run, id)), "miUndoCancel")
+        Choose(Opened(run.Shown(id)), "miUndoCancel")
         Assert.True(IsDBNull(Status(id, "status_id")))
     End Sub
 
     <Fact> Public Sub RescheduleKeepsTheAppointmentForPastingAndUndoForgetsIt()
-        Dim id As Integer = Ui.Booked(902, 2, RunningProgram.Day.AddHours(9))
-        Choose(Opened(Ui.Shown(run, id)), "miReschedule")
+        Dim id As Integer = Booked(902, 2, RunningProgram.Day.AddHours(9))
+        Choose(Opened(run.Shown(id)), "miReschedule")
         Assert.Equal(4, CInt(Status(id, "status_id")))
         Assert.Equal(id, SchedulerGlobals.globals.gAppointmentId_copy)
-        Dim mnu As PopupMenu = Opened(Ui.Shown(run, id))
+        Dim mnu As PopupMenu = Opened(run.Shown(id))
         Assert.Equal("Undo Reschedule", Item(mnu, "miReschedule").Text)
         Choose(mnu, "miReschedule")
         Assert.True(IsDBNull(Status(id, "status_id")))
@@ -117,18 +117,18 @@ Public Class PopupMenuTests
     End Sub
 
     <Fact> Public Sub MarkConfirmedAndUndoConfirm()
-        Dim id As Integer = Ui.Booked(901, 2, RunningProgram.Day.AddHours(10))
-        Choose(Opened(Ui.Shown(run, id)), "miConfirmed")
+        Dim id As Integer = Booked(901, 2, RunningProgram.Day.AddHours(10))
+        Choose(Opened(run.Shown(id)), "miConfirmed")
         Assert.Equal("c", CStr(Status(id, "confirmed")))
-        Dim mnu As PopupMenu = Opened(Ui.Shown(run, id))
+        Dim mnu As PopupMenu = Opened(run.Shown(id))
         Assert.Equal("Undo Confirm", Item(mnu, "miConfirmed").Text)
         Choose(mnu, "miConfirmed")
         Assert.True(IsDBNull(Status(id, "confirmed")))
     End Sub
 
     <Fact> Public Sub CopyThenPasteOnAnEmptySlotBooksTheCopyThereInThatColumn()
-        Dim id As Integer = Ui.Booked(902, 1, RunningProgram.Day.AddHours(8.75))
-        Choose(Opened(Ui.Shown(run, id)), "miCopy")
+        Dim id As Integer = Booked(902, 1, RunningProgram.Day.AddHours(8.75))
+        Choose(Opened(run.Shown(id)), "miCopy")
         Dim slot As Date = RunningProgram.Day.AddHours(11.5)
         Dim mnu As PopupMenu = Opened(Nothing, "Lee, Jamie", slot)
         Assert.True(Item(mnu, "miPaste").Enabled)
@@ -141,22 +141,22 @@ Public Class PopupMenuTests
 
     <Fact> Public Sub AssignRoomPutsTheArrivedPatientInTheChosenRoom()
         Exec("if not exists (select 1 from rooms where room_id = 901) insert into rooms (room_id, room_code) values (901, 'Room 1')")
-        Dim id As Integer = Ui.Booked(901, 2, RunningProgram.Day.AddHours(10.5), 1)
-        Choose(Opened(Ui.Shown(run, id)), "miAssignRoom")
+        Dim id As Integer = Booked(901, 2, RunningProgram.Day.AddHours(10.5), 1)
+        Choose(Opened(run.Shown(id)), "miAssignRoom")
         Dim assign As Form = Application.OpenForms("CheckInAssign")
         Find(Of ComboBox)(assign, "cmbRoom").Text = "Room 1"
         Click(assign, "btnOk")
         Assert.Equal(901, CInt(Status(id, "room_id")))
-        Assert.Equal("Room 1", CType(Ui.Shown(run, id).Tag, SchedulerGlobals.globals.StructAppointmentDetails).RoomAssignment)
+        Assert.Equal("Room 1", CType(run.Shown(id).Tag, SchedulerGlobals.globals.StructAppointmentDetails).RoomAssignment)
     End Sub
 
     <Fact> Public Sub ModifyACompletedAppointmentMovesItAndItsPaymentDate()
-        Dim id As Integer = Ui.Booked(901, 1, RunningProgram.Day.AddHours(11), 2)
+        Dim id As Integer = Booked(901, 1, RunningProgram.Day.AddHours(11), 2)
         Exec("update appointments set payment_id = @p0 where appointment_id = @p0", id)
         Exec("insert into patient_payment (payment_id, patient_id, appointment_id, payment_dt) values (@p0, 901, @p0, @p1)", id, RunningProgram.Day)
-        Dim mnu As PopupMenu = Opened(Ui.Shown(run, id))
+        Dim mnu As PopupMenu = Opened(run.Shown(id))
         Assert.True(Item(mnu, "miModifyAppointment").Visible)
-        Ui.Answering(Sub() Choose(mnu, "miModifyAppointment"), other:=
+        Answering(Sub() Choose(mnu, "miModifyAppointment"), other:=
             Sub(f)
                 Assert.Equal("Modify Appointment", f.Text)
                 Find(Of DateTimePicker)(f, "dtpDate").Value = RunningProgram.Day.AddDays(1)
@@ -173,7 +173,7 @@ Public Class PopupMenuTests
     <InlineData(3, "View Appointment", "miUndoCancel miConfirmed miCopy", "miArrived miCancel miRemove miReschedule miAssignRoom")>
     <InlineData(4, "View Appointment", "miReschedule miConfirmed miCopy", "miArrived miCancel miRemove miUndoCancel miAssignRoom")>
     Public Sub TheMenuFollowsTheStatus(ByVal statusId As Object, ByVal openText As String, ByVal enabled As String, ByVal disabled As String)
-        Dim mnu As PopupMenu = Opened(Ui.Shown(run, Ui.Booked(901, 2, RunningProgram.Day.AddHours(12.75), statusId)))
+        Dim mnu As PopupMenu = Opened(run.Shown(Booked(901, 2, RunningProgram.Day.AddHours(12.75), statusId)))
         Assert.Equal(openText, Item(mnu, "miOpen").Text)
         For Each name As String In enabled.Split(" "c)
             Assert.True(Item(mnu, name).Enabled, name)
@@ -204,7 +204,7 @@ Public Class PopupMenuTests
     <InlineData("miTasks")>
     Public Sub PatientItemsOpenTheirScreenInATab(ByVal name As String)
         Dim tabs As Integer = swglobals.gMdiMainTab.TabPages.Count
-        Choose(Opened(Ui.Shown(run, Ui.Booked(901, 1, RunningProgram.Day.AddHours(13.5)))), name)
+        Choose(Opened(run.Shown(Booked(901, 1, RunningProgram.Day.AddHours(13.5)))), name)
         Assert.Equal(tabs + 1, swglobals.gMdiMainTab.TabPages.Count)
         Assert.Equal("Ann Testsmith", swglobals.gMdiMainTab.TabPages(tabs).Text)
         swglobals.gMdiMainTab.TabPages.RemoveAt(tabs)
@@ -218,7 +218,7 @@ Public Class PopupMenuTests
         swglobals.gTwilioNumber = "(217) 555-0100"
         Dim tabs As Integer = swglobals.gMdiMainTab.TabPages.Count
         Try
-            Choose(Opened(Ui.Shown(run, Ui.Booked(902, 2, RunningProgram.Day.AddHours(14)))), "miSendMessage")
+            Choose(Opened(run.Shown(Booked(902, 2, RunningProgram.Day.AddHours(14)))), "miSendMessage")
             Dim messenger As Form = swglobals.gMdiMainTab.TabPages(tabs).Controls.OfType(Of Form).Single
             Dim text As String = Unique("Please bring your insurance card")
             Find(Of TextBox)(messenger, "txtMessage").Text = text
@@ -233,15 +233,15 @@ Public Class PopupMenuTests
 
     <Fact> Public Sub SendMessageNowSaysWhenTextMessagingIsNotSetUp()
         Dim tabs As Integer = swglobals.gMdiMainTab.TabPages.Count
-        Dim mnu As PopupMenu = Opened(Ui.Shown(run, Ui.Booked(902, 2, RunningProgram.Day.AddHours(14.25))))
-        Assert.Equal({"Text messaging is not set up for this office."}, Ui.Answering(Sub() Choose(mnu, "miSendMessage")))
+        Dim mnu As PopupMenu = Opened(run.Shown(Booked(902, 2, RunningProgram.Day.AddHours(14.25))))
+        Assert.Equal({"Text messaging is not set up for this office."}, Answering(Sub() Choose(mnu, "miSendMessage")))
         Assert.Equal(tabs, swglobals.gMdiMainTab.TabPages.Count)
     End Sub
 
     <Fact> Public Sub AddAppointmentOnAnEmptySlotOpensTheBookingDialog()
         Dim seen As String = ""
         Dim mnu As PopupMenu = Opened(Nothing, "Lee, Jamie", RunningProgram.Day.AddHours(16))
-        Ui.Answering(Sub() Choose(mnu, "miOpen"), other:=Sub(f)
+        Answering(Sub() Choose(mnu, "miOpen"), other:=Sub(f)
                                                              seen = f.Text & " " & Find(Of ComboBox)(f, "cmbProvider").Text & " " & Find(Of ComboBox)(f, "cmbStart").Text
                                                              f.Close()
                                                          End Sub)
@@ -249,7 +249,7 @@ Public Class PopupMenuTests
     End Sub
 
     <Fact> Public Sub ViewAppointmentShowsAnArrivedOneReadOnly()
-        Choose(Opened(Ui.Shown(run, Ui.Booked(901, 2, RunningProgram.Day.AddHours(11.75), 1))), "miOpen")
+        Choose(Opened(run.Shown(Booked(901, 2, RunningProgram.Day.AddHours(11.75), 1))), "miOpen")
         Dim view As Form = Application.OpenForms("Appointments")
         Assert.Equal("View Appointment", view.Text)
         Assert.Equal("Status: Arrived", Find(Of Windows.Forms.Label)(view, "lblStatus").Text)
@@ -257,9 +257,9 @@ Public Class PopupMenuTests
     End Sub
 
     <Fact> Public Sub RemoveAsksFirst()
-        Dim id As Integer = Ui.Booked(901, 2, RunningProgram.Day.AddHours(15.75))
-        Dim mnu As PopupMenu = Opened(Ui.Shown(run, id))
-        Assert.Equal({"Do you wish to remove the selected appointment?"}, Ui.Answering(Sub() Choose(mnu, "miRemove"), DialogResult.Yes))
+        Dim id As Integer = Booked(901, 2, RunningProgram.Day.AddHours(15.75))
+        Dim mnu As PopupMenu = Opened(run.Shown(id))
+        Assert.Equal({"Do you wish to remove the selected appointment?"}, Answering(Sub() Choose(mnu, "miRemove"), DialogResult.Yes))
         Assert.Equal(0, CInt(Scalar("select count(*) from appointments where appointment_id = @p0", id)))
     End Sub
 End Class

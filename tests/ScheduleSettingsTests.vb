@@ -12,7 +12,7 @@ Public Class ScheduleSettingsTests
     Private ReadOnly saved As New DataTable
 
     Public Sub New()
-        MainMenuTests.OpenMain()
+        OpenMain()
         Using dr = Melralin.Solutions.swdbhelper.dbHelper.ExecuteReader(swglobals.gDBConnection1, CommandType.Text, "select * from scheduler_settings where office_id = 1")
             saved.Load(dr)
         End Using
@@ -45,11 +45,7 @@ Public Class ScheduleSettingsTests
                                    Next
                                End Sub
         guard.Start()
-        Dim menu = MainMenuTests.OpenMain().Controls.OfType(Of MenuStrip).SelectMany(Function(m) m.Items.OfType(Of ToolStripMenuItem))
-        For Each name In {"AdministrationToolStripMenuItem", "ScheduleSettingsToolStripMenuItem", "SettingsToolStripMenuItem"}
-            Dim item = menu.Single(Function(i) i.Name = name)
-            If name = "SettingsToolStripMenuItem" Then item.PerformClick() Else menu = item.DropDownItems.OfType(Of ToolStripMenuItem)()
-        Next
+        MenuItem("ScheduleSettingsToolStripMenuItem").DropDownItems.Find("SettingsToolStripMenuItem", False).Single.PerformClick()
         guard.Dispose()
         If failure IsNot Nothing Then Throw New Exception("In Settings: " & failure.Message, failure)
     End Sub
@@ -62,11 +58,6 @@ Public Class ScheduleSettingsTests
             p = p.Parent
         Loop
         Click(f, name)
-    End Sub
-
-    ''' <summary>Calls a control's protected On... method, as a user's key or click would.</summary>
-    Private Shared Sub Raise(ByVal ctl As Control, ByVal method As String, ByVal e As EventArgs)
-        ctl.GetType.GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType}, Nothing).Invoke(ctl, {e})
     End Sub
 
     Private Shared Function Setting(ByVal col As String) As Object

@@ -24,46 +24,6 @@ Public Class StartTests
         Next
     End Sub
 
-    ''' <summary>Runs act while a timer answers the dialogs it opens: a message box is closed and its
-    ''' text returned; any other modal form is handed to other (closed when there is none).</summary>
-    Friend Shared Function Answering(ByVal act As Action, Optional ByVal other As Action(Of Form) = Nothing) As List(Of String)
-        Dim texts As New List(Of String)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each d As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible).ToList()
-                                   Dim text = d.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                   If text IsNot Nothing Then
-                                       texts.Add(CStr(text.GetValue(d)))
-                                       d.DialogResult = DialogResult.OK
-                                   ElseIf other IsNot Nothing Then
-                                       other(d)
-                                   Else
-                                       d.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Dispose()
-        End Try
-        Return texts
-    End Function
-
-    ''' <summary>Types into the Logon and presses its Logon button (Cancel after a refusal); the press
-    ''' comes after the timer's tick, so that a message box it opens is answered too.</summary>
-    Friend Shared Function LogOn(ByVal userName As String, ByVal password As String) As Action(Of Form)
-        Dim tried As Boolean = False
-        Return Sub(f)
-                   Dim button As String = If(tried, "btnCancel", "btnOk")
-                   tried = True
-                   f.Controls.Find("txtUserName", True)(0).Text = userName
-                   f.Controls.Find("txtPassword", True)(0).Text = password
-                   f.BeginInvoke(New Action(AddressOf CType(f.Controls.Find(button, True)(0), Button).PerformClick))
-               End Sub
-    End Function
-
     ''' <summary>The host's command line, as My.Application reads it.</summary>
     Private Shared Sub HostArguments(ByVal ParamArray args() As String)
         Dim app As Object = GetType(Main).Assembly.GetType("RenlaRex.My.MyProject").GetProperty("Application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
@@ -78,7 +38,7 @@ Public Class StartTests
     <Fact> Public Sub StandaloneLogonOpensMainWithTheSchedulerTab()
         TestDatabase.WriteProgramConfig(True)
         swglobals.gRunStandAlone = True
-        Assert.Empty(Answering(Sub() main = New Main(), LogOn("admin", "admin")))
+        Assert.Empty(Answering(Sub() main = New Main(), other:=LogOn("admin", "admin")))
         Assert.True(swglobals.gbLogonOk)
         Assert.Equal(1, swglobals.gnEmployeeId)
         Assert.Equal(1, swglobals.gSecurityId)
@@ -92,7 +52,7 @@ Public Class StartTests
     <Fact> Public Sub LogonRefusesAWrongPassword()
         TestDatabase.WriteProgramConfig(True)
         swglobals.gRunStandAlone = True
-        Dim messages = Answering(Sub() main = New Main(), LogOn("admin", "wrong"))
+        Dim messages = Answering(Sub() main = New Main(), other:=LogOn("admin", "wrong"))
         Assert.Equal({"The user name or password is not correct."}, messages)
         Assert.False(swglobals.gbLogonOk)
         Assert.Null(main.Controls.Find("MdiMainTab", True).FirstOrDefault())

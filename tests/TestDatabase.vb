@@ -27,7 +27,7 @@ Public Module TestDatabase
     Public Sub WriteProgramConfig(ByVal runStandAlone As Boolean)
         File.WriteAllText(Path.Combine(Windows.Forms.Application.StartupPath, "privivo.exe.config"),
             "<configuration><appSettings><add key=""dbserver"" value=""127.0.0.1," & Port & """ /><add key=""password"" value=""test"" />" &
-            "<add key=""RunStandAlone"" value=""" & If(runStandAlone, "Y", "N") & """ /><add key=""DebugLevel"" value=""1"" /></appSettings></configuration>")
+            "<add key=""RunStandAlone"" value=""" & If(runStandAlone, "Y", "N") & """ /></appSettings></configuration>")
     End Sub
 
     Public Sub [Stop]()
@@ -64,7 +64,7 @@ Public Class EndOfRun
         Next
         TestDatabase.Stop()
         Dim flags = Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
-        For Each fld In {GetType(swglobals), GetType(SchedulerGlobals.globals), GetType(FormsUi), GetType(MainMenuTests)}.SelectMany(Function(t) t.GetFields(flags))
+        For Each fld In {GetType(swglobals), GetType(SchedulerGlobals.globals), GetType(FormsUi)}.SelectMany(Function(t) t.GetFields(flags))
             If Not fld.IsInitOnly AndAlso (GetType(ComponentModel.Component).IsAssignableFrom(fld.FieldType) OrElse fld.FieldType Is GetType(Drawing.Font)) Then fld.SetValue(Nothing, Nothing)
         Next
         GC.Collect()
