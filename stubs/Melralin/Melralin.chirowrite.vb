@@ -175,12 +175,6 @@ Namespace Global.Melralin.Solutions.chirowrite.officeactivities
     End Class
 End Namespace
 Namespace Global.Melralin.Solutions.chirowrite.patient
-    Public Class PatientEdit
-        Inherits Global.Melralin.StandIn.PlainForm
-        Public Sub New(ByVal patientId As Integer, ByVal patientName As Object)
-            MyBase.New(If(patientId = 0, "Add New Patient", ForPatient("Patient Profile", patientId)))
-        End Sub
-    End Class
     Public Class PatientFeeHistory
         Inherits Global.Melralin.StandIn.PlainForm
         Public Sub New(ByVal patientId As Integer, ByVal caseId As Integer)
