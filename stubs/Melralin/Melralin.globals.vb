@@ -1,3 +1,4 @@
+' Stand-in for the maker's global state and value helpers (Melralin.Solutions.globals.swglobals): connections, current patient, employee and office, settings flags, null helpers, keys, security, error log.
 Namespace Global.Melralin.Solutions.globals
     Public Module swglobals
         Public gDBConnection1 As System.Data.SqlClient.SqlConnection

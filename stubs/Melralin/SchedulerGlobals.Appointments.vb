@@ -1,4 +1,4 @@
-' Stand-in for the maker's scheduler functions that the appointment jobs call (SchedulerGlobals.globals): care time, double booking, visits left, patient alerts, insurance expiry, appointment search, time spans, membership dues.
+' Stand-in for the maker's scheduler functions that the appointment jobs call (SchedulerGlobals.globals): care time, double booking, visits left, patient alerts, insurance expiry, appointment search, time spans, membership dues and unpaid memberships.
 Imports Melralin.Solutions.globals.swglobals
 Imports Melralin.StandIn
 
@@ -87,5 +87,17 @@ Namespace Global.SchedulerGlobals
         Public Function GetMembershipBillDue(ByVal patientId As Integer, ByVal x As Integer) As Decimal
             Return decNullToZero(Db.Scalar("select sum(m.amount) from patient_membership pm join membership m on m.membership_id = pm.membership_id where pm.patient_id = @p and pm.status = 'Active' and pm.next_payment_dt <= @today", "@p", patientId, "@today", Today))
         End Function
+
+        ''' <summary>Before the patient's active memberships are read: with memberships_active_when_not_paid on, a
+        ''' membership waiting on its payment (Pending) counts as active; with it off, an active one never paid or
+        ''' past its next payment date waits as Pending, and becomes active again once paid.</summary>
+        Public Sub CheckActiveWhenNotPaidMemberships(ByVal patientId As Integer)
+            Dim setting As String = sNullToEmpty(Db.Scalar("select memberships_active_when_not_paid from scheduler_settings where office_id = @o or @multi = 0", "@o", gSystemOfficeId, "@multi", If(gEnableMultiOffice, 1, 0)))
+            If setting = "Y" Then
+                Db.Exec("update patient_membership set status = 'Active' where patient_id = @p and status = 'Pending'", "@p", patientId)
+            Else
+                Db.Exec("update patient_membership set status = case when last_payment_dt is null or next_payment_dt < @today then 'Pending' else 'Active' end where patient_id = @p and status in ('Active', 'Pending')", "@p", patientId, "@today", Today)
+            End If
+        End Sub
     End Module
 End Namespace

@@ -207,8 +207,6 @@ Namespace Global.SchedulerGlobals
         Public gPrevAppointmentSearchPatientID As String
         Public gPrevAppointmentSearchStartDate As String
         Public gPrevAppointmentSearchEndDate As String
-        Public Sub CheckActiveWhenNotPaidMemberships(ByVal patientId As Integer)
-        End Sub
         Public gMonday As Boolean
         Public gMondayBreakStart As TimeSpan
         Public gMondayBreakEnd As TimeSpan
