@@ -1,11 +1,10 @@
 ' The Schedule form's own members that its other parts call at load and on refresh: settings,
-' look-up lists, the provider choice, office tasks, reminders and the SMS panel.
+' the provider choice, office tasks, reminders and the SMS panel.
 Imports System.Data.SqlClient
 Imports C1.Win.C1Schedule
 Imports SchedulerGlobals.globals
 Imports Melralin.Solutions.globals.swglobals
 Imports Melralin.Solutions.swdbhelper
-Imports Melralin.Solutions.comboboxes
 
 Partial Public Class Schedule
     Inherits System.Windows.Forms.Form
@@ -29,40 +28,6 @@ Partial Public Class Schedule
             tmpConnectionValue = value
         End Set
     End Property
-
-    ''' <summary>The database look-up lists of the sw combo boxes: the office's providers (5), the offices (6) and the fee profiles (44).</summary>
-    Private Sub LoadComboBoxValues()
-        Dim sql As String = "select provider_id, last_name + ', ' + first_name from providers where (status = 'Active' or status is null) order by seq_no"
-        If gEnableMultiOffice Then sql = "select a.provider_id, a.last_name + ', ' + a.first_name from providers a, office_provider_mapping b where b.provider_id = a.provider_id and b.office_id = @office_id and (a.status = 'Active' or a.status is null) order by b.sequence_no"
-        SetComboBoxList(5, ReadList(sql))
-        SetComboBoxList(6, ReadList("select office_id, name from offices order by name"))
-        SetComboBoxList(44, ReadList("select fee_profile_id, description from fee_profiles where (status = 'Active' or status is null) order by description"))
-    End Sub
-
-    ''' <summary>The fixed look-up lists (combobox_static_values), by their negative combo-box ids.</summary>
-    Private Sub LoadComboBoxStaticValues()
-        Dim lists As New Dictionary(Of Integer, List(Of KeyValuePair(Of String, String)))
-        Using rdr As SqlDataReader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, "select combobox_id, item_value, item_text from combobox_static_values order by combobox_id, seq_no")
-            While rdr.Read()
-                Dim id As Integer = intNullToEmpty(rdr(0))
-                If Not lists.ContainsKey(id) Then lists(id) = New List(Of KeyValuePair(Of String, String))
-                lists(id).Add(New KeyValuePair(Of String, String)(sNullToEmpty(rdr(1)), sNullToEmpty(rdr(2))))
-            End While
-        End Using
-        For Each id As Integer In lists.Keys
-            SetComboBoxList(id, lists(id))
-        Next
-    End Sub
-
-    Private Function ReadList(ByVal sql As String) As List(Of KeyValuePair(Of String, String))
-        Dim items As New List(Of KeyValuePair(Of String, String))
-        Using rdr As SqlDataReader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sql, New SqlParameter("@office_id", gSystemOfficeId))
-            While rdr.Read()
-                items.Add(New KeyValuePair(Of String, String)(sNullToEmpty(rdr(0)), sNullToEmpty(rdr(1))))
-            End While
-        End Using
-        Return items
-    End Function
 
     ''' <summary>Reads scheduler_settings (the office's row when multi-office is on) into the
     ''' scheduler globals and the calendar: hours, breaks, intervals, grouping, view, colours,

@@ -92,27 +92,9 @@ Namespace Global.Melralin.Solutions.swWindowControls
             End Get
         End Property
 
-        ''' <summary>Fills the list named by ZComboBoxId: 5 active providers, 6 offices, 44 active fee profiles; any other id
-        ''' reads its static values from combobox_static_values.</summary>
+        ''' <summary>Fills the list named by ZComboBoxId from the program's loaded lists (Melralin.Solutions.comboboxes).</summary>
         Public Sub LoadComboBox()
-            Dim sql As String
-            Select Case ZComboBoxId
-                Case 5 : sql = "select provider_id, last_name, first_name from providers where isnull(status, 'Active') = 'Active' order by last_name, first_name"
-                Case 6 : sql = "select office_id, name from offices order by name"
-                Case 44 : sql = "select fee_profile_id, description from fee_profiles where isnull(status, 'Active') = 'Active' order by description"
-                Case Else : sql = "select item_value, item_text from combobox_static_values where combobox_id = @id order by seq_no, item_text"
-            End Select
-            Dim items As New List(Of swComboItem)
-            Using conn = Melralin.Solutions.globals.swglobals.NewConnection(), cmd As New System.Data.SqlClient.SqlCommand(sql, conn)
-                If sql.Contains("@id") Then cmd.Parameters.AddWithValue("@id", CInt(ZComboBoxId))
-                Using dr = cmd.ExecuteReader()
-                    While dr.Read
-                        Dim text As String = Melralin.Solutions.globals.swglobals.sNullToEmpty(dr(1))
-                        If dr.FieldCount > 2 Then text &= ", " & Melralin.Solutions.globals.swglobals.sNullToEmpty(dr(2))
-                        items.Add(New swComboItem With {.Value = dr(0), .Text = text})
-                    End While
-                End Using
-            End Using
+            Dim items = Melralin.Solutions.comboboxes.GetComboBoxList(ZComboBoxId)
             BeginUpdate()
             List.Clear()
             For Each item In items
