@@ -502,13 +502,14 @@ Namespace Global.C1.Win.C1FlexGrid
         End Sub
     End Class
 
-    Public Class RowCollection
-        Inherits System.Collections.ObjectModel.Collection(Of Row)
-        Private ReadOnly grid As C1FlexGrid
-        Friend Sub New(ByVal owner As C1FlexGrid)
-            grid = owner
+    ''' <summary>A grid's rows or columns: Count set adds new ones at the end or drops the last.</summary>
+    Public MustInherit Class RowColCollection(Of T As New)
+        Inherits System.Collections.ObjectModel.Collection(Of T)
+        Protected ReadOnly grid As C1FlexGrid
+        Friend Sub New(ByVal owner As C1FlexGrid, ByVal size As Integer)
+            grid = owner : DefaultSize = size
         End Sub
-        Public Property DefaultSize As Integer = 20
+        Public Property DefaultSize As Integer
         Public Property Fixed As Integer = 1
         Public Shadows Property Count As Integer
             Get
@@ -516,13 +517,21 @@ Namespace Global.C1.Win.C1FlexGrid
             End Get
             Set(ByVal value As Integer)
                 While MyBase.Count < value
-                    Add()
+                    Add(New T())
                 End While
                 While MyBase.Count > Math.Max(0, value)
                     RemoveAt(MyBase.Count - 1)
                 End While
+                grid.Invalidate()
             End Set
         End Property
+    End Class
+
+    Public Class RowCollection
+        Inherits RowColCollection(Of Row)
+        Friend Sub New(ByVal owner As C1FlexGrid)
+            MyBase.New(owner, 20)
+        End Sub
         Public Overloads Function Add() As Row
             Dim r As New Row()
             MyBase.Add(r)
@@ -601,27 +610,10 @@ Namespace Global.C1.Win.C1FlexGrid
     End Class
 
     Public Class ColumnCollection
-        Inherits System.Collections.ObjectModel.Collection(Of Column)
-        Private ReadOnly grid As C1FlexGrid
+        Inherits RowColCollection(Of Column)
         Friend Sub New(ByVal owner As C1FlexGrid)
-            grid = owner
+            MyBase.New(owner, 75)
         End Sub
-        Public Property DefaultSize As Integer = 75
-        Public Property Fixed As Integer = 1
-        Public Shadows Property Count As Integer
-            Get
-                Return MyBase.Count
-            End Get
-            Set(ByVal value As Integer)
-                While MyBase.Count < value
-                    Add(New Column())
-                End While
-                While MyBase.Count > Math.Max(0, value)
-                    RemoveAt(MyBase.Count - 1)
-                End While
-                grid.Invalidate()
-            End Set
-        End Property
         Default Public Overloads ReadOnly Property Item(ByVal name As String) As Column
             Get
                 Return Me(grid.ColIndex(name))

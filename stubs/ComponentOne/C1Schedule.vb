@@ -492,11 +492,10 @@ Namespace Global.C1.Win.C1Schedule
         Public Property Text As String
     End Class
     Public Class BeforeContextMenuShowEventArgs
-        Inherits CancelEventArgs
+        Inherits CancelAppointmentEventArgs
         Public Sub New(ByVal appointment As Appointment)
-            Me.Appointment = appointment
+            MyBase.New(appointment)
         End Sub
-        Public ReadOnly Property Appointment As Appointment
     End Class
     Public Class BeforeDayFormatEventArgs
         Inherits EventArgs

@@ -59,23 +59,16 @@ Namespace Global.C1.C1Schedule
         End Sub
     End Class
 
-    Public Class Appointment
+    Public Class Appointment : Inherits BasePersistableObject
         Friend Collection As AppointmentCollection
-        Private ReadOnly _key As Object()
         Private _start, _end As Date
         Private _subject As String = ""
         Private _pattern As RecurrencePattern
         Public Sub New()
-            _key = New Object() {Guid.NewGuid()}
         End Sub
         Public Sub New(ByVal key As Integer)
-            _key = New Object() {key}
+            MyBase.New(key)
         End Sub
-        Public ReadOnly Property Key As Object()
-            Get
-                Return _key
-            End Get
-        End Property
         Public Property Body As String = ""
         Public Property BusyStatus As Status = New Status()
         Public Property Categories As New CategoryList

@@ -35,13 +35,19 @@ Namespace Global.Melralin.Solutions.comboboxes
             Return items
         End Function
 
+        ''' <summary>Reads a list and keeps it under its id.</summary>
+        Private Function Keep(ByVal id As Integer) As List(Of swComboItem)
+            Dim items = ReadList(id)
+            SyncLock lists
+                lists(id) = items
+            End SyncLock
+            Return items
+        End Function
+
         ''' <summary>(Re)loads the database lists: providers, offices, fee profiles.</summary>
         Public Sub LoadComboBoxValues()
             For Each id As Integer In databaseLists
-                Dim items = ReadList(id)
-                SyncLock lists
-                    lists(id) = items
-                End SyncLock
+                Keep(id)
             Next
         End Sub
 
@@ -54,10 +60,7 @@ Namespace Global.Melralin.Solutions.comboboxes
                 End While
             End Using
             For Each id As Integer In ids
-                Dim items = ReadList(id)
-                SyncLock lists
-                    lists(id) = items
-                End SyncLock
+                Keep(id)
             Next
         End Sub
 
@@ -66,11 +69,7 @@ Namespace Global.Melralin.Solutions.comboboxes
             SyncLock lists
                 If lists.ContainsKey(id) Then Return lists(id)
             End SyncLock
-            Dim items = ReadList(id)
-            SyncLock lists
-                lists(id) = items
-            End SyncLock
-            Return items
+            Return Keep(id)
         End Function
     End Module
 End Namespace

@@ -70,20 +70,23 @@ Namespace Global.Melralin.Solutions.globals
             If value Is Nothing OrElse IsDBNull(value) Then Return ""
             Return CStr(value)
         End Function
+        Private Function IsBlank(ByVal value As Object) As Boolean
+            Return value Is Nothing OrElse IsDBNull(value) OrElse CStr(value).Trim = ""
+        End Function
         Public Function intNullToEmpty(ByVal value As Object) As Integer
-            If value Is Nothing OrElse IsDBNull(value) OrElse CStr(value).Trim = "" Then Return 0
+            If IsBlank(value) Then Return 0
             Return CInt(value)
         End Function
         Public Function dtNullToEmpty(ByVal value As Object) As Date
-            If value Is Nothing OrElse IsDBNull(value) OrElse CStr(value).Trim = "" Then Return Date.MinValue
+            If IsBlank(value) Then Return Date.MinValue
             Return CDate(value)
         End Function
         Public Function decNullToZero(ByVal value As Object) As Decimal
-            If value Is Nothing OrElse IsDBNull(value) OrElse CStr(value).Trim = "" Then Return 0D
+            If IsBlank(value) Then Return 0D
             Return CDec(value)
         End Function
         Public Function smallintNullToEmpty(ByVal value As Object) As Short
-            If value Is Nothing OrElse IsDBNull(value) OrElse CStr(value).Trim = "" Then Return 0S
+            If IsBlank(value) Then Return 0S
             Return CShort(value)
         End Function
         ''' <summary>A new open connection to the program's database (the shared ones may be busy with a reader).</summary>
