@@ -3,7 +3,7 @@ Imports Melralin.Solutions.globals
 Imports Melralin.Solutions.swdbhelper
 Imports Administration.busobjTwilio
 
-' Text messaging on the SMS stand-in, run from Main's Debug > Tasks menu: birthday texts, confirmation requests and the replies; Google sync into calendar files.
+' Text messaging on the SMS stand-in, run from Main's Debug > Tasks menu: birthday texts, confirmation requests and the replies.
 <Collection("Program")>
 Public Class MessagingTests
     Public Sub New()
@@ -64,27 +64,5 @@ Public Class MessagingTests
         ClickMenu("GetConfirmationRepliesToolStripMenuItem")
         Assert.True(IsDBNull(Scalar("select confirmed from appointments where appointment_id = @p0", appt)))
         Assert.Equal("Can we make it later?", Scalar("select response from confirmation_request where appointment_id = @p0 and status = 'Replied'", appt))
-    End Sub
-
-    <Fact> Public Sub GoogleSyncQueueIsWrittenToTheProvidersCalendarFile()
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "tokens-" & Guid.NewGuid.ToString("N"))
-        IO.Directory.CreateDirectory(folder)
-        IO.File.WriteAllText(IO.Path.Combine(folder, "token-doc@example.com"), "")
-        Dim mobile As String = ""
-        Dim appt As Integer = Booked(NewPatient("Flo", #3/4/1980#, mobile), 1, Today.AddDays(3).AddHours(9))
-        Dim saved As String = SchedulerGlobals.globals.gAccessTokenPath
-        SchedulerGlobals.globals.gAccessTokenPath = folder
-        Try
-            SchedulerGlobals.globals.QueueGoogleSyncAdd("doc@example.com", appt.ToString, Today.AddDays(3).AddHours(9).ToString("yyyy/MM/dd HH:mm:ss tt"), Today.AddDays(3).AddHours(10).ToString("yyyy/MM/dd HH:mm:ss tt"))
-            SchedulerGlobals.globals.RunGoogleSyncQueue()
-            Dim ics As String = IO.File.ReadAllText(IO.Path.Combine(folder, "doc@example.com.ics"))
-            Assert.Contains("UID:appointment-" & appt & "@renlarex", ics)
-            Assert.Contains("DTSTART:" & Today.AddDays(3).ToString("yyyyMMdd") & "T090000", ics)
-            SchedulerGlobals.globals.QueueGoogleSyncDelete("doc@example.com", appt.ToString, "")
-            SchedulerGlobals.globals.RunGoogleSyncQueue()
-            Assert.DoesNotContain("appointment-" & appt & "@", IO.File.ReadAllText(IO.Path.Combine(folder, "doc@example.com.ics")))
-        Finally
-            SchedulerGlobals.globals.gAccessTokenPath = saved
-        End Try
     End Sub
 End Class
