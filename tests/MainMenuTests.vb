@@ -148,6 +148,9 @@ Public Class MainMenuTests
 
     <Fact> Public Sub OpenInChirowriteRecordsTheWindowMessageForTheCurrentPatient()
         gRunStandAlone = False
+        ' Only what this test adds to the log counts (the file outlives the run).
+        Dim before As Integer = If(IO.File.Exists(WindowMessageLog), IO.File.ReadAllText(WindowMessageLog).Length, 0)
+        Dim written = Function() IO.File.ReadAllText(WindowMessageLog).Substring(before)
         Try
             gChirowriteHandle = 4242
             Dim patientId As Integer = NewPatientTab("Chiro")
@@ -155,13 +158,13 @@ Public Class MainMenuTests
             ClickMenu("OpenInChirowriteToolStripMenuItem")
             gUsePostMsgOpenPatCW = False
             ClickMenu("OpenInChirowriteToolStripMenuItem")
-            Dim log As String = IO.File.ReadAllText(WindowMessageLog)
+            Dim log As String = written()
             Assert.Contains("PostMessage hWnd=4242 msg=123123 wParam=" & patientId & " ", log)
             Assert.Contains("SendMessage hWnd=4242 msg=123123 wParam=" & patientId & " ", log)
             gChirowriteHandle = 1
             NewPatientTab("NoChiro")
             ClickMenu("OpenInChirowriteToolStripMenuItem")
-            Assert.DoesNotContain("wParam=" & gnCurrentPatientId & " ", IO.File.ReadAllText(WindowMessageLog))
+            Assert.DoesNotContain("wParam=" & gnCurrentPatientId & " ", written())
         Finally
             gRunStandAlone = True
         End Try
