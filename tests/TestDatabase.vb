@@ -54,8 +54,8 @@ Public Class ProgramCollection
 End Class
 
 ''' <summary>Ends the run once the last test is done: every window (with its timers) disposed, the program's globals let go of its
-''' controls, so that their drawing objects are finalized now rather than while the test domain unloads after GDI+ has shut down
-''' (a double free there made the test host hang now and then), and the database stopped.</summary>
+''' controls and their fonts finalized now, and the database stopped. Left to the test domain's unload, those fonts and string formats
+''' were finalized there and libgdiplus now and then freed one twice; Mono's crash handler then hung in fork, and so did the test host.</summary>
 Public Class EndOfRun
     Implements IDisposable
     Public Sub Dispose() Implements IDisposable.Dispose
