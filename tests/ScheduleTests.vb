@@ -111,4 +111,15 @@ Public Class ScheduleTests
         End Try
         Assert.True(sched.GroupItems.Where(Function(g) g.DisplayName = "Morgan, Alex").Single().IsChecked)
     End Sub
+    <Fact> Public Sub AddNewPatientSavesThePatientWithAFirstCase()
+        Dim last As String = Unique("Newpat")
+        run.Item("AddPatientToolStripMenuItem").PerformClick()
+        Dim page = swglobals.gMdiMainTab.SelectedTab
+        Dim frm = page.Controls.OfType(Of Form)().Single()
+        Find(Of TextBox)(frm, "txt_last_name").Text = last
+        Find(Of TextBox)(frm, "txt_first_name").Text = "Ana"
+        Click(frm, "btnSave")
+        swglobals.gMdiMainTab.TabPages.Remove(page)
+        Assert.Equal("General", Scalar("select c.case_description from patient p join cases c on c.patient_id = p.patient_id where p.last_name = @p0 and p.first_name = 'Ana'", last))
+    End Sub
 End Class
