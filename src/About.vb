@@ -12,7 +12,7 @@ Public Class About
         MaximizeBox = False
         MinimizeBox = False
         ClientSize = New Size(320, 130)
-        lblProduct = New Label With {.Text = "RenlaRex Scheduler", .Font = New Font(Font.FontFamily, 12, FontStyle.Bold), .Location = New Point(16, 16), .AutoSize = True}
+        lblProduct = New Label With {.Text = "RenlaRex Scheduler", .Font = New Font(Font.Name, 12, FontStyle.Bold), .Location = New Point(16, 16), .AutoSize = True}
         lblVersion = New Label With {.Text = "Version " & My.Application.Info.Version.ToString(), .Location = New Point(16, 50), .AutoSize = True}
         btnOk = New Button With {.Text = "OK", .Location = New Point(228, 90), .DialogResult = DialogResult.OK}
         Controls.AddRange(New Control() {lblProduct, lblVersion, btnOk})

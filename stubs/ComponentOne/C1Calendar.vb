@@ -123,7 +123,7 @@ Namespace Global.C1.Win.C1Schedule
             g.Clear(SystemColors.Window)
             Dim ci As CalendarInfo = CalendarInfo
             Dim cw As Single = CellW
-            Dim bold As New Font(Font, FontStyle.Bold)
+            Dim bold As New Font(Font.Name, Font.Size, FontStyle.Bold)
             Dim center As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
             Dim busy As New HashSet(Of Date)(BoldedDates)
             If _schedule IsNot Nothing Then

@@ -127,8 +127,8 @@ Namespace Global.C1.Win.C1Schedule
             Dim h As Integer = ClientSize.Height
             Dim ci As CalendarInfo = CalendarInfo
             Dim nd As Integer = _dates.Length
-            Dim small As New Font(Font.FontFamily, Font.Size * 0.8F)
-            Dim bold As New Font(Font, FontStyle.Bold)
+            Dim small As New Font(Font.Name, Font.Size * 0.8F)
+            Dim bold As New Font(Font.Name, Font.Size, FontStyle.Bold)
             Dim center As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center, .Trimming = StringTrimming.EllipsisCharacter, .FormatFlags = StringFormatFlags.NoWrap}
             Dim visRows As Integer = Math.Min(_rows - _firstRow, (h - _top) \ _rowH + 1)
             ' slots
@@ -265,7 +265,7 @@ Namespace Global.C1.Win.C1Schedule
             Dim ci As CalendarInfo = CalendarInfo
             Dim weeks As Integer = (_dates.Length + 6) \ 7
             Dim cellH As Single = CSng(ClientSize.Height - _top) / weeks
-            Dim small As New Font(Font.FontFamily, Font.Size * 0.85F)
+            Dim small As New Font(Font.Name, Font.Size * 0.85F)
             Dim lineH As Integer = small.Height + 3
             Using br As New SolidBrush(hb), fb As New SolidBrush(hf)
                 g.FillRectangle(br, 0, 0, ClientSize.Width, _top)
