@@ -203,46 +203,52 @@ Partial Public Class Schedule
         If due > 0 Then AddNewTabPage(New SchedulerShared.OfficeTasks(SchedulerShared.OfficeTasks.ReportType.ViewAllInGrid, 0, ""), "Office Tasks", -1, False)
     End Sub
 
-    ''' <summary>Runs on its own thread: queues a reminder (reminder_outbox) for each appointment
-    ''' inside the reminder window whose patient has a mobile phone or e-mail and that has had none,
-    ''' from the reminder_subject/reminder_msg templates, and marks it sent.</summary>
+    ''' <summary>The reminder thread UpdateReminders starts, on its own connection: queues a reminder
+    ''' (reminder_outbox, from the reminder_subject/reminder_msg templates) for each appointment inside
+    ''' the reminder window whose patient has a mobile phone or e-mail and has had none, and marks it
+    ''' sent; then the text confirmations, their replies and the birthday texts.</summary>
     Private Sub CheckForReminders()
         Try
-            If Not gSendReminders OrElse gDBConnection1 Is Nothing Then Exit Sub
             Using conn As New SqlConnection(gDBConnection1.ConnectionString & ";Password=YOUR_DB_PASSWORD")
                 conn.Open()
-                Dim subjectTemplate As String = "", msgTemplate As String = "", hours As Integer = 24, officeName As String = ""
-                Using rdr = dbHelper.ExecuteReader(conn, CommandType.Text, "select s.reminder_subject, s.reminder_msg, s.time_before_reminder, o.name from scheduler_settings s left join offices o on o.office_id = @office_id", New SqlParameter("@office_id", If(gSystemOfficeId > 0, gSystemOfficeId, 1)))
-                    If rdr.Read() Then
-                        subjectTemplate = sNullToEmpty(rdr(0)) : msgTemplate = sNullToEmpty(rdr(1)) : officeName = sNullToEmpty(rdr(3))
-                        If intNullToEmpty(rdr(2)) > 0 Then hours = intNullToEmpty(rdr(2))
-                    End If
-                End Using
-                Dim due As New DataTable
-                Dim sql As String = "select a.appointment_id, a.patient_id, a.start_dt, p.first_name, p.last_name, p.mobile_phone_1, p.email_address, pr.first_name + ' ' + pr.last_name provider, st.description service " &
-                    "from appointments a join patient p on p.patient_id = a.patient_id left join providers pr on pr.provider_id = a.provider_id left join service_type st on st.service_type_id = a.service_type_id " &
-                    "where a.start_dt between @from and @to and a.reminder_sent is null and a.status_id is null"
-                Using cmd As New SqlCommand(sql, conn)
-                    cmd.Parameters.AddWithValue("@from", Now)
-                    cmd.Parameters.AddWithValue("@to", Now.AddHours(hours))
-                    due.Load(cmd.ExecuteReader())
-                End Using
-                For Each row As DataRow In due.Rows
-                    Dim sendTo As String = sNullToEmpty(row("mobile_phone_1")).Trim()
-                    If sendTo = "" OrElse sendTo = "(   )    -" Then sendTo = sNullToEmpty(row("email_address")).Trim()
-                    If sendTo = "" Then Continue For
-                    Dim fill = Function(t As String) t.Replace("<FirstName>", sNullToEmpty(row("first_name"))).Replace("<FirstLastName>", sNullToEmpty(row("first_name")) & " " & sNullToEmpty(row("last_name"))).Replace("<TitleLastName>", sNullToEmpty(row("last_name"))).Replace("<AppointmentDate>", CDate(row("start_dt")).ToString("dddd, MMMM d 'at' h:mm tt")).Replace("<Provider>", sNullToEmpty(row("provider"))).Replace("<ServiceType>", sNullToEmpty(row("service"))).Replace("<OfficeName>", officeName)
-                    dbHelper.ExecuteNonQuery(conn, CommandType.Text, "insert into reminder_outbox (appointment_id, patient_id, send_to, subject, message, create_dt) values (@appt, @patient, @to, @subject, @msg, @now)",
-                        New SqlParameter("@appt", row("appointment_id")), New SqlParameter("@patient", row("patient_id")), New SqlParameter("@to", sendTo),
-                        New SqlParameter("@subject", fill(subjectTemplate)), New SqlParameter("@msg", fill(msgTemplate)), New SqlParameter("@now", Now))
-                    dbHelper.ExecuteNonQuery(conn, CommandType.Text, "update appointments set reminder_sent = 'Y' where appointment_id = @appt", New SqlParameter("@appt", row("appointment_id")))
-                Next
+                If gSendReminders Then QueueReminders(conn)
+                SendTwilioConfirmationRequest(conn)
+                GetConfirmationRequestResponse(conn)
+                SendOffBirthdayTexts(conn)
             End Using
         Catch ex As Exception
             LogErrorToFile("CheckForReminders: " & ex.ToString())
         Finally
             gSendRemindersRunning = False
         End Try
+    End Sub
+
+    Private Sub QueueReminders(ByVal conn As SqlConnection)
+        Dim subjectTemplate As String = "", msgTemplate As String = "", hours As Integer = 24
+        Using rdr = dbHelper.ExecuteReader(conn, CommandType.Text, "select reminder_subject, reminder_msg, time_before_reminder from scheduler_settings")
+            If rdr.Read() Then
+                subjectTemplate = sNullToEmpty(rdr(0)) : msgTemplate = sNullToEmpty(rdr(1))
+                If intNullToEmpty(rdr(2)) > 0 Then hours = intNullToEmpty(rdr(2))
+            End If
+        End Using
+        Dim due As New DataTable
+        Using cmd As New SqlCommand("select a.appointment_id, a.patient_id, a.start_dt, p.first_name, p.last_name, p.sex, p.mobile_phone_1, p.email_address, pr.first_name provider_first_name, pr.last_name provider_last_name, st.description service_type, o.name office_name " &
+                "from appointments a join patient p on p.patient_id = a.patient_id left join providers pr on pr.provider_id = a.provider_id left join service_type st on st.service_type_id = a.service_type_id left join offices o on o.office_id = a.office_id " &
+                "where a.start_dt between @from and @to and a.reminder_sent is null and a.status_id is null", conn)
+            cmd.Parameters.AddWithValue("@from", Now)
+            cmd.Parameters.AddWithValue("@to", Now.AddHours(hours))
+            due.Load(cmd.ExecuteReader())
+        End Using
+        For Each row As DataRow In due.Rows
+            Dim values As Dictionary(Of String, Object) = due.Columns.Cast(Of DataColumn).ToDictionary(Function(c) c.ColumnName, Function(c) row(c), StringComparer.OrdinalIgnoreCase)
+            Dim sendTo As String = sNullToEmpty(row("mobile_phone_1")).Trim()
+            If sendTo = "" OrElse sendTo = "(___) ___-____" Then sendTo = sNullToEmpty(row("email_address")).Trim()
+            If sendTo = "" Then Continue For
+            dbHelper.ExecuteNonQuery(conn, CommandType.Text, "insert into reminder_outbox (appointment_id, patient_id, send_to, subject, message, create_dt) values (@appt, @patient, @to, @subject, @msg, @now)",
+                New SqlParameter("@appt", row("appointment_id")), New SqlParameter("@patient", row("patient_id")), New SqlParameter("@to", sendTo),
+                New SqlParameter("@subject", FillMessageTemplate(subjectTemplate, values)), New SqlParameter("@msg", FillMessageTemplate(msgTemplate, values)), New SqlParameter("@now", Now))
+            dbHelper.ExecuteNonQuery(conn, CommandType.Text, "update appointments set reminder_sent = 'Y' where appointment_id = @appt", New SqlParameter("@appt", row("appointment_id")))
+        Next
     End Sub
 
     ''' <summary>The SMS panel: the latest text messages (sms_messages), newest first.</summary>
