@@ -67,7 +67,7 @@ Partial Public Class Schedule
     ''' <summary>Reads scheduler_settings (the office's row when multi-office is on) into the
     ''' scheduler globals and the calendar: hours, breaks, intervals, grouping, view, colours,
     ''' holidays and time blocks.</summary>
-    Private Sub InitScheduleSettings()
+    Friend Sub InitScheduleSettings()
         Dim sql As String = "select * from scheduler_settings"
         If gEnableMultiOffice Then sql &= " where office_id = @office_id"
         Dim groupBy As String = "", dayView As String = ""
