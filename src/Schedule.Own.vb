@@ -168,15 +168,13 @@ Partial Public Class Schedule
         If due > 0 Then AddNewTabPage(New SchedulerShared.OfficeTasks(SchedulerShared.OfficeTasks.ReportType.ViewAllInGrid, 0, ""), "Office Tasks", -1, False)
     End Sub
 
-    ''' <summary>The reminder thread UpdateReminders starts, on its own connection: queues a reminder
-    ''' (reminder_outbox, from the reminder_subject/reminder_msg templates) for each appointment inside
-    ''' the reminder window whose patient has a mobile phone or e-mail and has had none, and marks it
-    ''' sent; then the text confirmations, their replies and the birthday texts.</summary>
+    ''' <summary>The reminder thread UpdateReminders starts, on its own connection: texts the
+    ''' reminders (SendReminderTexts), then the text confirmations, their replies and the birthday texts.</summary>
     Private Sub CheckForReminders()
         Try
             Using conn As New SqlConnection(gDBConnection1.ConnectionString & ";Password=YOUR_DB_PASSWORD")
                 conn.Open()
-                If gSendReminders Then QueueReminders(conn)
+                If gSendReminders Then SendReminderTexts(conn)
                 SendTwilioConfirmationRequest(conn)
                 GetConfirmationRequestResponse(conn)
                 SendOffBirthdayTexts(conn)
@@ -188,31 +186,43 @@ Partial Public Class Schedule
         End Try
     End Sub
 
-    Private Sub QueueReminders(ByVal conn As SqlConnection)
-        Dim subjectTemplate As String = "", msgTemplate As String = "", hours As Integer = 24
-        Using rdr = dbHelper.ExecuteReader(conn, CommandType.Text, "select reminder_subject, reminder_msg, time_before_reminder from scheduler_settings")
-            If rdr.Read() Then
-                subjectTemplate = sNullToEmpty(rdr(0)) : msgTemplate = sNullToEmpty(rdr(1))
-                If intNullToEmpty(rdr(2)) > 0 Then hours = intNullToEmpty(rdr(2))
-            End If
-        End Using
-        Dim due As New DataTable
-        Using cmd As New SqlCommand("select a.appointment_id, a.patient_id, a.start_dt, p.first_name, p.last_name, p.sex, p.mobile_phone_1, p.email_address, pr.first_name provider_first_name, pr.last_name provider_last_name, st.description service_type, o.name office_name " &
+    ''' <summary>Texts the reminder_msg template through Twilio to each patient with a mobile phone
+    ''' whose appointment starts inside the reminder window and has had no reminder, and marks each
+    ''' appointment whose text went out reminder_sent. Without Twilio nothing is sent.</summary>
+    Private Sub SendReminderTexts(ByVal conn As SqlConnection)
+        If Not gTwilioEnabled Then Exit Sub
+        Dim msgTemplate As String = ""
+        Dim hours As Integer = 24
+        Dim rdr As SqlDataReader = dbHelper.ExecuteReader(conn, CommandType.Text, "select reminder_msg, time_before_reminder from scheduler_settings")
+        If rdr.Read() Then
+            msgTemplate = sNullToEmpty(rdr("reminder_msg"))
+            If intNullToEmpty(rdr("time_before_reminder")) > 0 Then hours = intNullToEmpty(rdr("time_before_reminder"))
+        End If
+        rdr.Close()
+        Dim due As New List(Of Dictionary(Of String, Object))
+        Using cmd As New SqlCommand("select a.appointment_id, a.patient_id, a.start_dt, p.first_name, p.last_name, p.sex, p.mobile_phone_1, pr.first_name provider_first_name, pr.last_name provider_last_name, st.description service_type, o.name office_name " &
                 "from appointments a join patient p on p.patient_id = a.patient_id left join providers pr on pr.provider_id = a.provider_id left join service_type st on st.service_type_id = a.service_type_id left join offices o on o.office_id = a.office_id " &
-                "where a.start_dt between @from and @to and a.reminder_sent is null and a.status_id is null", conn)
+                "where a.start_dt between @from and @to and a.reminder_sent is null and a.status_id is null and p.mobile_phone_1 is not null", conn)
             cmd.Parameters.AddWithValue("@from", Now)
             cmd.Parameters.AddWithValue("@to", Now.AddHours(hours))
-            due.Load(cmd.ExecuteReader())
+            rdr = cmd.ExecuteReader()
+            While rdr.Read()
+                Dim values As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+                For i As Integer = 0 To rdr.FieldCount - 1
+                    values(rdr.GetName(i)) = rdr(i)
+                Next
+                due.Add(values)
+            End While
+            rdr.Close()
         End Using
-        For Each row As DataRow In due.Rows
-            Dim values As Dictionary(Of String, Object) = due.Columns.Cast(Of DataColumn).ToDictionary(Function(c) c.ColumnName, Function(c) row(c), StringComparer.OrdinalIgnoreCase)
-            Dim sendTo As String = sNullToEmpty(row("mobile_phone_1")).Trim()
-            If sendTo = "" OrElse sendTo = "(___) ___-____" Then sendTo = sNullToEmpty(row("email_address")).Trim()
-            If sendTo = "" Then Continue For
-            dbHelper.ExecuteNonQuery(conn, CommandType.Text, "insert into reminder_outbox (appointment_id, patient_id, send_to, subject, message, create_dt) values (@appt, @patient, @to, @subject, @msg, @now)",
-                New SqlParameter("@appt", row("appointment_id")), New SqlParameter("@patient", row("patient_id")), New SqlParameter("@to", sendTo),
-                New SqlParameter("@subject", FillMessageTemplate(subjectTemplate, values)), New SqlParameter("@msg", FillMessageTemplate(msgTemplate, values)), New SqlParameter("@now", Now))
-            dbHelper.ExecuteNonQuery(conn, CommandType.Text, "update appointments set reminder_sent = 'Y' where appointment_id = @appt", New SqlParameter("@appt", row("appointment_id")))
+        Dim objTwilio As New Twilio(gTwilioAccountSID, gTwilioAuthToken)
+        For Each values As Dictionary(Of String, Object) In due
+            Dim sid As String = objTwilio.SendMessage(gTwilioNumber, sNullToEmpty(values("mobile_phone_1")), FillMessageTemplate(msgTemplate, values), "Reminder", intNullToEmpty(values("patient_id")), intNullToEmpty(values("appointment_id")))
+            If sid = "" Then
+                LogErrorToFile(objTwilio.LastErrorString)
+            Else
+                dbHelper.ExecuteNonQuery(conn, CommandType.Text, "update appointments set reminder_sent = 'Y' where appointment_id = @appt", New SqlParameter("@appt", values("appointment_id")))
+            End If
         Next
     End Sub
 

@@ -24,6 +24,7 @@ Partial Class Membership
     Private Sub InitializeComponent()
         Me.pbEdit = New Melralin.Solutions.swWindowControls.swButtonGeneric
         Me.pbNew = New Melralin.Solutions.swWindowControls.swButtonGeneric
+        Me.pbConfig = New Melralin.Solutions.swWindowControls.swButtonGeneric
         Me.lvMembership = New Melralin.Solutions.swWindowControls.swListView
         Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeader2 = New System.Windows.Forms.ColumnHeader
@@ -38,9 +39,11 @@ Partial Class Membership
         '
         Me.pnlStandard.Controls.Add(Me.pbEdit)
         Me.pnlStandard.Controls.Add(Me.pbNew)
+        Me.pnlStandard.Controls.Add(Me.pbConfig)
         Me.pnlStandard.Controls.SetChildIndex(Me.swButtonClose, 0)
         Me.pnlStandard.Controls.SetChildIndex(Me.pbNew, 0)
         Me.pnlStandard.Controls.SetChildIndex(Me.pbEdit, 0)
+        Me.pnlStandard.Controls.SetChildIndex(Me.pbConfig, 0)
         '
         'pbEdit
         '
@@ -51,6 +54,16 @@ Partial Class Membership
         Me.pbEdit.TabIndex = 4
         Me.pbEdit.Text = "Edit"
         Me.pbEdit.ZControlId = 0
+        '
+        'pbConfig
+        '
+        Me.pbConfig.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.pbConfig.Location = New System.Drawing.Point(8, 247)
+        Me.pbConfig.Name = "pbConfig"
+        Me.pbConfig.Size = New System.Drawing.Size(64, 64)
+        Me.pbConfig.TabIndex = 5
+        Me.pbConfig.Text = "Config"
+        Me.pbConfig.ZControlId = 0
         '
         'pbNew
         '
@@ -119,6 +132,7 @@ Partial Class Membership
     End Sub
     Friend WithEvents pbEdit As Melralin.Solutions.swWindowControls.swButtonGeneric
     Friend WithEvents pbNew As Melralin.Solutions.swWindowControls.swButtonGeneric
+    Friend WithEvents pbConfig As Melralin.Solutions.swWindowControls.swButtonGeneric
     Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
     Friend WithEvents lvMembership As Melralin.Solutions.swWindowControls.swListView

@@ -74,7 +74,7 @@ Public Class Membership
         pbEdit.PerformClick()
     End Sub
 
-    Private Sub pbConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pbConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbConfig.Click
         If lvMembership.SelectedItems.Count <= 0 Then
             MessageBox.Show("Please select a row before pressing Config")
             Exit Sub

@@ -24,6 +24,35 @@ Public Class MessagingTests
         IO.File.WriteAllText(IO.Path.Combine(Twilio.InboxFolder, Guid.NewGuid.ToString("N") & ".txt"), "From: " & mobile & vbCrLf & vbCrLf & text)
     End Sub
 
+    <Fact> Public Sub ReminderTextGoesOutOnTheRefreshAndMarksTheAppointment()
+        Exec("update scheduler_settings set send_reminders = 'Y', enable_txt_confirmations = 'N', reminder_msg = '<FirstName>, your visit is <AppointmentDate>.'")
+        Dim mobile As String = ""
+        Dim appt As Integer = Booked(NewPatient("Rae", #1/2/1970#, mobile), 1, Now.AddHours(1))
+        Dim blank As String = ""
+        Dim blankId As Integer = NewPatient("Sy", #1/2/1970#, blank)
+        Exec("update patient set mobile_phone_1 = '(___) ___-____' where patient_id = @p0", blankId)
+        Dim noMobile As Integer = Booked(blankId, 1, Now.AddHours(1))
+        swglobals.gTwilioEnabled = True
+        swglobals.gTwilioAccountSID = "AC-test"
+        swglobals.gTwilioAuthToken = "token"
+        SchedulerGlobals.globals.gSchedulerReminderMachine = True
+        SchedulerGlobals.globals.gSendReminders = True
+        Try
+            Raise(Member(SchedulerGlobals.globals.gSchedulerForm, "tRefreshTimer"), "OnTick", EventArgs.Empty)
+            Dim started = Now
+            While SchedulerGlobals.globals.gSendRemindersRunning AndAlso (Now - started).TotalSeconds < 10
+                Threading.Thread.Sleep(50)
+            End While
+        Finally
+            swglobals.gTwilioEnabled = False
+            SchedulerGlobals.globals.gSchedulerReminderMachine = False
+            SchedulerGlobals.globals.gSendReminders = False
+        End Try
+        Assert.Contains("Rae, your visit is " & Now.AddHours(1).ToString("dddd"), Assert.Single(Outbox(mobile)))
+        Assert.Equal("Reminder", Scalar("select message_type from sms_messages where appointment_id = @p0", appt))
+        Assert.Equal({"Y", ""}, {Scalar("select reminder_sent from appointments where appointment_id = @p0", appt), swglobals.sNullToEmpty(Scalar("select reminder_sent from appointments where appointment_id = @p0", noMobile))})
+    End Sub
+
     <Fact> Public Sub BirthdayTextGoesToTheOutboxFilledIn()
         Exec("update scheduler_settings set birthday_msg = 'Happy birthday <FirstName>! From <TitleLastName>''s friends'")
         Dim mobile As String = ""

@@ -626,16 +626,6 @@ CREATE TABLE sms_messages (
   read_flag char(1) NULL
 )
 GO
-CREATE TABLE reminder_outbox (
-  outbox_id int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-  appointment_id int NULL,
-  patient_id int NULL,
-  send_to varchar(100) NULL,
-  subject varchar(255) NULL,
-  message varchar(max) NULL,
-  create_dt datetime NULL
-)
-GO
 CREATE TABLE google_sync_queue (
   queue_id int NOT NULL PRIMARY KEY,
   appointment_id int NULL,

@@ -77,7 +77,7 @@ Namespace Global.SchedulerGlobals
             Dim twilio = TwilioAccount(conn, fromNumber)
             If twilio Is Nothing Then Exit Sub
             Dim today As Date = Date.Today
-            For Each p In Rows(conn, "select patient_id, first_name, last_name, sex, mobile_phone_1, date_of_birth from patient where date_of_birth is not null and mobile_phone_1 is not null")
+            For Each p In Rows(conn, "select p.patient_id, p.first_name, p.last_name, p.sex, p.mobile_phone_1, p.date_of_birth, o.name office_name from patient p left join offices o on o.office_id = @office where p.date_of_birth is not null and p.mobile_phone_1 is not null", Prm("@office", Melralin.Solutions.globals.swglobals.gSystemOfficeId))
                 Dim dob As Date = Melralin.Solutions.globals.swglobals.dtNullToEmpty(p("date_of_birth"))
                 If dob.Year < 1700 Then Continue For
                 ' 29 February birthdays are kept on the 28th in other years.
