@@ -57,10 +57,14 @@ Public Class Logon
     Private Shared Sub OpenConnections()
         If gDBConnection1 IsNot Nothing AndAlso gDBConnection1.State = ConnectionState.Open Then Exit Sub
         Dim connStr As String = ConfigConnectionString()
-        gDBConnection1 = New SqlConnection(connStr) : gDBConnection1.Open()
-        gDBConnection2 = New SqlConnection(connStr) : gDBConnection2.Open()
-        gDBConnection3 = New SqlConnection(connStr) : gDBConnection3.Open()
-        gDBConnection4 = New SqlConnection(connStr) : gDBConnection4.Open()
+        gDBConnection1 = New SqlConnection(connStr)
+        gDBConnection1.Open()
+        gDBConnection2 = New SqlConnection(connStr)
+        gDBConnection2.Open()
+        gDBConnection3 = New SqlConnection(connStr)
+        gDBConnection3.Open()
+        gDBConnection4 = New SqlConnection(connStr)
+        gDBConnection4.Open()
     End Sub
 
     ''' <summary>An active employee with this user name and password; sets the employee, security group and office.</summary>

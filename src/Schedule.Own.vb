@@ -38,74 +38,121 @@ Partial Public Class Schedule
         Dim groupBy As String = "", dayView As String = ""
         Using rdr As SqlDataReader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sql, New SqlParameter("@office_id", gSystemOfficeId))
             If rdr.Read() Then
-                Dim flag = Function(col As String) sNullToEmpty(rdr(col)) = "Y"
-                Dim timeOf = Function(col As String) dtNullToEmpty(rdr(col)).TimeOfDay
-                Dim colorOf = Function(col As String, dflt As Color) If(sNullToEmpty(rdr(col)) = "", dflt, ColorTranslator.FromHtml("#" & sNullToEmpty(rdr(col))))
                 groupBy = sNullToEmpty(rdr("groupby"))
                 dayView = sNullToEmpty(rdr("day_view"))
                 gGroupBySize = intNullToEmpty(rdr("groupby_size"))
                 If gGroupBySize < 1 Then gGroupBySize = C1Schedule1.GroupPageSize
                 gAppointmentTimeInterval = TimeSpan.FromMinutes(If(intNullToEmpty(rdr("appt_time_interval")) > 0, intNullToEmpty(rdr("appt_time_interval")), 15))
                 If intNullToEmpty(rdr("scheduler_time_interval")) > 0 Then C1Schedule1.CalendarInfo.TimeScale = TimeSpan.FromMinutes(intNullToEmpty(rdr("scheduler_time_interval")))
-                If sNullToEmpty(rdr("start_time")) <> "" Then C1Schedule1.CalendarInfo.StartDayTime = timeOf("start_time") : C1Schedule1.Settings.FirstVisibleTime = timeOf("start_time")
-                If sNullToEmpty(rdr("end_time")) <> "" Then C1Schedule1.CalendarInfo.EndDayTime = timeOf("end_time")
-                gAllowApptDuringBreak = flag("allow_appt_during_break")
-                ' Each weekday's globals (gMonday, gMondayStartTime, ... gMondayNoBreak) by name.
+                If sNullToEmpty(rdr("start_time")) <> "" Then
+                    C1Schedule1.CalendarInfo.StartDayTime = dtNullToEmpty(rdr("start_time")).TimeOfDay
+                    C1Schedule1.Settings.FirstVisibleTime = dtNullToEmpty(rdr("start_time")).TimeOfDay
+                End If
+                If sNullToEmpty(rdr("end_time")) <> "" Then C1Schedule1.CalendarInfo.EndDayTime = dtNullToEmpty(rdr("end_time")).TimeOfDay
+                gAllowApptDuringBreak = sNullToEmpty(rdr("allow_appt_during_break")) = "Y"
+                ' Each weekday's globals (gMonday, gMondayStartTime, ... gMondayNoBreak) by name; the days
+                ' set to Y are the calendar's work days when any is.
                 Dim workDays As New List(Of DayOfWeek)
-                For Each d As DayOfWeek In [Enum].GetValues(GetType(DayOfWeek))
-                    Dim col As String = d.ToString().ToLower()
-                    SetDayGlobal(d, "", flag(col))
-                    SetDayGlobal(d, "StartTime", timeOf(col & "_start_time"))
-                    SetDayGlobal(d, "EndTime", timeOf(col & "_end_time"))
-                    SetDayGlobal(d, "BreakStart", timeOf(col & "_break_start_time"))
-                    SetDayGlobal(d, "BreakEnd", timeOf(col & "_break_end_time"))
-                    SetDayGlobal(d, "NoBreak", IsDBNull(rdr(col & "_break_start_time")) OrElse IsDBNull(rdr(col & "_break_end_time")))
-                    If flag(col) Then workDays.Add(d)
-                Next
+                gMonday = sNullToEmpty(rdr("monday")) = "Y"
+                gMondayStartTime = dtNullToEmpty(rdr("monday_start_time")).TimeOfDay
+                gMondayEndTime = dtNullToEmpty(rdr("monday_end_time")).TimeOfDay
+                gMondayBreakStart = dtNullToEmpty(rdr("monday_break_start_time")).TimeOfDay
+                gMondayBreakEnd = dtNullToEmpty(rdr("monday_break_end_time")).TimeOfDay
+                gMondayNoBreak = IsDBNull(rdr("monday_break_start_time")) OrElse IsDBNull(rdr("monday_break_end_time"))
+                If gMonday Then workDays.Add(DayOfWeek.Monday)
+
+                gTuesday = sNullToEmpty(rdr("tuesday")) = "Y"
+                gTuesdayStartTime = dtNullToEmpty(rdr("tuesday_start_time")).TimeOfDay
+                gTuesdayEndTime = dtNullToEmpty(rdr("tuesday_end_time")).TimeOfDay
+                gTuesdayBreakStart = dtNullToEmpty(rdr("tuesday_break_start_time")).TimeOfDay
+                gTuesdayBreakEnd = dtNullToEmpty(rdr("tuesday_break_end_time")).TimeOfDay
+                gTuesdayNoBreak = IsDBNull(rdr("tuesday_break_start_time")) OrElse IsDBNull(rdr("tuesday_break_end_time"))
+                If gTuesday Then workDays.Add(DayOfWeek.Tuesday)
+
+                gWednesday = sNullToEmpty(rdr("wednesday")) = "Y"
+                gWednesdayStartTime = dtNullToEmpty(rdr("wednesday_start_time")).TimeOfDay
+                gWednesdayEndTime = dtNullToEmpty(rdr("wednesday_end_time")).TimeOfDay
+                gWednesdayBreakStart = dtNullToEmpty(rdr("wednesday_break_start_time")).TimeOfDay
+                gWednesdayBreakEnd = dtNullToEmpty(rdr("wednesday_break_end_time")).TimeOfDay
+                gWednesdayNoBreak = IsDBNull(rdr("wednesday_break_start_time")) OrElse IsDBNull(rdr("wednesday_break_end_time"))
+                If gWednesday Then workDays.Add(DayOfWeek.Wednesday)
+
+                gThursday = sNullToEmpty(rdr("thursday")) = "Y"
+                gThursdayStartTime = dtNullToEmpty(rdr("thursday_start_time")).TimeOfDay
+                gThursdayEndTime = dtNullToEmpty(rdr("thursday_end_time")).TimeOfDay
+                gThursdayBreakStart = dtNullToEmpty(rdr("thursday_break_start_time")).TimeOfDay
+                gThursdayBreakEnd = dtNullToEmpty(rdr("thursday_break_end_time")).TimeOfDay
+                gThursdayNoBreak = IsDBNull(rdr("thursday_break_start_time")) OrElse IsDBNull(rdr("thursday_break_end_time"))
+                If gThursday Then workDays.Add(DayOfWeek.Thursday)
+
+                gFriday = sNullToEmpty(rdr("friday")) = "Y"
+                gFridayStartTime = dtNullToEmpty(rdr("friday_start_time")).TimeOfDay
+                gFridayEndTime = dtNullToEmpty(rdr("friday_end_time")).TimeOfDay
+                gFridayBreakStart = dtNullToEmpty(rdr("friday_break_start_time")).TimeOfDay
+                gFridayBreakEnd = dtNullToEmpty(rdr("friday_break_end_time")).TimeOfDay
+                gFridayNoBreak = IsDBNull(rdr("friday_break_start_time")) OrElse IsDBNull(rdr("friday_break_end_time"))
+                If gFriday Then workDays.Add(DayOfWeek.Friday)
+
+                gSaturday = sNullToEmpty(rdr("saturday")) = "Y"
+                gSaturdayStartTime = dtNullToEmpty(rdr("saturday_start_time")).TimeOfDay
+                gSaturdayEndTime = dtNullToEmpty(rdr("saturday_end_time")).TimeOfDay
+                gSaturdayBreakStart = dtNullToEmpty(rdr("saturday_break_start_time")).TimeOfDay
+                gSaturdayBreakEnd = dtNullToEmpty(rdr("saturday_break_end_time")).TimeOfDay
+                gSaturdayNoBreak = IsDBNull(rdr("saturday_break_start_time")) OrElse IsDBNull(rdr("saturday_break_end_time"))
+                If gSaturday Then workDays.Add(DayOfWeek.Saturday)
+
+                gSunday = sNullToEmpty(rdr("sunday")) = "Y"
+                gSundayStartTime = dtNullToEmpty(rdr("sunday_start_time")).TimeOfDay
+                gSundayEndTime = dtNullToEmpty(rdr("sunday_end_time")).TimeOfDay
+                gSundayBreakStart = dtNullToEmpty(rdr("sunday_break_start_time")).TimeOfDay
+                gSundayBreakEnd = dtNullToEmpty(rdr("sunday_break_end_time")).TimeOfDay
+                gSundayNoBreak = IsDBNull(rdr("sunday_break_start_time")) OrElse IsDBNull(rdr("sunday_break_end_time"))
+                If gSunday Then workDays.Add(DayOfWeek.Sunday)
+
                 If workDays.Count > 0 Then
                     C1Schedule1.CalendarInfo.WorkDays.Clear()
                     C1Schedule1.CalendarInfo.WorkDays.AddRange(workDays)
                 End If
-                gNoNWorkTimeColor = colorOf("nonwork_time_color", Color.LightGray)
-                gNonWorkDayColor = colorOf("nonwork_day_color", Color.LightGray)
-                gCalendarHolidayColor = colorOf("calendar_holiday_color", Color.LightPink)
-                gArrivedAppointmentColor = colorOf("arrived_appointment_color", Color.White)
-                gCompletedAppointmentColor = colorOf("completed_appointment_color", Color.White)
-                gCancelledAppointmentColor = colorOf("cancelled_appointment_color", Color.White)
-                gRescheduleAppointmentColor = colorOf("reschedule_appointment_color", Color.White)
-                gMissedAppointmentColor = colorOf("missed_appointment_color", Color.White)
-                gConfirmedAppointmentColor = colorOf("confirmed_appointment_color", Color.White)
+                gNoNWorkTimeColor = ColorOf(rdr("nonwork_time_color"), Color.LightGray)
+                gNonWorkDayColor = ColorOf(rdr("nonwork_day_color"), Color.LightGray)
+                gCalendarHolidayColor = ColorOf(rdr("calendar_holiday_color"), Color.LightPink)
+                gArrivedAppointmentColor = ColorOf(rdr("arrived_appointment_color"), Color.White)
+                gCompletedAppointmentColor = ColorOf(rdr("completed_appointment_color"), Color.White)
+                gCancelledAppointmentColor = ColorOf(rdr("cancelled_appointment_color"), Color.White)
+                gRescheduleAppointmentColor = ColorOf(rdr("reschedule_appointment_color"), Color.White)
+                gMissedAppointmentColor = ColorOf(rdr("missed_appointment_color"), Color.White)
+                gConfirmedAppointmentColor = ColorOf(rdr("confirmed_appointment_color"), Color.White)
                 gInsuredAppointmentColor = sNullToEmpty(rdr("insur_verified_apt_color"))
                 gUninsuredAppointmentColor = sNullToEmpty(rdr("insur_unverified_apt_color"))
-                gOverrideAppointmentColors = flag("override_appointment_colors")
-                gAutoMarkMissedAppointments = flag("auto_missed_appointments")
-                gCompleteAppointmentsOnlyOnTransaction = flag("complete_on_transaction")
-                gShowAppointmentCommentsOnArrived = flag("show_appt_notes_check_in")
-                gShowPatientPaymentOnComplete = flag("patient_payment_on_complete")
+                gOverrideAppointmentColors = sNullToEmpty(rdr("override_appointment_colors")) = "Y"
+                gAutoMarkMissedAppointments = sNullToEmpty(rdr("auto_missed_appointments")) = "Y"
+                gCompleteAppointmentsOnlyOnTransaction = sNullToEmpty(rdr("complete_on_transaction")) = "Y"
+                gShowAppointmentCommentsOnArrived = sNullToEmpty(rdr("show_appt_notes_check_in")) = "Y"
+                gShowPatientPaymentOnComplete = sNullToEmpty(rdr("patient_payment_on_complete")) = "Y"
                 gShowNotesInToolTip = sNullToEmpty(rdr("appointment_tooltip"))
-                gSendReminders = flag("send_reminders")
-                gSendRemindersUsingSetTime = flag("reminders_default_time_method")
+                gSendReminders = sNullToEmpty(rdr("send_reminders")) = "Y"
+                gSendRemindersUsingSetTime = sNullToEmpty(rdr("reminders_default_time_method")) = "Y"
                 gRemindersTimeToSend = sNullToEmpty(rdr("time_to_send_reminders"))
                 gRemindersTimeBeforeLastSent = If(intNullToEmpty(rdr("time_before_reminder")) > 0, intNullToEmpty(rdr("time_before_reminder")), 15)
-                gLogEmailTextReminders = flag("log_reminders")
-                gENotifyEnabled = flag("enable_enotify")
-                gEnableGoogleSync = flag("enable_google_sync")
+                gLogEmailTextReminders = sNullToEmpty(rdr("log_reminders")) = "Y"
+                gENotifyEnabled = sNullToEmpty(rdr("enable_enotify")) = "Y"
+                gEnableGoogleSync = sNullToEmpty(rdr("enable_google_sync")) = "Y"
                 gAccessTokenPath = sNullToEmpty(rdr("access_token_path"))
                 gVisitsLeftCountBy = sNullToEmpty(rdr("visits_left_by"))
                 gVisitsLeftThreshold = intNullToEmpty(rdr("visits_left_threshold"))
                 gSchedulerRefreshTimeInterval = intNullToEmpty(rdr("scheduler_refresh_timer"))
-                gStartPatientWithEditScreen = flag("start_patient_with_edit_screen")
+                gStartPatientWithEditScreen = sNullToEmpty(rdr("start_patient_with_edit_screen")) = "Y"
                 gPromptTabClosing = True
-                gDontAskToCloseTab = flag("dont_prompt_tab_close")
-                gExcludeCancelledApptsFromStats = flag("exclude_cancelled_appt_stats")
-                gUsePostMsgOpenPatCW = flag("use_post_msg_open_pat_cw")
-                gEnableAppointmentSearch = flag("enable_appt_search")
-                gDontAllowMultipleDaySelection = flag("do_not_multi_day_selection")
+                gDontAskToCloseTab = sNullToEmpty(rdr("dont_prompt_tab_close")) = "Y"
+                gExcludeCancelledApptsFromStats = sNullToEmpty(rdr("exclude_cancelled_appt_stats")) = "Y"
+                gUsePostMsgOpenPatCW = sNullToEmpty(rdr("use_post_msg_open_pat_cw")) = "Y"
+                gEnableAppointmentSearch = sNullToEmpty(rdr("enable_appt_search")) = "Y"
+                gDontAllowMultipleDaySelection = sNullToEmpty(rdr("do_not_multi_day_selection")) = "Y"
                 gPriorAuthAlertAmt = decNullToZero(rdr("prior_auth_alert_amt"))
-                gIncludeTodayFutureAppts = flag("include_today_future_appts")
-                gEnablePatientCareTime = flag("enable_patient_care_time")
+                gIncludeTodayFutureAppts = sNullToEmpty(rdr("include_today_future_appts")) = "Y"
+                gEnablePatientCareTime = sNullToEmpty(rdr("enable_patient_care_time")) = "Y"
                 gnMiscPatientId = intNullToEmpty(rdr("misc_patient_id"))
-                openOfficeTasksWhenDue = flag("open_office_alerts")
+                openOfficeTasksWhenDue = sNullToEmpty(rdr("open_office_alerts")) = "Y"
             End If
         End Using
         ' The refresh timer needs a positive interval; settings below 15 s are refused when saved.
@@ -113,17 +160,22 @@ Partial Public Class Schedule
         C1Schedule1.GroupPageSize = gGroupBySize
         If groupBy = "Service Type" Then tscmbGroupBy.SelectedIndex = 1 Else tscmbGroupBy.SelectedIndex = 0
         Select Case dayView
-            Case "Day View" : DayViewToolStripMenuItem.PerformClick()
-            Case "Work Week View" : WorkWeekViewToolStripMenuItem.PerformClick()
-            Case "Week View" : WeekViewToolStripMenuItem.PerformClick()
+            Case "Day View"
+                DayViewToolStripMenuItem.PerformClick()
+            Case "Work Week View"
+                WorkWeekViewToolStripMenuItem.PerformClick()
+            Case "Week View"
+                WeekViewToolStripMenuItem.PerformClick()
         End Select
         LoadCalendarHolidays()
         LoadCustomTimeBlocks()
     End Sub
 
-    Private Shared Sub SetDayGlobal(ByVal day As DayOfWeek, ByVal part As String, ByVal value As Object)
-        GetType(SchedulerGlobals.globals).GetField("g" & day.ToString() & part).SetValue(Nothing, value)
-    End Sub
+    ''' <summary>A colour stored as hex without "#"; blank is the default.</summary>
+    Private Shared Function ColorOf(ByVal value As Object, ByVal dflt As Color) As Color
+        If sNullToEmpty(value) = "" Then Return dflt
+        Return ColorTranslator.FromHtml("#" & sNullToEmpty(value))
+    End Function
 
     ''' <summary>The schedule opens on all providers: the blank choice of the provider box, the
     ''' group of appointments with no provider (item 0) hidden, and the saved number of columns.</summary>
