@@ -18,8 +18,8 @@ Partial Public Class ScheduleSettings
         s("groupby") = cmbGroupBy.Text
         s("scheduler_time_interval") = NumberOf(cmbScheduleTimeInterval.Text)
         s("appt_time_interval") = NumberOf(cmbAppointmentTimeInterval.Text)
-        s("allow_appt_during_break") = YN(cbAllowApptDuringBreak.Checked)
-        s("show_work_time") = YN(cbShowWorkTime.Checked)
+        s("allow_appt_during_break") = yn(cbAllowApptDuringBreak.Checked)
+        s("show_work_time") = yn(cbShowWorkTime.Checked)
         s("start_time") = TimeOf(cmbStartTime.Text)
         s("end_time") = TimeOf(cmbEndTime.Text)
 
@@ -35,7 +35,7 @@ Partial Public Class ScheduleSettings
         Dim parts() As String = {"_start_time", "_end_time", "_break_start_time", "_break_end_time"}
         For d As Integer = 0 To 6
             Dim day As String = [Enum].GetName(GetType(DayOfWeek), (d + 1) Mod 7).ToLower
-            s(day) = YN(days(d).Checked)
+            s(day) = yn(days(d).Checked)
             For p As Integer = 0 To 3
                 s(day & parts(p)) = TimeOf(times(d, p).Text)
             Next
@@ -44,7 +44,7 @@ Partial Public Class ScheduleSettings
         s("nonwork_day_color") = HexOf(cmbNonWorkDayColor.Color)
         s("calendar_holiday_color") = HexOf(cmbCalendarHolidaysColor.Color)
 
-        s("patient_payment_on_complete") = YN(cbShowPatientPayment.Checked)
+        s("patient_payment_on_complete") = yn(cbShowPatientPayment.Checked)
         s("walkin_visit_type_id") = ItemOf(visitTypeList, cmbWalkInVisitType.SelectedIndex)
         s("walkin_appointment_variance") = NumberOf(txtWalkinVariance.Text)
         s("default_visit_type_id") = ItemOf(visitTypeList, cmbDefaultVisitType.SelectedIndex)
@@ -55,38 +55,38 @@ Partial Public Class ScheduleSettings
         s("missed_appointment_color") = HexOf(cmbMissedAppointmentColor.Color)
         s("confirmed_appointment_color") = HexOf(cmbConfirmedAppointmentColor.Color)
         s("reschedule_appointment_color") = HexOf(cmbRescheduleAppointmentColor.Color)
-        s("override_appointment_colors") = YN(cbOverrideAppointmentColors.Checked)
-        s("auto_missed_appointments") = YN(cbAutoMarkMissedAppointments.Checked)
-        s("auto_create_appointments") = YN(cbAutoCreateAppointments.Checked)
-        s("xc_enabled") = YN(cbEnableXC.Checked)
-        s("xc_enable_sig") = YN(cbXCEnableSig.Checked)
+        s("override_appointment_colors") = yn(cbOverrideAppointmentColors.Checked)
+        s("auto_missed_appointments") = yn(cbAutoMarkMissedAppointments.Checked)
+        s("auto_create_appointments") = yn(cbAutoCreateAppointments.Checked)
+        s("xc_enabled") = yn(cbEnableXC.Checked)
+        s("xc_enable_sig") = yn(cbXCEnableSig.Checked)
         s("payment_category_id") = ItemOf(CategoryId, cmbCategories.SelectedIndex)
         s("appointment_tooltip") = If(rbAlways.Checked, "Always", If(rbNoteOnly.Checked, "Only If Notes", If(rbNever.Checked, "Never", "")))
-        s("no_warn_missing_notes") = YN(cbNoWarnMissingNotes.Checked)
-        s("warn_on_double_booking") = YN(cbWarnWhenDoubleBooking.Checked)
-        s("appt_bdays") = YN(cbAppointmentBirthdays.Checked)
+        s("no_warn_missing_notes") = yn(cbNoWarnMissingNotes.Checked)
+        s("warn_on_double_booking") = yn(cbWarnWhenDoubleBooking.Checked)
+        s("appt_bdays") = yn(cbAppointmentBirthdays.Checked)
         s("appt_bday_type") = cmbAppointmentBirthdayTypes.Text
         s("bday_notify_based_on") = If(rbBdayAppointmentDate.Checked, "ApptDate", "Today")
-        s("show_appt_notes_check_in") = YN(cbShowAppointmentCommentsOnCheckIn.Checked)
-        s("complete_on_transaction") = YN(cbCompleteOnlyOnTransaction.Checked)
-        s("enable_family_booking") = YN(cbEnableFamilyBooking.Checked)
-        s("room_assign_on_appt") = YN(cbShowRoomAssignmentsOnAppointment.Checked)
-        s("auto_select_case_provider") = YN(cbAutoSelectCaseProvider.Checked)
-        s("enable_appt_search") = YN(cbEnableApptSearch.Checked)
-        s("do_not_multi_day_selection") = YN(cbDontAllowMultiDaySelection.Checked)
-        s("dont_drag_drop") = YN(cbDontAllowDragDrop.Checked)
+        s("show_appt_notes_check_in") = yn(cbShowAppointmentCommentsOnCheckIn.Checked)
+        s("complete_on_transaction") = yn(cbCompleteOnlyOnTransaction.Checked)
+        s("enable_family_booking") = yn(cbEnableFamilyBooking.Checked)
+        s("room_assign_on_appt") = yn(cbShowRoomAssignmentsOnAppointment.Checked)
+        s("auto_select_case_provider") = yn(cbAutoSelectCaseProvider.Checked)
+        s("enable_appt_search") = yn(cbEnableApptSearch.Checked)
+        s("do_not_multi_day_selection") = yn(cbDontAllowMultiDaySelection.Checked)
+        s("dont_drag_drop") = yn(cbDontAllowDragDrop.Checked)
 
         'Text/Email reminders
-        s("send_reminders") = YN(cbSendScheduleReminders.Checked)
-        s("email_reminders_default") = YN(cbDefaultEmailReminders.Checked)
-        s("log_reminders") = YN(cbLogSentMessages.Checked)
+        s("send_reminders") = yn(cbSendScheduleReminders.Checked)
+        s("email_reminders_default") = yn(cbDefaultEmailReminders.Checked)
+        s("log_reminders") = yn(cbLogSentMessages.Checked)
         s("time_before_reminder") = NumberOf(cmbTimeBeforeReminder.Text)
         s("time_to_send_reminders") = cmbTimeToSendReminders.Text
-        s("reminders_default_time_method") = YN(rbTimeToSendReminder.Checked)
-        s("send_monday_reminders_on") = YN(cbSendMondayReminders.Checked)
+        s("reminders_default_time_method") = yn(rbTimeToSendReminder.Checked)
+        s("send_monday_reminders_on") = yn(cbSendMondayReminders.Checked)
         s("monday_reminders_weekday") = cmbSendMondayRemindersWeekday.Text
         s("monday_reminders_time") = cmbSendMondayRemindersTime.Text
-        s("enable_txt_confirmations") = YN(cbEnableTextConfirmations.Checked)
+        s("enable_txt_confirmations") = yn(cbEnableTextConfirmations.Checked)
         s("reminder_subject") = txtReminderSubject.Text
         s("reminder_msg") = txtReminderMessage.Text
         ' The Birthdays sub-tab is there only with Twilio (see New).
@@ -97,23 +97,23 @@ Partial Public Class ScheduleSettings
         End If
 
         'Panel display: the hidden boxes first, then the grid's ticks for the columns it lists
-        s("address_in_panel") = YN(cbPatientAddress.Checked)
-        s("phone_in_panel") = YN(cbPatientPhone.Checked)
-        s("last_appointment_in_panel") = YN(cbPatientLastAppt.Checked)
-        s("next_appointment_in_panel") = YN(cbPatientNextAppt.Checked)
-        s("patient_image_in_panel") = YN(cbPatientPhoto.Checked)
-        s("credit_balance_in_panel") = YN(cbPatientBalance.Checked)
-        s("renewal_dt_in_panel") = YN(cbPatientRenewalDate.Checked)
-        s("copay_in_panel") = YN(cbPatientCopay.Checked)
-        s("visits_allowed_in_panel") = YN(cbPatientVisitsAllowed.Checked)
-        s("insurance_in_panel") = YN(cbPatientInsurance.Checked)
-        s("case_description_panel") = YN(cbCaseDescription.Checked)
-        s("insur_dt_in_panel") = YN(cbInsuranceExpiration.Checked)
-        s("policy_in_panel") = YN(cbPolicyNumber.Checked)
+        s("address_in_panel") = yn(cbPatientAddress.Checked)
+        s("phone_in_panel") = yn(cbPatientPhone.Checked)
+        s("last_appointment_in_panel") = yn(cbPatientLastAppt.Checked)
+        s("next_appointment_in_panel") = yn(cbPatientNextAppt.Checked)
+        s("patient_image_in_panel") = yn(cbPatientPhoto.Checked)
+        s("credit_balance_in_panel") = yn(cbPatientBalance.Checked)
+        s("renewal_dt_in_panel") = yn(cbPatientRenewalDate.Checked)
+        s("copay_in_panel") = yn(cbPatientCopay.Checked)
+        s("visits_allowed_in_panel") = yn(cbPatientVisitsAllowed.Checked)
+        s("insurance_in_panel") = yn(cbPatientInsurance.Checked)
+        s("case_description_panel") = yn(cbCaseDescription.Checked)
+        s("insur_dt_in_panel") = yn(cbInsuranceExpiration.Checked)
+        s("policy_in_panel") = yn(cbPolicyNumber.Checked)
         For Each item As KeyValuePair(Of String, Boolean) In aPanelOptionMapping
-            s(item.Key) = YN(item.Value)
+            s(item.Key) = yn(item.Value)
         Next
-        s("alt_msg_panel_view") = YN(cbAltMsgPanelView.Checked)
+        s("alt_msg_panel_view") = yn(cbAltMsgPanelView.Checked)
 
         'Misc 1
         s("visits_left_by") = If(rbVisits.Checked, "Visits", If(rbAppointments.Checked, "Appointments", ""))
@@ -122,49 +122,49 @@ Partial Public Class ScheduleSettings
         s("attachment_msg") = txtAttachment_msg.Text
         s("receipt_subject") = txtReceipt_subject.Text
         s("receipt_msg") = txtReceipt_msg.Text
-        s("check_number_capture") = YN(cbCheckNumberCapture.Checked)
+        s("check_number_capture") = yn(cbCheckNumberCapture.Checked)
         s("scheduler_refresh_timer") = NumberOf(txtSchedulerRefreshTimer.Text)
         s("misc_patient_id") = If(MiscPatientId > 0, CObj(MiscPatientId), DBNull.Value)
         s("insur_verified_apt_color") = HexOf(cpInsuranceVerified.Color)
         s("insur_unverified_apt_color") = HexOf(cpInsuranceUnverified.Color)
-        s("use_post_msg_open_pat_cw") = YN(cbUsePostMsgOpenPatCW.Checked)
-        s("open_office_alerts") = YN(cbOpenOfficeAlerts.Checked)
-        s("default_task_list_to_pending") = YN(cbDefaultTasListToPending.Checked)
+        s("use_post_msg_open_pat_cw") = yn(cbUsePostMsgOpenPatCW.Checked)
+        s("open_office_alerts") = yn(cbOpenOfficeAlerts.Checked)
+        s("default_task_list_to_pending") = yn(cbDefaultTasListToPending.Checked)
 
         'Misc 2
-        s("fee_history_oldest_first") = YN(cbFeeHistoryOldest.Checked)
-        s("fee_history_hide_headers") = YN(cbFeeHistoryHideHeaders.Checked)
-        s("fee_history_running_bal") = YN(cbFeeHistoryRunBal.Checked)
-        s("fee_history_latest_case") = YN(cbFeeHistoryLatestCase.Checked)
-        s("case_desc_on_appt_rpt") = YN(cbCaseDescriptionOnAppointmentReport.Checked)
-        s("dont_show_next_appt_on_rpt") = YN(cbDontShowNextAppointmentOnAppointmentReport.Checked)
-        s("start_patient_with_edit_screen") = YN(cbShowEditScreen.Checked)
-        s("dont_prompt_tab_close") = YN(cbDontPromptOnTabClose.Checked)
-        s("include_past_due_in_total_due") = YN(cbIncludePastDue.Checked)
-        s("hide_balances_in_history_headers") = YN(cbHideHeaderBalances.Checked)
-        s("exclude_cancelled_appt_stats") = YN(cbExcludeCancelledAppointments.Checked)
-        s("include_ins_check_info_in_history") = YN(cbIncludeInsInfoHistory.Checked)
-        s("hide_ins_balances_in_history_headers") = YN(cbHideInsuranceBalInHistory.Checked)
-        s("enable_enotify") = YN(cbEnableENotify.Checked)
+        s("fee_history_oldest_first") = yn(cbFeeHistoryOldest.Checked)
+        s("fee_history_hide_headers") = yn(cbFeeHistoryHideHeaders.Checked)
+        s("fee_history_running_bal") = yn(cbFeeHistoryRunBal.Checked)
+        s("fee_history_latest_case") = yn(cbFeeHistoryLatestCase.Checked)
+        s("case_desc_on_appt_rpt") = yn(cbCaseDescriptionOnAppointmentReport.Checked)
+        s("dont_show_next_appt_on_rpt") = yn(cbDontShowNextAppointmentOnAppointmentReport.Checked)
+        s("start_patient_with_edit_screen") = yn(cbShowEditScreen.Checked)
+        s("dont_prompt_tab_close") = yn(cbDontPromptOnTabClose.Checked)
+        s("include_past_due_in_total_due") = yn(cbIncludePastDue.Checked)
+        s("hide_balances_in_history_headers") = yn(cbHideHeaderBalances.Checked)
+        s("exclude_cancelled_appt_stats") = yn(cbExcludeCancelledAppointments.Checked)
+        s("include_ins_check_info_in_history") = yn(cbIncludeInsInfoHistory.Checked)
+        s("hide_ins_balances_in_history_headers") = yn(cbHideInsuranceBalInHistory.Checked)
+        s("enable_enotify") = yn(cbEnableENotify.Checked)
         s("patient_payment_post_order") = If(rbPatPayCurrent.Checked, "Current", If(rbPatPayPrior.Checked, "Prior", "Default"))
-        s("use_payment_dt_insur_payments") = YN(cbUsePaymentDtInsurancePayments.Checked)
-        s("show_pat_bal_in_history_headers") = YN(cbShowPatBalInHeaders.Checked)
-        s("merge_charges_from_notes") = YN(cbMergeChargesFromNotes.Checked)
-        s("auto_update_appts_payment_id") = YN(cbAutoLinkPayments.Checked)
-        s("memberships_active_when_not_paid") = YN(cbMembershipsActiveWhenNotPaid.Checked)
-        s("do_not_warn_duplicate_trans") = YN(cbDoNotWarnDupTrans.Checked)
+        s("use_payment_dt_insur_payments") = yn(cbUsePaymentDtInsurancePayments.Checked)
+        s("show_pat_bal_in_history_headers") = yn(cbShowPatBalInHeaders.Checked)
+        s("merge_charges_from_notes") = yn(cbMergeChargesFromNotes.Checked)
+        s("auto_update_appts_payment_id") = yn(cbAutoLinkPayments.Checked)
+        s("memberships_active_when_not_paid") = yn(cbMembershipsActiveWhenNotPaid.Checked)
+        s("do_not_warn_duplicate_trans") = yn(cbDoNotWarnDupTrans.Checked)
         s("scheduler_print_height") = NumberOf(txtSchedulerPrintHeight.Text)
-        s("enable_cpt_col_search") = YN(cbEnableSearchOnPaymentScreen.Checked)
-        s("history_ins_detail_payment_dt") = YN(cbHistoryInsDetailPaymentDt.Checked)
-        s("dont_default_copay") = YN(cbDontDefaultCopay.Checked)
-        s("do_not_verify_charges_on_copy") = YN(cbDoNotVerifyChargesOnCopy.Checked)
+        s("enable_cpt_col_search") = yn(cbEnableSearchOnPaymentScreen.Checked)
+        s("history_ins_detail_payment_dt") = yn(cbHistoryInsDetailPaymentDt.Checked)
+        s("dont_default_copay") = yn(cbDontDefaultCopay.Checked)
+        s("do_not_verify_charges_on_copy") = yn(cbDoNotVerifyChargesOnCopy.Checked)
         s("prior_auth_alert_amt") = If(IsNumeric(txtPriorAuthAlertAmt.Text), CDec(txtPriorAuthAlertAmt.Text), 0D)
-        s("include_today_future_appts") = YN(cbIncludeTodayFurtureAppts.Checked)
-        s("enable_patient_care_time") = YN(cbEnablePatientCareTime.Checked)
-        s("zero_allowed_patient_resp") = YN(cbZeroAllowedPatientResp.Checked)
+        s("include_today_future_appts") = yn(cbIncludeTodayFurtureAppts.Checked)
+        s("enable_patient_care_time") = yn(cbEnablePatientCareTime.Checked)
+        s("zero_allowed_patient_resp") = yn(cbZeroAllowedPatientResp.Checked)
 
         'Google sync
-        s("enable_google_sync") = YN(cbEnableGoogleSync.Checked)
+        s("enable_google_sync") = yn(cbEnableGoogleSync.Checked)
         s("access_token_path") = txtAccessTokenPath.Text
         Dim lines() As ComboBox = {cmbSubjectLine1_1, cmbSubjectLine1_2, cmbSubjectLine1_3, cmbSubjectLine2_1, cmbSubjectLine2_2, cmbSubjectLine2_3, cmbSubjectLine3_1, cmbSubjectLine3_2, cmbSubjectLine3_3}
         Dim lineNames() As String = {"line1", "line2", "summary"}
@@ -214,7 +214,7 @@ Partial Public Class ScheduleSettings
         If frm IsNot Nothing Then frm.InitScheduleSettings()
     End Sub
 
-    Private Shared Function YN(ByVal b As Boolean) As String
+    Private Shared Function yn(ByVal b As Boolean) As String
         If b Then Return "Y"
         Return "N"
     End Function
