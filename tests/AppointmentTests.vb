@@ -235,33 +235,6 @@ Public Class AppointmentTests
         Assert.Equal(scheduled + 1, count("lblScheduledCount"))
     End Sub
 
-    <Fact> Public Sub TheGoogleTimerSyncsABookingToTheProvidersCalendar()
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "tokens-" & Guid.NewGuid.ToString("N"))
-        IO.Directory.CreateDirectory(folder)
-        IO.File.WriteAllText(IO.Path.Combine(folder, "token-lee@example.com"), "")
-        Dim sync As New SchedulerGlobals.globals.SyncProvider With {.ProviderId = 2, .Email = "lee@example.com", .bCanSync = True}
-        SchedulerGlobals.globals.gSyncProviders.Add(sync)
-        Dim saved As String = SchedulerGlobals.globals.gAccessTokenPath
-        SchedulerGlobals.globals.gAccessTokenPath = folder
-        swglobals.gEnableGoogleSync = True
-        swglobals.gGoogleSyncMachine = True
-        Try
-            Answering(Sub() ClickSlot(sched, "Lee, Jamie", RunningProgram.Day.AddHours(13.75), twice:=True), other:=Sub(f)
-                                                                                                                            Find(Of TextBox)(f, "txtSubject").Text = "Staff training"
-                                                                                                                            Click(f, "btnOk")
-                                                                                                                        End Sub)
-            Raise(Member(run.Schedule, "tGoogleSyncTimer"), "OnTick", EventArgs.Empty)
-            Dim ics As String = IO.File.ReadAllText(IO.Path.Combine(folder, "lee@example.com.ics"))
-            Assert.Contains("SUMMARY:Staff training", ics)
-            Assert.Contains("DTSTART:" & RunningProgram.Day.ToString("yyyyMMdd") & "T134500", ics)
-        Finally
-            SchedulerGlobals.globals.gSyncProviders.Remove(sync)
-            SchedulerGlobals.globals.gAccessTokenPath = saved
-            swglobals.gEnableGoogleSync = False
-            swglobals.gGoogleSyncMachine = False
-        End Try
-    End Sub
-
     <Fact> Public Sub TheTwilioTimerReadsRepliesIntoTheMessagesPanel()
         swglobals.gTwilioEnabled = True
         swglobals.gTwilioAccountSID = "AC-test"

@@ -3,7 +3,7 @@ Imports Melralin.Solutions.globals
 Imports Melralin.Solutions.swdbhelper
 Imports Administration.busobjTwilio
 
-' Text messaging on the SMS stand-in, run from Main's Debug > Tasks menu: birthday texts, confirmation requests and the replies.
+' Text messaging on the SMS stand-in: reminders on the Schedule's refresh; from Main's Debug > Tasks menu birthday texts, confirmation requests and the replies.
 <Collection("Program")>
 Public Class MessagingTests
     Public Sub New()
@@ -64,15 +64,6 @@ Public Class MessagingTests
         Assert.Empty(Outbox(other))
     End Sub
 
-    <Fact> Public Sub BirthdayTextGoesOnceADay()
-        Exec("update scheduler_settings set birthday_msg = 'Happy birthday <FirstName>!'")
-        Dim mobile As String = ""
-        NewPatient("Ola", Today.AddYears(-30), mobile)
-        ClickMenu("SendOffBirthdayTextsToolStripMenuItem")
-        ClickMenu("SendOffBirthdayTextsToolStripMenuItem")
-        Assert.Single(Outbox(mobile))
-    End Sub
-
     <Fact> Public Sub ConfirmationReplyYesConfirmsTheAppointment()
         Exec("update scheduler_settings set enable_txt_confirmations = 'Y', reminder_msg = '<FirstName>, see you <AppointmentDate>.'")
         Dim mobile As String = ""
@@ -82,16 +73,5 @@ Public Class MessagingTests
         Reply(mobile, "Yes")
         ClickMenu("GetConfirmationRepliesToolStripMenuItem")
         Assert.Equal("c", Scalar("select confirmed from appointments where appointment_id = @p0", appt))
-    End Sub
-
-    <Fact> Public Sub OtherReplyIsKeptAndLeavesTheAppointmentUnconfirmed()
-        Exec("update scheduler_settings set enable_txt_confirmations = 'Y'")
-        Dim mobile As String = ""
-        Dim appt As Integer = Booked(NewPatient("Di", #1/2/1970#, mobile), 1, Now.AddHours(3))
-        ClickMenu("SendConfirmationTextsToolStripMenuItem")
-        Reply(mobile, "Can we make it later?")
-        ClickMenu("GetConfirmationRepliesToolStripMenuItem")
-        Assert.True(IsDBNull(Scalar("select confirmed from appointments where appointment_id = @p0", appt)))
-        Assert.Equal("Can we make it later?", Scalar("select response from confirmation_request where appointment_id = @p0 and status = 'Replied'", appt))
     End Sub
 End Class

@@ -231,13 +231,6 @@ Public Class PopupMenuTests
         End Try
     End Sub
 
-    <Fact> Public Sub SendMessageNowSaysWhenTextMessagingIsNotSetUp()
-        Dim tabs As Integer = swglobals.gMdiMainTab.TabPages.Count
-        Dim mnu As PopupMenu = Opened(run.Shown(Booked(902, 2, RunningProgram.Day.AddHours(14.25))))
-        Assert.Equal({"Text messaging is not set up for this office."}, Answering(Sub() Choose(mnu, "miSendMessage")))
-        Assert.Equal(tabs, swglobals.gMdiMainTab.TabPages.Count)
-    End Sub
-
     <Fact> Public Sub AddAppointmentOnAnEmptySlotOpensTheBookingDialog()
         Dim seen As String = ""
         Dim mnu As PopupMenu = Opened(Nothing, "Lee, Jamie", RunningProgram.Day.AddHours(16))

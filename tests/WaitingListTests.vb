@@ -68,7 +68,10 @@ Public Class WaitingListTests
         Dim comment = Unique("no patient")
         Dim dlg = Opened(New RenlaRex.WaitingListEdit(0))
         Find(Of TextBox)(dlg, "txtComments").Text = comment
-        SaveAndClose(dlg)
+        Click(dlg, "swButtonSave")
+        Dim stillOpen = dlg.Visible
+        dlg.Close()
+        Assert.True(stillOpen)
         Assert.Equal(0, CInt(Scalar("select count(*) from patient_waiting_list where comment = @p0", comment)))
     End Sub
 End Class
