@@ -29,7 +29,7 @@ Namespace Global.SchedulerShared
         Friend txtNotes As New TextBox With {.Name = "txtNotes", .Multiline = True, .ScrollBars = ScrollBars.Vertical, .Height = 90}
         Friend lblStatus As New Label With {.Name = "lblStatus", .AutoSize = True}
         Friend WithEvents btnOk As New Button With {.Name = "btnOk", .Text = "OK", .Width = 90}
-        Friend btnCancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .Width = 90, .DialogResult = DialogResult.Cancel}
+        Friend WithEvents btnCancel As New Button With {.Name = "btnCancel", .Text = "Cancel", .Width = 90, .DialogResult = DialogResult.Cancel}
 
         ''' <summary>Shows the saved appointment, read-only.</summary>
         Public Sub New(ByVal appointmentId As Object)
@@ -179,6 +179,11 @@ Namespace Global.SchedulerShared
             _patientId = patientId
             txtPatient.Text = patientName
             FillCases(-1)
+        End Sub
+
+        ' Closes a view opened with Show() as well (DialogResult alone closes only a modal one).
+        Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click
+            Close()
         End Sub
 
         Private Sub btnOk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOk.Click
