@@ -41,6 +41,29 @@ Namespace Global.Melralin.Solutions.swWindowControls
             validate_lostfocus
         End Enum
 
+        ''' <summary>With a Z_Val_MaskEdit, a typed digit fills the mask's next # place (blank: _) and Backspace empties the last filled one;
+        ''' other typed characters are ignored (all the text selected: typing starts again).</summary>
+        Protected Overrides Sub OnKeyPress(ByVal e As System.Windows.Forms.KeyPressEventArgs)
+            MyBase.OnKeyPress(e)
+            If String.IsNullOrEmpty(Z_Val_MaskEdit) OrElse Me.ReadOnly OrElse e.Handled OrElse (Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back) Then Return
+            e.Handled = True
+            If Not Char.IsDigit(e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back Then Return
+            Dim digits As String = If(SelectionLength > 0 AndAlso SelectionLength = TextLength, "", New String(Text.Where(AddressOf Char.IsDigit).ToArray()))
+            digits = If(Char.IsDigit(e.KeyChar), digits & e.KeyChar, digits.Substring(0, Math.Max(0, digits.Length - 1)))
+            Dim masked As New System.Text.StringBuilder, n As Integer = 0, caret As Integer = 0
+            For Each c As Char In Z_Val_MaskEdit
+                If c <> "#"c Then
+                    masked.Append(c)
+                ElseIf n < digits.Length Then
+                    masked.Append(digits(n)) : n += 1 : caret = masked.Length
+                Else
+                    masked.Append("_"c)
+                End If
+            Next
+            Text = masked.ToString()
+            SelectionStart = caret
+        End Sub
+
         ''' <summary>The message for a value this box does not accept (required, numeric or allowed characters), or "".</summary>
         Friend Function ValidationError(ByVal label As String) As String
             Dim t As String = Text.Trim
