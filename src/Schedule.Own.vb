@@ -251,29 +251,21 @@ Partial Public Class Schedule
             If intNullToEmpty(rdr("time_before_reminder")) > 0 Then hours = intNullToEmpty(rdr("time_before_reminder"))
         End If
         rdr.Close()
-        Dim due As New List(Of Dictionary(Of String, Object))
+        Dim due As New DataTable
         Using cmd As New SqlCommand("select a.appointment_id, a.patient_id, a.start_dt, p.first_name, p.last_name, p.sex, p.mobile_phone_1, pr.first_name provider_first_name, pr.last_name provider_last_name, st.description service_type, o.name office_name " &
                 "from appointments a join patient p on p.patient_id = a.patient_id left join providers pr on pr.provider_id = a.provider_id left join service_type st on st.service_type_id = a.service_type_id left join offices o on o.office_id = a.office_id " &
                 "where a.start_dt between @from and @to and a.reminder_sent is null and a.status_id is null and p.mobile_phone_1 is not null", conn)
             cmd.Parameters.AddWithValue("@from", Now)
             cmd.Parameters.AddWithValue("@to", Now.AddHours(hours))
-            rdr = cmd.ExecuteReader()
-            While rdr.Read()
-                Dim values As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
-                For i As Integer = 0 To rdr.FieldCount - 1
-                    values(rdr.GetName(i)) = rdr(i)
-                Next
-                due.Add(values)
-            End While
-            rdr.Close()
+            due.Load(cmd.ExecuteReader())
         End Using
         Dim objTwilio As New Twilio(gTwilioAccountSID, gTwilioAuthToken)
-        For Each values As Dictionary(Of String, Object) In due
-            Dim sid As String = objTwilio.SendMessage(gTwilioNumber, sNullToEmpty(values("mobile_phone_1")), FillMessageTemplate(msgTemplate, values), "Reminder", intNullToEmpty(values("patient_id")), intNullToEmpty(values("appointment_id")))
+        For Each row As DataRow In due.Rows
+            Dim sid As String = objTwilio.SendMessage(gTwilioNumber, sNullToEmpty(row("mobile_phone_1")), FillMessageTemplate(msgTemplate, row), "Reminder", intNullToEmpty(row("patient_id")), intNullToEmpty(row("appointment_id")))
             If sid = "" Then
                 LogErrorToFile(objTwilio.LastErrorString)
             Else
-                dbHelper.ExecuteNonQuery(conn, CommandType.Text, "update appointments set reminder_sent = 'Y' where appointment_id = @appt", New SqlParameter("@appt", values("appointment_id")))
+                dbHelper.ExecuteNonQuery(conn, CommandType.Text, "update appointments set reminder_sent = 'Y' where appointment_id = @appt", New SqlParameter("@appt", row("appointment_id")))
             End If
         Next
     End Sub

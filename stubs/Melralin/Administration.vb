@@ -1,4 +1,6 @@
 ' Stand-in for the maker's Twilio client (Administration.busobjTwilio): texts go to an outbox folder on this machine; replies and delivery receipts are read from an inbox folder. Nothing leaves the machine.
+Imports Melralin.StandIn
+
 Namespace Global.Administration.busobjTwilio
     Public Class Twilio
         Private ReadOnly _accountSid As String
@@ -50,8 +52,8 @@ Namespace Global.Administration.busobjTwilio
             System.IO.Directory.CreateDirectory(OutboxFolder)
             System.IO.File.WriteAllText(System.IO.Path.Combine(OutboxFolder, sentDt.ToString("yyyyMMdd-HHmmss-") & sid & ".txt"),
                 "MessageSid: " & sid & vbCrLf & "Date: " & sentDt.ToString("yyyy-MM-dd HH:mm:ss") & vbCrLf & "From: " & NormalizePhone(fromNumber) & vbCrLf & "To: " & sTo & vbCrLf & vbCrLf & body)
-            Execute("insert into sms_messages (message_sid, direction, from_number, to_number, body, status, message_type, patient_id, appointment_id, sent_dt, status_dt, read_flag, phone, message, message_dt) values (@sid, 'outbound', @from, @to, @body, 'sent', @type, @patient, @appt, @dt, @dt, 'Y', @to, @body, @dt)",
-                    P("@sid", sid), P("@from", NormalizePhone(fromNumber)), P("@to", sTo), P("@body", body), P("@type", messageType), P("@patient", patientId), P("@appt", appointmentId), P("@dt", sentDt))
+            Db.Exec("insert into sms_messages (message_sid, direction, from_number, to_number, body, status, message_type, patient_id, appointment_id, sent_dt, status_dt, read_flag, phone, message, message_dt) values (@sid, 'outbound', @from, @to, @body, 'sent', @type, @patient, @appt, @dt, @dt, 'Y', @to, @body, @dt)",
+                    "@sid", sid, "@from", NormalizePhone(fromNumber), "@to", sTo, "@body", body, "@type", messageType, "@patient", patientId, "@appt", appointmentId, "@dt", sentDt)
             Return sid
         End Function
 
@@ -61,8 +63,8 @@ Namespace Global.Administration.busobjTwilio
             If Not Authorised() Then Return
             For Each msg In ReadInbox()
                 If msg.ContainsKey("messagesid") AndAlso msg.ContainsKey("status") Then
-                    Execute("update sms_messages set status = @status, status_dt = @dt where message_sid = @sid", P("@status", msg("status")), P("@dt", Now), P("@sid", msg("messagesid")))
-                    Execute("update appointments set sms_status = @status where appointment_id = (select appointment_id from sms_messages where message_sid = @sid)", P("@status", msg("status")), P("@sid", msg("messagesid")))
+                    Db.Exec("update sms_messages set status = @status, status_dt = @dt where message_sid = @sid", "@status", msg("status"), "@dt", Now, "@sid", msg("messagesid"))
+                    Db.Exec("update appointments set sms_status = @status where appointment_id = (select appointment_id from sms_messages where message_sid = @sid)", "@status", msg("status"), "@sid", msg("messagesid"))
                     Processed(msg("file"))
                 End If
             Next
@@ -77,9 +79,9 @@ Namespace Global.Administration.busobjTwilio
                     Dim sFrom As String = NormalizePhone(msg("from"))
                     Dim receivedDt As Date = Now
                     If msg.ContainsKey("date") AndAlso IsDate(msg("date")) Then receivedDt = CDate(msg("date"))
-                    Execute("insert into sms_messages (message_sid, direction, from_number, to_number, body, status, message_type, patient_id, appointment_id, sent_dt, status_dt, read_flag, phone, message, message_dt) values (@sid, 'inbound', @from, @to, @body, 'received', 'Reply', @patient, 0, @dt, @dt, 'N', @from, @body, @dt)",
-                            P("@sid", If(msg.ContainsKey("messagesid"), msg("messagesid"), "SM" & Guid.NewGuid.ToString("N"))), P("@from", sFrom),
-                            P("@to", NormalizePhone(If(msg.ContainsKey("to"), msg("to"), toNumber))), P("@body", msg("body")), P("@patient", PatientByPhone(sFrom)), P("@dt", receivedDt))
+                    Db.Exec("insert into sms_messages (message_sid, direction, from_number, to_number, body, status, message_type, patient_id, appointment_id, sent_dt, status_dt, read_flag, phone, message, message_dt) values (@sid, 'inbound', @from, @to, @body, 'received', 'Reply', @patient, 0, @dt, @dt, 'N', @from, @body, @dt)",
+                            "@sid", If(msg.ContainsKey("messagesid"), msg("messagesid"), "SM" & Guid.NewGuid.ToString("N")), "@from", sFrom,
+                            "@to", NormalizePhone(If(msg.ContainsKey("to"), msg("to"), toNumber)), "@body", msg("body"), "@patient", PatientByPhone(sFrom), "@dt", receivedDt)
                     Processed(msg("file"))
                 End If
             Next
@@ -87,11 +89,9 @@ Namespace Global.Administration.busobjTwilio
 
         ''' <summary>The patient whose mobile phone is this number, or 0.</summary>
         Public Shared Function PatientByPhone(ByVal phone As String) As Integer
-            Using conn = Melralin.Solutions.globals.swglobals.NewConnection(), cmd As New System.Data.SqlClient.SqlCommand("select patient_id, mobile_phone_1 from patient where mobile_phone_1 is not null", conn), rdr = cmd.ExecuteReader()
-                While rdr.Read
-                    If NormalizePhone(CStr(rdr(1))) = phone Then Return CInt(rdr(0))
-                End While
-            End Using
+            For Each row As DataRow In Db.Table("select patient_id, mobile_phone_1 from patient where mobile_phone_1 is not null").Rows
+                If NormalizePhone(CStr(row(1))) = phone Then Return CInt(row(0))
+            Next
             Return 0
         End Function
 
@@ -124,16 +124,6 @@ Namespace Global.Administration.busobjTwilio
             Dim target As String = System.IO.Path.Combine(done, System.IO.Path.GetFileName(file))
             If System.IO.File.Exists(target) Then System.IO.File.Delete(target)
             System.IO.File.Move(file, target)
-        End Sub
-
-        Private Shared Function P(ByVal name As String, ByVal value As Object) As System.Data.SqlClient.SqlParameter
-            Return New System.Data.SqlClient.SqlParameter(name, If(value, DBNull.Value))
-        End Function
-
-        Private Shared Sub Execute(ByVal sql As String, ByVal ParamArray params() As System.Data.SqlClient.SqlParameter)
-            Using conn = Melralin.Solutions.globals.swglobals.NewConnection()
-                Melralin.Solutions.swdbhelper.dbHelper.ExecuteNonQuery(conn, System.Data.CommandType.Text, sql, params)
-            End Using
         End Sub
     End Class
 End Namespace

@@ -1,4 +1,4 @@
-' Stand-in for the maker's ChiroWrite screens (Melralin.Solutions.chirowrite): plain windows RenlaRex only opens.
+' Stand-in for the maker's ChiroWrite screens (Melralin.Solutions.chirowrite): the working Patient Search (finds patients and hands the chosen one to the caller), and plain windows RenlaRex only opens.
 Namespace Global.Melralin.Solutions.chirowrite.patient
     Partial Public Class PatientSearch
         ''' <summary>mode: 3 from the schedule's Patient Search, 4 when a form picks a patient (both events are raised either way).</summary>

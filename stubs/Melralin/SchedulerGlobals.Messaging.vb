@@ -1,39 +1,20 @@
 ' Stand-in for the maker's messaging and sync functions (SchedulerGlobals.globals): reminders, birthday texts and text confirmations through the local Twilio stand-in; the Google Calendar sync queue written to local calendar files.
+' The subs the program calls with a connection keep that parameter, unused: each statement runs through Db on a connection of its own.
+Imports Melralin.StandIn
+
 Namespace Global.SchedulerGlobals
     Partial Public Module globals
-        Private Function Rows(ByVal conn As System.Data.SqlClient.SqlConnection, ByVal sql As String, ByVal ParamArray params() As System.Data.SqlClient.SqlParameter) As List(Of Dictionary(Of String, Object))
-            Dim list As New List(Of Dictionary(Of String, Object))
-            Using rdr = Melralin.Solutions.swdbhelper.dbHelper.ExecuteReader(conn, CommandType.Text, sql, params)
-                While rdr.Read
-                    Dim row As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
-                    For i As Integer = 0 To rdr.FieldCount - 1
-                        row(rdr.GetName(i)) = rdr(i)
-                    Next
-                    list.Add(row)
-                End While
-            End Using
-            Return list
-        End Function
-
-        Private Sub Exec(ByVal conn As System.Data.SqlClient.SqlConnection, ByVal sql As String, ByVal ParamArray params() As System.Data.SqlClient.SqlParameter)
-            Melralin.Solutions.swdbhelper.dbHelper.ExecuteNonQuery(conn, CommandType.Text, sql, params)
-        End Sub
-
-        Private Function Prm(ByVal name As String, ByVal value As Object) As System.Data.SqlClient.SqlParameter
-            Return New System.Data.SqlClient.SqlParameter(name, If(value, DBNull.Value))
-        End Function
-
-        Private Function Setting(ByVal settings As Dictionary(Of String, Object), ByVal column As String) As String
-            If settings Is Nothing OrElse Not settings.ContainsKey(column) Then Return ""
-            Return Melralin.Solutions.globals.swglobals.sNullToEmpty(settings(column))
+        Private Function Setting(ByVal row As DataRow, ByVal column As String) As String
+            If row Is Nothing OrElse Not row.Table.Columns.Contains(column) Then Return ""
+            Return Melralin.Solutions.globals.swglobals.sNullToEmpty(row(column))
         End Function
 
         ''' <summary>This office's scheduler_settings row (Nothing when there is none).</summary>
-        Private Function SchedulerSettings(ByVal conn As System.Data.SqlClient.SqlConnection) As Dictionary(Of String, Object)
-            Dim list = If(Melralin.Solutions.globals.swglobals.gEnableMultiOffice,
-                          Rows(conn, "select * from scheduler_settings where office_id = @office", Prm("@office", Melralin.Solutions.globals.swglobals.gSystemOfficeId)),
-                          Rows(conn, "select * from scheduler_settings"))
-            Return list.FirstOrDefault()
+        Private Function SchedulerSettings() As DataRow
+            Dim t As DataTable = If(Melralin.Solutions.globals.swglobals.gEnableMultiOffice,
+                                    Db.Table("select * from scheduler_settings where office_id = @office", "@office", Melralin.Solutions.globals.swglobals.gSystemOfficeId),
+                                    Db.Table("select * from scheduler_settings"))
+            Return If(t.Rows.Count > 0, t.Rows(0), Nothing)
         End Function
 
         Private Sub LogMessaging(ByVal text As String)
@@ -41,23 +22,24 @@ Namespace Global.SchedulerGlobals
         End Sub
 
         ''' <summary>The Twilio account set up in online_interfaces (the last row read wins, as at Schedule load), or Nothing.</summary>
-        Private Function TwilioAccount(ByVal conn As System.Data.SqlClient.SqlConnection, ByRef fromNumber As String) As Administration.busobjTwilio.Twilio
-            Dim account = Rows(conn, "select a.provider_user_name, a.provider_user_password, a.phone from online_interfaces a, online_vendor b where a.vendor_id = b.vendor_id and b.vendor_name = 'Twilio'").LastOrDefault()
-            If account Is Nothing Then
+        Private Function TwilioAccount(ByRef fromNumber As String) As Administration.busobjTwilio.Twilio
+            Dim accounts As DataTable = Db.Table("select a.provider_user_name, a.provider_user_password, a.phone from online_interfaces a, online_vendor b where a.vendor_id = b.vendor_id and b.vendor_name = 'Twilio'")
+            If accounts.Rows.Count = 0 Then
                 LogMessaging("Text messaging: no Twilio account is set up.")
                 Return Nothing
             End If
+            Dim account As DataRow = accounts.Rows(accounts.Rows.Count - 1)
             fromNumber = Setting(account, "phone")
             Return New Administration.busobjTwilio.Twilio(Setting(account, "provider_user_name"), Setting(account, "provider_user_password"))
         End Function
 
         ''' <summary>Fills a reminder or birthday template's variables from a patient/appointment row.</summary>
-        Public Function FillMessageTemplate(ByVal template As String, ByVal row As Dictionary(Of String, Object)) As String
+        Public Function FillMessageTemplate(ByVal template As String, ByVal row As DataRow) As String
             Dim first As String = Setting(row, "first_name").Trim, last As String = Setting(row, "last_name").Trim
             Dim title As String = Setting(row, "sex").Trim.ToUpper
             title = If(title.StartsWith("M"), "Mr. ", If(title.StartsWith("F"), "Ms. ", ""))
             Dim text As String = If(template, "").Replace("<FirstName>", first).Replace("<FirstLastName>", (first & " " & last).Trim).Replace("<TitleLastName>", title & last)
-            If row.ContainsKey("start_dt") AndAlso Not IsDBNull(row("start_dt")) Then text = text.Replace("<AppointmentDate>", CDate(row("start_dt")).ToString("dddd, MMMM d, yyyy 'at' h:mm tt"))
+            If row.Table.Columns.Contains("start_dt") AndAlso Not IsDBNull(row("start_dt")) Then text = text.Replace("<AppointmentDate>", CDate(row("start_dt")).ToString("dddd, MMMM d, yyyy 'at' h:mm tt"))
             Return text.Replace("<Provider>", (Setting(row, "provider_first_name") & " " & Setting(row, "provider_last_name")).Trim).Replace("<ServiceType>", Setting(row, "service_type")).Replace("<OfficeName>", Setting(row, "office_name"))
         End Function
 
@@ -68,27 +50,27 @@ Namespace Global.SchedulerGlobals
 
         ''' <summary>Texts the patients whose birthday is today the Birthdays template (once a day each).</summary>
         Public Sub SendOffBirthdayTexts(ByVal conn As System.Data.SqlClient.SqlConnection)
-            Dim template As String = Setting(SchedulerSettings(conn), "birthday_msg")
+            Dim template As String = Setting(SchedulerSettings(), "birthday_msg")
             If template.Trim = "" Then
                 LogMessaging("Birthday texts: no birthday message is set.")
                 Exit Sub
             End If
             Dim fromNumber As String = ""
-            Dim twilio = TwilioAccount(conn, fromNumber)
+            Dim twilio = TwilioAccount(fromNumber)
             If twilio Is Nothing Then Exit Sub
             Dim today As Date = Date.Today
-            For Each p In Rows(conn, "select p.patient_id, p.first_name, p.last_name, p.sex, p.mobile_phone_1, p.date_of_birth, o.name office_name from patient p left join offices o on o.office_id = @office where p.date_of_birth is not null and p.mobile_phone_1 is not null", Prm("@office", Melralin.Solutions.globals.swglobals.gSystemOfficeId))
+            For Each p As DataRow In Db.Table("select p.patient_id, p.first_name, p.last_name, p.sex, p.mobile_phone_1, p.date_of_birth, o.name office_name from patient p left join offices o on o.office_id = @office where p.date_of_birth is not null and p.mobile_phone_1 is not null", "@office", Melralin.Solutions.globals.swglobals.gSystemOfficeId).Rows
                 Dim dob As Date = Melralin.Solutions.globals.swglobals.dtNullToEmpty(p("date_of_birth"))
                 If dob.Year < 1700 Then Continue For
                 ' 29 February birthdays are kept on the 28th in other years.
                 Dim birthday As New Date(today.Year, dob.Month, Math.Min(dob.Day, Date.DaysInMonth(today.Year, dob.Month)))
                 If birthday <> today Then Continue For
-                If Rows(conn, "select message_sid from sms_messages where message_type = 'Birthday' and patient_id = @p and sent_dt >= @today", Prm("@p", p("patient_id")), Prm("@today", today)).Count > 0 Then Continue For
+                If Db.Table("select message_sid from sms_messages where message_type = 'Birthday' and patient_id = @p and sent_dt >= @today", "@p", p("patient_id"), "@today", today).Rows.Count > 0 Then Continue For
                 SendText(twilio, fromNumber, p, FillMessageTemplate(template, p), "Birthday", 0)
             Next
         End Sub
 
-        Private Function SendText(ByVal twilio As Administration.busobjTwilio.Twilio, ByVal fromNumber As String, ByVal row As Dictionary(Of String, Object), ByVal body As String, ByVal messageType As String, ByVal appointmentId As Integer) As String
+        Private Function SendText(ByVal twilio As Administration.busobjTwilio.Twilio, ByVal fromNumber As String, ByVal row As DataRow, ByVal body As String, ByVal messageType As String, ByVal appointmentId As Integer) As String
             Dim who As String = Setting(row, "first_name") & " " & Setting(row, "last_name")
             Dim sid As String = twilio.SendMessage(fromNumber, Setting(row, "mobile_phone_1"), body, messageType, Melralin.Solutions.globals.swglobals.intNullToEmpty(row("patient_id")), appointmentId)
             If sid = "" Then
@@ -104,23 +86,23 @@ Namespace Global.SchedulerGlobals
             If gSendConfirmationTextIsRunning Then Exit Sub
             gSendConfirmationTextIsRunning = True
             Try
-                Dim settings = SchedulerSettings(conn)
+                Dim settings As DataRow = SchedulerSettings()
                 If Setting(settings, "enable_txt_confirmations") <> "Y" Then
                     LogMessaging("Confirmation texts: text confirmations are not enabled.")
                     Exit Sub
                 End If
                 Dim fromNumber As String = ""
-                Dim twilio = TwilioAccount(conn, fromNumber)
+                Dim twilio = TwilioAccount(fromNumber)
                 If twilio Is Nothing Then Exit Sub
                 Dim hours As Integer = Melralin.Solutions.globals.swglobals.intNullToEmpty(settings("time_before_reminder"))
                 Dim template As String = Setting(settings, "reminder_msg")
                 If template.Trim = "" Then template = "<FirstName>, you have an appointment on <AppointmentDate>."
-                For Each a In Rows(conn, ApptSelect & "and a.confirmed is null and not exists (select appointment_id from confirmation_request c where c.appointment_id = a.appointment_id)",
-                                   Prm("@from", Now), Prm("@to", Now.AddHours(If(hours > 0, hours, 24))))
+                For Each a As DataRow In Db.Table(ApptSelect & "and a.confirmed is null and not exists (select appointment_id from confirmation_request c where c.appointment_id = a.appointment_id)",
+                                                  "@from", Now, "@to", Now.AddHours(If(hours > 0, hours, 24))).Rows
                     Dim sid As String = SendText(twilio, fromNumber, a, FillMessageTemplate(template, a) & " Reply YES to confirm.", "Confirmation", CInt(a("appointment_id")))
                     If sid <> "" Then
-                        Exec(conn, "insert into confirmation_request (appointment_id, patient_id, phone, message_sid, request_dt, status) values (@id, @p, @phone, @sid, @dt, 'Sent')",
-                             Prm("@id", a("appointment_id")), Prm("@p", a("patient_id")), Prm("@phone", Administration.busobjTwilio.Twilio.NormalizePhone(Setting(a, "mobile_phone_1"))), Prm("@sid", sid), Prm("@dt", Now))
+                        Db.Exec("insert into confirmation_request (appointment_id, patient_id, phone, message_sid, request_dt, status) values (@id, @p, @phone, @sid, @dt, 'Sent')",
+                                "@id", a("appointment_id"), "@p", a("patient_id"), "@phone", Administration.busobjTwilio.Twilio.NormalizePhone(Setting(a, "mobile_phone_1")), "@sid", sid, "@dt", Now)
                     End If
                 Next
             Finally
@@ -134,22 +116,23 @@ Namespace Global.SchedulerGlobals
             gGetConfirmationRepliesIsRunning = True
             Try
                 Dim fromNumber As String = ""
-                Dim twilio = TwilioAccount(conn, fromNumber)
+                Dim twilio = TwilioAccount(fromNumber)
                 If twilio Is Nothing Then Exit Sub
                 twilio.GetMessages(fromNumber, Date.UtcNow.ToString("u").Substring(0, 19))
                 If twilio.LastErrorString <> "" Then Melralin.Solutions.globals.swglobals.LogErrorToFile(twilio.LastErrorString)
-                For Each req In Rows(conn, "select appointment_id, phone, request_dt from confirmation_request where status = 'Sent'")
-                    Dim reply = Rows(conn, "select message_sid, body from sms_messages where direction = 'inbound' and from_number = @phone and sent_dt >= @dt order by sent_dt",
-                                     Prm("@phone", req("phone")), Prm("@dt", req("request_dt"))).FirstOrDefault()
-                    If reply Is Nothing Then Continue For
+                For Each req As DataRow In Db.Table("select appointment_id, phone, request_dt from confirmation_request where status = 'Sent'").Rows
+                    Dim replies As DataTable = Db.Table("select message_sid, body from sms_messages where direction = 'inbound' and from_number = @phone and sent_dt >= @dt order by sent_dt",
+                                                        "@phone", req("phone"), "@dt", req("request_dt"))
+                    If replies.Rows.Count = 0 Then Continue For
+                    Dim reply As DataRow = replies.Rows(0)
                     Dim answer As String = Setting(reply, "body").Trim.TrimEnd("."c, "!"c).ToUpper
                     Dim confirmed As Boolean = answer = "YES" OrElse answer = "Y" OrElse answer = "C" OrElse answer = "CONFIRM"
                     If confirmed Then
-                        Exec(conn, "update appointments set confirmed = 'c', update_dt = @dt where appointment_id = @id", Prm("@dt", Now), Prm("@id", req("appointment_id")))
+                        Db.Exec("update appointments set confirmed = 'c', update_dt = @dt where appointment_id = @id", "@dt", Now, "@id", req("appointment_id"))
                     End If
-                    Exec(conn, "update confirmation_request set status = @status, response = @body, response_dt = @dt where appointment_id = @id",
-                         Prm("@status", If(confirmed, "Confirmed", "Replied")), Prm("@body", Setting(reply, "body")), Prm("@dt", Now), Prm("@id", req("appointment_id")))
-                    Exec(conn, "update sms_messages set appointment_id = @id where message_sid = @sid", Prm("@id", req("appointment_id")), Prm("@sid", reply("message_sid")))
+                    Db.Exec("update confirmation_request set status = @status, response = @body, response_dt = @dt where appointment_id = @id",
+                            "@status", If(confirmed, "Confirmed", "Replied"), "@body", Setting(reply, "body"), "@dt", Now, "@id", req("appointment_id"))
+                    Db.Exec("update sms_messages set appointment_id = @id where message_sid = @sid", "@id", req("appointment_id"), "@sid", reply("message_sid"))
                     LogMessaging("Confirmation reply for appointment " & CStr(req("appointment_id")) & ": " & Setting(reply, "body"))
                 Next
             Finally
@@ -179,11 +162,9 @@ Namespace Global.SchedulerGlobals
         End Function
 
         Private Sub QueueGoogleSync(ByVal action As String, ByVal email As String, ByVal appointmentId As String, ByVal googleEventId As String, ByVal startDt As String, ByVal endDt As String)
-            Using conn = Melralin.Solutions.globals.swglobals.NewConnection()
-                Exec(conn, "insert into google_sync_queue (queue_id, email, appointment_id, google_event_id, action, start_dt, end_dt, queue_dt, status) values (@q, @email, @appt, @event, @action, @start, @end, @dt, 'Pending')",
-                     Prm("@q", Melralin.Solutions.globals.swglobals.GetKey("google_sync_queue", "queue_id")), Prm("@email", email), Prm("@appt", Melralin.Solutions.globals.swglobals.intNullToEmpty(appointmentId)), Prm("@event", googleEventId),
-                     Prm("@action", action), Prm("@start", QueueTime(startDt)), Prm("@end", QueueTime(endDt)), Prm("@dt", Now))
-            End Using
+            Db.Exec("insert into google_sync_queue (queue_id, email, appointment_id, google_event_id, action, start_dt, end_dt, queue_dt, status) values (@q, @email, @appt, @event, @action, @start, @end, @dt, 'Pending')",
+                    "@q", Melralin.Solutions.globals.swglobals.GetKey("google_sync_queue", "queue_id"), "@email", email, "@appt", Melralin.Solutions.globals.swglobals.intNullToEmpty(appointmentId), "@event", googleEventId,
+                    "@action", action, "@start", QueueTime(startDt), "@end", QueueTime(endDt), "@dt", Now)
         End Sub
 
         ''' <summary>Where a provider's calendar file goes: beside its access token (any file under gAccessTokenPath whose name ends in the e-mail), as &lt;email&gt;.ics. "" when it has no token.</summary>
@@ -199,24 +180,22 @@ Namespace Global.SchedulerGlobals
             If gGoogleSyncIsActive Then Exit Sub
             gGoogleSyncIsActive = True
             Try
-                Using conn = Melralin.Solutions.globals.swglobals.NewConnection()
-                    For Each q In Rows(conn, "select q.queue_id, q.email, q.appointment_id, q.action, q.start_dt, q.end_dt, a.subject, a.body from google_sync_queue q left join appointments a on a.appointment_id = q.appointment_id where q.status = 'Pending' order by q.queue_id")
-                        Dim file As String = GoogleCalendarFile(Setting(q, "email"))
-                        If file = "" Then Continue For
-                        Dim uid As String = "appointment-" & CStr(q("appointment_id")) & "@renlarex"
-                        Dim events = ReadCalendar(file)
-                        events.Remove(uid)
-                        If Setting(q, "action") <> "Delete" AndAlso Not IsDBNull(q("start_dt")) Then
-                            events(uid) = String.Join(vbCrLf, {"BEGIN:VEVENT", "UID:" & uid, "DTSTART:" & CDate(q("start_dt")).ToString("yyyyMMdd'T'HHmmss"),
-                                "DTEND:" & Melralin.Solutions.globals.swglobals.dtNullToEmpty(q("end_dt")).ToString("yyyyMMdd'T'HHmmss"),
-                                "SUMMARY:" & IcsText(Setting(q, "subject")), "DESCRIPTION:" & IcsText(Setting(q, "body")), "END:VEVENT"})
-                        End If
-                        System.IO.File.WriteAllText(file, "BEGIN:VCALENDAR" & vbCrLf & "VERSION:2.0" & vbCrLf & "PRODID:-//RenlaRex//Scheduler//EN" & vbCrLf &
-                                                    String.Concat(events.Values.Select(Function(v) v & vbCrLf)) & "END:VCALENDAR" & vbCrLf)
-                        Exec(conn, "update google_sync_queue set status = 'Done', google_event_id = @uid, processed_dt = @dt where queue_id = @q", Prm("@uid", uid), Prm("@dt", Now), Prm("@q", q("queue_id")))
-                        Exec(conn, "update appointments set ext_event_id = @uid where appointment_id = @id", Prm("@uid", If(Setting(q, "action") = "Delete", Nothing, uid)), Prm("@id", q("appointment_id")))
-                    Next
-                End Using
+                For Each q As DataRow In Db.Table("select q.queue_id, q.email, q.appointment_id, q.action, q.start_dt, q.end_dt, a.subject, a.body from google_sync_queue q left join appointments a on a.appointment_id = q.appointment_id where q.status = 'Pending' order by q.queue_id").Rows
+                    Dim file As String = GoogleCalendarFile(Setting(q, "email"))
+                    If file = "" Then Continue For
+                    Dim uid As String = "appointment-" & CStr(q("appointment_id")) & "@renlarex"
+                    Dim events = ReadCalendar(file)
+                    events.Remove(uid)
+                    If Setting(q, "action") <> "Delete" AndAlso Not IsDBNull(q("start_dt")) Then
+                        events(uid) = String.Join(vbCrLf, {"BEGIN:VEVENT", "UID:" & uid, "DTSTART:" & CDate(q("start_dt")).ToString("yyyyMMdd'T'HHmmss"),
+                            "DTEND:" & Melralin.Solutions.globals.swglobals.dtNullToEmpty(q("end_dt")).ToString("yyyyMMdd'T'HHmmss"),
+                            "SUMMARY:" & IcsText(Setting(q, "subject")), "DESCRIPTION:" & IcsText(Setting(q, "body")), "END:VEVENT"})
+                    End If
+                    System.IO.File.WriteAllText(file, "BEGIN:VCALENDAR" & vbCrLf & "VERSION:2.0" & vbCrLf & "PRODID:-//RenlaRex//Scheduler//EN" & vbCrLf &
+                                                String.Concat(events.Values.Select(Function(v) v & vbCrLf)) & "END:VCALENDAR" & vbCrLf)
+                    Db.Exec("update google_sync_queue set status = 'Done', google_event_id = @uid, processed_dt = @dt where queue_id = @q", "@uid", uid, "@dt", Now, "@q", q("queue_id"))
+                    Db.Exec("update appointments set ext_event_id = @uid where appointment_id = @id", "@uid", If(Setting(q, "action") = "Delete", Nothing, uid), "@id", q("appointment_id"))
+                Next
             Catch ex As Exception
                 Melralin.Solutions.globals.swglobals.LogErrorToFile("Google sync: " & ex.ToString)
             Finally
