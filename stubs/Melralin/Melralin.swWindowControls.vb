@@ -55,7 +55,9 @@ Namespace Global.Melralin.Solutions.swWindowControls
                 If c <> "#"c Then
                     masked.Append(c)
                 ElseIf n < digits.Length Then
-                    masked.Append(digits(n)) : n += 1 : caret = masked.Length
+                    masked.Append(digits(n))
+                    n += 1
+                    caret = masked.Length
                 Else
                     masked.Append("_"c)
                 End If
