@@ -41,6 +41,7 @@ Public Class CalendarHolidays
         AddHandler dlg.Populate, AddressOf Me.Populate
         dlg.StartPosition = FormStartPosition.CenterScreen
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
     Private Sub pbEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbEdit.Click
