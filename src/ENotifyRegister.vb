@@ -48,7 +48,7 @@ Public Class ENotifyRegister
                     Dim dr As SqlDataReader = melralin.solutions.swdbhelper.dbHelper.ExecuteReader(melralin.solutions.globals.gDBConnection1, CommandType.Text, sSql, New SqlParameter("@provider_id", Me.BindingContext(myDataset, Me.ZTableName).Current(cmbProvider.ZColumnName)))
                     ' If the provider row no longer exists, the combo is left as it is.
                     If dr.Read Then
-                        cmbProvider.AddItem(CInt(Me.BindingContext(myDataset, Me.ZTableName).Current(cmbProvider.ZColumnName)), CStr(dr("name")))
+                        cmbProvider.AddItem(CInt(Me.BindingContext(myDataset, Me.ZTableName).Current(cmbProvider.ZColumnName)), melralin.solutions.globals.sNullToEmpty(dr("name")))
                         Me.cmbProvider.SelectedValue = CInt(Me.BindingContext(myDataset, Me.ZTableName).Current(cmbProvider.ZColumnName))
                     End If
                     dr.Close()
@@ -111,7 +111,7 @@ Public Class ENotifyRegister
 
     ''' <summary>
     ''' Reads the office address and provider name, then registers the account. A database failure
-    ''' is reported but registration still runs with the values gathered so far.
+    ''' is reported and registration is skipped.
     ''' </summary>
     Private Sub CreateAccountRequest()
 
@@ -149,6 +149,7 @@ Public Class ENotifyRegister
         Catch ex As Exception
             MessageBox.Show("Failed to retrieve provider information. Error 1015")
             MessageBox.Show(ex.ToString)
+            Exit Sub
         End Try
 
         Try
