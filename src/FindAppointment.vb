@@ -54,7 +54,7 @@ Public Class FindAppointment
 			vFirstName = vSearchText
 
 		ElseIf rbPatientId.Checked Then
-			If IsNumeric(vSearchText) = False Then
+			If Integer.TryParse(vSearchText, vPatientID) = False Then
 				'Alert user entry is invalid
 				Me.AddErrorMessage("Enter a valid patient Id before searching for an appointment. ")
 				Return

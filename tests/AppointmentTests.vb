@@ -218,6 +218,22 @@ Public Class AppointmentTests
         Assert.Same(theirs(1), sched.SelectedAppointments(0))
     End Sub
 
+    <Fact> Public Sub APatientIdSearchThatIsNoWholeNumberSearchesNothing()
+        Dim search As Button = Find(Of Button)(run.Schedule, "btnSearch")
+        search.Visible = True
+        Find(Of TextBox)(run.Schedule, "txtSearch").Text = ""
+        Dim stillOpen As Boolean
+        Answering(Sub() search.PerformClick(), other:=Sub(f)
+                                                             Find(Of RadioButton)(f, "rbPatientId").Checked = True
+                                                             Find(Of TextBox)(f, "txtSearch").Text = "12345678901"
+                                                             Click(f, "btnFind")
+                                                             stillOpen = f.Visible
+                                                             f.Close()
+                                                         End Sub)
+        Assert.True(stillOpen)
+        Assert.Equal("", Find(Of TextBox)(run.Schedule, "txtSearch").Text)
+    End Sub
+
     <Fact> Public Sub TheStatusBarCountsTodaysMissedAppointmentsAndCanLeaveOutCancelledOnes()
         sched.GoToDate(Today)
         Dim count = Function(label As String) CInt(Find(Of Windows.Forms.Label)(run.Schedule, label).Text)
