@@ -36,27 +36,35 @@ Partial Public Class Main
           bOkToContinue = True
         End If
 
-        strArg = My.Application.CommandLineArgs.Item(1).ToString()
-        If IsNumeric(strArg) Then
-          gnEmployeeId = Convert.ToInt32(strArg)
+        If My.Application.CommandLineArgs.Count > 1 Then
+          strArg = My.Application.CommandLineArgs.Item(1).ToString()
+          If IsNumeric(strArg) Then
+            gnEmployeeId = Convert.ToInt32(strArg)
+          End If
         End If
 
-        strArg = My.Application.CommandLineArgs.Item(2).ToString()
-        If IsNumeric(strArg) Then
-          gSecurityId = Convert.ToInt32(strArg)
+        If My.Application.CommandLineArgs.Count > 2 Then
+          strArg = My.Application.CommandLineArgs.Item(2).ToString()
+          If IsNumeric(strArg) Then
+            gSecurityId = Convert.ToInt32(strArg)
+          End If
         End If
 
-        strArg = My.Application.CommandLineArgs.Item(3).ToString()
-        If IsNumeric(strArg) Then
-          gSystemOfficeId = Convert.ToInt32(strArg)
+        If My.Application.CommandLineArgs.Count > 3 Then
+          strArg = My.Application.CommandLineArgs.Item(3).ToString()
+          If IsNumeric(strArg) Then
+            gSystemOfficeId = Convert.ToInt32(strArg)
+          End If
         End If
 
         'new system (rev 2.17) parameter passed in from Chirowrite
         'which holds chirowrite handle for cross application calls
         ' only care if there is a valid number in the arguement
-        strArg = My.Application.CommandLineArgs.Item(4).ToString()
-        If IsNumeric(strArg) Then
-          gChirowriteHandle = Convert.ToInt32(strArg)
+        If My.Application.CommandLineArgs.Count > 4 Then
+          strArg = My.Application.CommandLineArgs.Item(4).ToString()
+          If IsNumeric(strArg) Then
+            gChirowriteHandle = Convert.ToInt32(strArg)
+          End If
         End If
 
       End If

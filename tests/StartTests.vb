@@ -72,6 +72,15 @@ Public Class StartTests
         Assert.Equal("Scheduler", SchedulerTab().Text)
     End Sub
 
+    <Fact> Public Sub AHostStartWithoutTheWindowHandleOpensTheSchedulerTab()
+        TestDatabase.WriteProgramConfig(False)
+        swglobals.gRunStandAlone = False
+        HostArguments("Mode4x4", "1", "1", "1")
+        Assert.Empty(Answering(Sub() main = New Main()))
+        Assert.Empty(Answering(Sub() main.Show()))
+        Assert.Equal("Scheduler", SchedulerTab().Text)
+    End Sub
+
     <Fact> Public Sub AnyOtherStartIsRefusedWithCode1125()
         swglobals.gRunStandAlone = False
         HostArguments("Scheduler", "1", "1", "1", "0")
