@@ -121,7 +121,7 @@ Public Class MembershipEdit
     End Function
 
     Private Sub txtAmount_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAmount.Enter
-        Me.Text = "w"
+
     End Sub
 
     Private Sub txtAmount_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAmount.Leave
