@@ -873,32 +873,34 @@ Public Class PopupMenu
     ''' <summary>
     ''' Scans every prior authorization for this patient and case. A row is in effect when its start
     ''' is on or before the appointment date and its end is missing, in 1900 or earlier, or on or
-    ''' after that date. A start in 1900 or earlier or a null start skips the row. Start and end are
-    ''' cleared for every row, so they describe the last row read. The amount is overwritten only by
-    ''' rows in effect, so the last such row wins and the caller's -1 stays when none applies.
+    ''' after that date. A start in 1900 or earlier or a null start skips the row. Start, end and
+    ''' amount are overwritten together only by rows in effect, so the last such row wins and the
+    ''' caller's values, including the -1 amount, stay when none applies.
     ''' </summary>
     Private Sub GetEffectivePriorAuth(ByVal apptStartDt As String, ByRef Startdt As String, ByRef EndDt As String, ByRef PriorAuthAmtAllowed As Decimal)
         Dim bIsEffective As Boolean = False
+        Dim rowStartDt As String = ""
+        Dim rowEndDt As String = ""
         Dim sqlSelect As String = "select start_dt, end_dt, allowed_amt "
         sqlSelect = sqlSelect & " from patient_prior_auth a "
         sqlSelect = sqlSelect & " where a.patient_id = " & _patientId.ToString
         sqlSelect = sqlSelect & " and a.case_id = " & _caseId.ToString
         Dim rdr As SqlClient.SqlDataReader = swdbhelper.dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sqlSelect)
         While rdr.Read()
-            Startdt = ""
-            EndDt = ""
+            rowStartDt = ""
+            rowEndDt = ""
             bIsEffective = False
 
             If Not rdr.IsDBNull(0) Then
                 If dtNullToEmpty(rdr.Item("start_dt")).Year > 1900 Then
                     If dtNullToEmpty(rdr.Item("start_dt")) <= CDate(apptStartDt) Then
-                        Startdt = dtNullToEmpty(rdr.Item("start_dt")).ToShortDateString
+                        rowStartDt = dtNullToEmpty(rdr.Item("start_dt")).ToShortDateString
                         bIsEffective = True
 
                         If Not rdr.IsDBNull(1) Then
                             If dtNullToEmpty(rdr.Item("end_dt")).Year > 1900 Then
                                 If dtNullToEmpty(rdr.Item("end_dt")) >= CDate(apptStartDt) Then
-                                    EndDt = dtNullToEmpty(rdr.Item("end_dt")).ToShortDateString
+                                    rowEndDt = dtNullToEmpty(rdr.Item("end_dt")).ToShortDateString
                                     bIsEffective = True
                                 Else
                                     bIsEffective = False
@@ -910,6 +912,8 @@ Public Class PopupMenu
             End If
 
             If bIsEffective Then
+                Startdt = rowStartDt
+                EndDt = rowEndDt
                 PriorAuthAmtAllowed = decNullToZero(rdr.Item("allowed_amt"))
             End If
         End While

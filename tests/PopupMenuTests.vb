@@ -79,6 +79,31 @@ Public Class PopupMenuTests
         End Try
     End Sub
 
+    <Fact> Public Sub ArrivedCountsThePriorAuthorizationsChargesOverTheAuthorizationInEffect()
+        Dim mobile As String = ""
+        Dim patient As Integer = NewPatient("Priya", New Date(1980, 5, 5), mobile)
+        Dim day As Date = RunningProgram.Day
+        Exec("insert into cases (case_id, patient_id, case_description) values (@p0, @p0, 'Shoulder')", patient)
+        Exec("insert into patient_prior_auth (prior_auth_id, patient_id, case_id, start_dt, allowed_amt) values (@p0, @p0, @p0, @p1, 100)", patient, day.AddDays(-30))
+        Exec("insert into patient_prior_auth (prior_auth_id, patient_id, case_id, start_dt, allowed_amt) values (@p0, @p0, @p0, @p1, 500)", patient, day.AddDays(60))
+        For Each charge In {(95D, day.AddDays(-1)), (50D, day.AddDays(-100))}
+            Exec("insert into patient_payment (payment_id, patient_id, case_id, payment_dt, charge_amt) values (@p0, @p1, @p1, @p2, @p3)", GetKey("patient_payment", "payment_id"), patient, charge.Item2, charge.Item1)
+        Next
+        Dim id As Integer = Booked(patient, 1, day.AddHours(11))
+        Dim shown As String = ""
+        swglobals.gPriorAuthAlertAmt = 10
+        Try
+            Answering(Sub() Choose(Opened(run.Shown(id)), "miArrived"), other:=
+                Sub(f)
+                    shown = Find(Of TextBox)(f, "txtComments").Text
+                    f.Close()
+                End Sub)
+        Finally
+            swglobals.gPriorAuthAlertAmt = 0
+        End Try
+        Assert.Contains("Calculated Use:    " & 95D.ToString("c"), shown)
+    End Sub
+
     <Fact> Public Sub UndoArrivedClearsTheStatusTimesVisitAndCareTime()
         Dim id As Integer = Booked(901, 1, RunningProgram.Day.AddHours(9.5))
         Choose(Opened(run.Shown(id)), "miArrived")
