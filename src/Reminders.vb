@@ -24,7 +24,7 @@ Public Class Reminders
         Me.lblStartDate.Text = _reminder.OriginalReminderDate
 
         ' The first element of the appointment key becomes the item text, which sits in the
-        ' zero-width appt_id column; Open Item reads it back from there.
+        ' zero-width appt_id column.
         listViewItemRow = New System.Windows.Forms.ListViewItem(CType(Me._reminder.ParentAppointment.Key, Object())(0).ToString)
         listViewItemRow.SubItems.Add(Me._reminder.ParentAppointment.Subject)
         listViewItemRow.SubItems.Add(Me._reminder.OriginalReminderDate.ToShortDateString)
@@ -53,8 +53,8 @@ Public Class Reminders
     Private Sub pbOpenItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbOpenItem.Click
         ' With nothing selected there is nothing to open.
         If lvReminders.SelectedIndices.Count = 0 Then Exit Sub
-        ' SubItems(0) is the item text, so the hidden key value is converted with CInt to look up
-        ' the appointment.
-        Me._scheduler.EditAppointment(Me._scheduler.DataStorage.AppointmentStorage.Appointments(CInt(lvReminders.Items.Item(lvReminders.SelectedIndices.Item(0)).SubItems.Item(0).Text)))
+        ' The only row in the list is built from this reminder, so its parent appointment
+        ' is the one to open.
+        Me._scheduler.EditAppointment(Me._reminder.ParentAppointment)
     End Sub
 End Class
