@@ -81,12 +81,16 @@ Partial Public Class Schedule
                 sEnd = tSMSTimeLastRetrieved.ToUniversalTime.ToString("u").Substring(0, 19)
                 sEndPast = tSMSTimeLastRetrieved.AddDays(10).ToString("u").Substring(0, 19)
                 objTwilio.GetOutboundStatusReceipts(gTwilioNumber, sEnd, False)
+                Dim sReceiptsError As String = objTwilio.LastErrorString
+                If sReceiptsError <> "" Then LogErrorToFile(sReceiptsError)
                 objTwilio.GetMessages(gTwilioNumber, sEnd)
                 LogErrorToFile(objTwilio.LastErrorString)
-                ' Reached only when both fetches return without an exception; otherwise the stored
-                ' time is kept and the next tick asks for the same window again.
-                sSQL = "update scheduler_settings set touch_sms_time_last ='" & sStart & "' "
-                dbHelper.ExecuteNonQuery(pConnection, Data.CommandType.Text, sSQL)
+                ' Reached only when both fetches return without an exception and report no error;
+                ' otherwise the stored time is kept and the next tick asks for the same window again.
+                If sReceiptsError = "" And objTwilio.LastErrorString = "" Then
+                    sSQL = "update scheduler_settings set touch_sms_time_last ='" & sStart & "' "
+                    dbHelper.ExecuteNonQuery(pConnection, Data.CommandType.Text, sSQL)
+                End If
             Catch ex As Exception
                 ' Dialogs appear only at a non-zero debug level; the error is logged either way.
                 If gSystemDebugLevel <> 0 Then
