@@ -7,6 +7,10 @@ Imports melralin.solutions.swdbhelper
 Partial Public Class Schedule
     Inherits System.Windows.Forms.Form
 
+    ' Designer heights of the next appointment panel and label, taken before the first load.
+    Private mnNextApptPanelHeight As Integer = 0
+    Private mnNextApptLabelHeight As Integer = 0
+
     ''' <summary>
     ''' Fills the patient panel from the first appointment in the selection, then enables or
     ''' disables the patient menu items. Nothing runs while the schedule is refreshing or the
@@ -37,6 +41,13 @@ Partial Public Class Schedule
                     lblAddress.Text = ""
                     txtPatientName.Text = ""
                     lblLastAppt.Text = ""
+                    If mnNextApptPanelHeight = 0 Then
+                        mnNextApptPanelHeight = pnlNextAppt.Height
+                        mnNextApptLabelHeight = lblNextAppt.Height
+                    End If
+                    lblNextAppt.AutoSize = False
+                    lblNextAppt.Height = mnNextApptLabelHeight
+                    pnlNextAppt.Height = mnNextApptPanelHeight
                     lblNextAppt.Text = ""
                     lblPhone.Text = ""
                     lblCopay.Text = ""
@@ -121,7 +132,7 @@ Partial Public Class Schedule
                         If Not sNullToEmpty(oDR.Item("mobile_phone_1")) = "" And Not sNullToEmpty(oDR.Item("mobile_phone_1")) = "(___) ___-____" Then
                             lblPhone.Text = sNullToEmpty(oDR.Item("mobile_phone_1"))
                         Else
-                            If Not oDR.IsDBNull(4) And Not sNullToEmpty(oDR.Item("phone_1")) = "(___) ___-____" Then
+                            If Not sNullToEmpty(oDR.Item("phone_1")) = "" And Not sNullToEmpty(oDR.Item("phone_1")) = "(___) ___-____" Then
                                 lblPhone.Text = sNullToEmpty(oDR.Item("phone_1"))
                             Else
                                 If Not sNullToEmpty(oDR.Item("phone_2")) = "" And Not sNullToEmpty(oDR.Item("phone_2")) = "(___) ___-____" Then
@@ -287,10 +298,9 @@ Partial Public Class Schedule
                     sSQL = " select a.freq_count, a.freq, b.alt_description  "
                     sSQL &= " from phys_exam_treatments a, treatments b "
                     ' The plan comes from the treatments on the patient's latest visit for this
-                    ' case. The = comparison needs the subquery to return at most one visit. Two
-                    ' visits sharing the latest visit_date make SQL Server raise an error, which
-                    ' goes to the Catch and leaves the rest of the panel unfilled.
-                    sSQL &= " where a.visit_id = (select y.visit_id from visits y where y.patient_id = " & gnCurrentPatientId.ToString
+                    ' case. When two visits share the latest visit_date, max(visit_id) picks one,
+                    ' so the = comparison always gets at most one visit.
+                    sSQL &= " where a.visit_id = (select max(y.visit_id) from visits y where y.patient_id = " & gnCurrentPatientId.ToString
                     sSQL &= " and y.case_id = " & nCaseId.ToString
                     sSQL &= " and y.visit_date = (select max(z.visit_date) from visits z where z.patient_id = y.patient_id and z.case_id = y.case_id) ) "
                     sSQL &= " and a.treatment_id = b.treatment_id "
@@ -492,7 +502,9 @@ Partial Public Class Schedule
                                 ' The thumbnail at picture box size is a separate image, so the
                                 ' original is disposed in Finally and the file is released.
                                 oImage = System.Drawing.Image.FromFile(strImagePath)
+                                Dim oOldImage As System.Drawing.Image = pbPatientImage.Image
                                 pbPatientImage.Image = oImage.GetThumbnailImage(pbPatientImage.Width, pbPatientImage.Height, Nothing, IntPtr.Zero)
+                                If Not oOldImage Is Nothing Then oOldImage.Dispose()
                             Catch ex As Exception
                                 'Image path is not valid so clear the image
                                 pbPatientImage.Image = Nothing
