@@ -206,7 +206,7 @@ Partial Public Class Schedule
                 ' Both windows are half-open. With a break of 12:00 to 13:00, slots starting at
                 ' 12:00 and 12:30 get no menu, while a slot starting at 13:00 does. A slot
                 ' starting exactly at lDayEndTime is also refused.
-                If ((C1Schedule1.SelectedInterval.Start.TimeOfDay >= BreakStart And C1Schedule1.SelectedInterval.Start.TimeOfDay < BreakEnd) Or
+                If ((Not lNoBreak And C1Schedule1.SelectedInterval.Start.TimeOfDay >= BreakStart And C1Schedule1.SelectedInterval.Start.TimeOfDay < BreakEnd) Or
             C1Schedule1.SelectedInterval.Start.TimeOfDay < lDayStartTime Or C1Schedule1.SelectedInterval.Start.TimeOfDay >= lDayEndTime) Then
                     Return
                 End If
@@ -603,6 +603,10 @@ Partial Public Class Schedule
                     End If
 
             End Select
+            Dim lDayWorked() As Boolean = {lSunday, lMonday, lTuesday, lWednesday, lThursday, lFriday, lSaturday}
+            If Not lDayWorked(CInt(e.Start.DayOfWeek)) Then
+                e.Background = SchedulerGlobals.globals.gNoNWorkTimeColor
+            End If
         Else
             ' Slots the control does not treat as work time are always shaded, whatever the
             ' provider's hours say.
