@@ -200,6 +200,9 @@ Partial Public Class Schedule
 			' The old details come from the database and the new ones from the edited appointment.
 			AuditInsert(0, patientId, caseId, 0, comments, sel, "appointments", "Modified Appointment", "M")
 		Catch ex As Exception
+			If dr IsNot Nothing Then
+				If Not dr.IsClosed Then dr.Close()
+			End If
 			' Errors are shown, not rethrown. The database update may already be done when sync
 			' queuing or the audit fails.
 			MessageBox.Show("Error. Could not update select appointment.")
