@@ -222,9 +222,9 @@ Partial Public Class Schedule
             '10/31/2016 - gets the value from config to set the paint/in fields to not visible 
             If Not xmlDoc.SelectSingleNode("configuration/appSettings/add[@key = 'HideInkEditFields']") Is Nothing Then
                 XSAttribute = xmlDoc.SelectSingleNode("configuration/appSettings/add[@key = 'HideInkEditFields']").Attributes("value")
-                ' Any non-blank value, including "N", sets the flag. Unlike the keys above, this
+                ' Only an exact "Y" sets the flag. Unlike the keys above, this
                 ' one is not added when missing.
-                If XSAttribute.Value <> "" Then
+                If XSAttribute.Value = "Y" Then
                     gHideInkEditFields = True
                 End If
             End If
