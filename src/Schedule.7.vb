@@ -28,7 +28,7 @@ Partial Public Class Schedule
     ''' </summary>
     Private Sub LoadSchedulerProviders()
         Dim sqlCommand1 As New SqlCommand()
-        Dim dataReader1 As SqlDataReader
+        Dim dataReader1 As SqlDataReader = Nothing
         Dim lContact As Contact
         Dim sSqlText As String
         Dim iProviderId As Integer
@@ -364,6 +364,9 @@ Partial Public Class Schedule
         Catch ex As Exception
             ' Errors are shown to the user and not rethrown, so the caller continues with a
             ' partial load.
+            If dataReader1 IsNot Nothing AndAlso Not dataReader1.IsClosed Then
+                dataReader1.Close()
+            End If
             MessageBox.Show("There was a problem loading scheduler providers. Please contact support to resolve this issue.")
             MessageBox.Show(ex.ToString)
         End Try
