@@ -24,6 +24,7 @@ Partial Public Class ScheduleSettings
         Dim cmd As New SqlCommand
         Dim intVisitTypeCounter As Integer = 0
         Dim intIndex As Integer = 0
+        Dim dr As SqlDataReader = Nothing
         Try
             ' The IsDBNull checks below use column positions in this list (for example 11 and 12
             ' for the Monday break, 44 for walkin_visit_type_id, 82 for payment_category_id, 100
@@ -82,7 +83,7 @@ Partial Public Class ScheduleSettings
             ' This reader holds gDBConnection1 until it is closed below. A SqlConnection allows
             ' only one open reader unless MARS is enabled, so the misc patient query has to wait
             ' for the Close.
-            Dim dr As SqlDataReader = cmd.ExecuteReader()
+            dr = cmd.ExecuteReader()
             Do While dr.Read
                 'Read the contents of the current row...
                 cmbDayView.Text = sNullToEmpty(dr.Item("day_view"))
@@ -672,6 +673,9 @@ Partial Public Class ScheduleSettings
             MessageBox.Show("Failed to initialize scheduler settings.")
             MessageBox.Show(ex.ToString)
         Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then
+                dr.Close()
+            End If
         End Try
 
     End Sub
