@@ -175,10 +175,10 @@ Partial Public Class ScheduleSettings
                     Next
                 End If
             Catch ex As Exception
-                ' With a debug level of 0 failures are silent, and any appointments queued
-                ' before the error stay queued.
+                ' The error details are shown only with a debug level above 0, and any
+                ' appointments queued before the error stay queued.
+                MessageBox.Show("An error occured when trying to sync future appointments. Error G0129")
                 If gSystemDebugLevel > 0 Then
-                    MessageBox.Show("An error occured when trying to sync future appointments. Error G0129")
                     MessageBox.Show(ex.ToString)
                 End If
             Finally
