@@ -41,19 +41,22 @@ Sub Populate()
                 limit & orderby
 
     dr = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sqlSelect)
-    Do While dr.Read()
-        ' Subitems must be added in the designer's column order; the first two columns have zero
-        ' width and only carry ids.
-        _lvViewItem = New ListViewItem((intNullToEmpty(dr("task_id"))))
+    Try
+        Do While dr.Read()
+            ' Subitems must be added in the designer's column order; the first two columns have zero
+            ' width and only carry ids.
+            _lvViewItem = New ListViewItem((intNullToEmpty(dr("task_id"))))
 
-        _lvViewItem.SubItems.Add((intNullToEmpty(dr("external_task_id"))))
-        _lvViewItem.SubItems.Add(sNullToEmpty(dr("task_message")))
-        _lvViewItem.SubItems.Add(dtNullToEmpty(dr("task_dt")).ToShortDateString)
-        _lvViewItem.SubItems.Add(sNullToEmpty(dr("status")))
+            _lvViewItem.SubItems.Add((intNullToEmpty(dr("external_task_id"))))
+            _lvViewItem.SubItems.Add(sNullToEmpty(dr("task_message")))
+            _lvViewItem.SubItems.Add(dtNullToEmpty(dr("task_dt")).ToShortDateString)
+            _lvViewItem.SubItems.Add(sNullToEmpty(dr("status")))
 
-        lvTask.AddRow(_lvViewItem)
-    Loop
-    dr.Close()
+            lvTask.AddRow(_lvViewItem)
+        Loop
+    Finally
+        dr.Close()
+    End Try
 
 End Sub
 
@@ -66,6 +69,8 @@ Private Sub pbView_Click(ByVal sender As System.Object, ByVal e As System.EventA
         AddHandler mkTasks.Populate, AddressOf Populate
         mkTasks.StartPosition = FormStartPosition.CenterScreen
         mkTasks.ShowDialog()
+        RemoveHandler mkTasks.Populate, AddressOf Populate
+        mkTasks.Dispose()
     Else
         MessageBox.Show("Please select a row before pressing Edit")
     End If
