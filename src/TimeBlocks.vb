@@ -76,6 +76,7 @@ Public Class TimeBlocks
         AddHandler questionDetails.Populate, AddressOf Populate
         questionDetails.StartPosition = FormStartPosition.CenterScreen
         questionDetails.ShowDialog()
+        questionDetails.Dispose()
     End Sub
 
     Private Sub pbEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbEdit.Click
