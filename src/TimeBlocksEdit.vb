@@ -51,8 +51,11 @@ Public Class TimeBlocksEdit
         If Me.cmbWeekDays.Text = "" Then Me.AddErrorMessage("Please enter a value for the day of the week field.")
         If cmbStartTime.Text = "" Then Me.AddErrorMessage("Please enter a value for the start time field.")
         If Me.cmbEndTime.Text = "" Then Me.AddErrorMessage("Please enter a value for the end time field.")
-        ' Only identical start and end times are rejected. An end before the start passes.
+        ' Identical start and end times are rejected, and so is an end before the start.
         If Me.cmbStartTime.Text = Me.cmbEndTime.Text Then Me.AddErrorMessage("Start and End times can not be the same.")
+        Dim dStartTime As DateTime
+        Dim dEndTime As DateTime
+        If DateTime.TryParseExact(Me.cmbStartTime.Text, "hh:mm tt", Nothing, System.Globalization.DateTimeStyles.None, dStartTime) AndAlso DateTime.TryParseExact(Me.cmbEndTime.Text, "hh:mm tt", Nothing, System.Globalization.DateTimeStyles.None, dEndTime) AndAlso dEndTime < dStartTime Then Me.AddErrorMessage("End time can not be earlier than Start time.")
 
         ' Problems are reported only through AddErrorMessage. The result is True whatever was
         ' found.

@@ -43,11 +43,14 @@ Public Class TimeBlocksTests
         Assert.Equal("LightPink", Scalar("select color_code from scheduler_time_blocks where description = @p0", name))
     End Sub
 
-    <Fact> Public Sub StartAndEndMayNotBeTheSame()
+    <Fact> Public Sub TheEndMayNotBeAtOrBeforeTheStart()
         Dim name = Unique("Lunch")
         Dim dlg = Opened(New RenlaRex.TimeBlocksEdit(0))
         Fill(dlg, name, "Monday", "12:00 PM", "12:00 PM")
         Assert.Equal("Start and End times can not be the same.", SaveAndClose(dlg))
+        dlg = Opened(New RenlaRex.TimeBlocksEdit(0))
+        Fill(dlg, name, "Monday", "01:00 PM", "12:00 PM")
+        Assert.Equal("End time can not be earlier than Start time.", SaveAndClose(dlg))
         Assert.Equal(0, CInt(Scalar("select count(*) from scheduler_time_blocks where description = @p0", name)))
     End Sub
 End Class
