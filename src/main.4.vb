@@ -84,10 +84,11 @@ Partial Public Class Main
         globals.gScheduler.Update()
     End Sub
     Private Sub SendOffBirthdayTextsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendOffBirthdayTextsToolStripMenuItem.Click
+        Dim dbCon As SqlClient.SqlConnection = Nothing
         Try
             ' Each send opens its own connection, built from gDBConnection1's connection string
             ' with the password appended.
-            Dim dbCon As New SqlClient.SqlConnection(gDBConnection1.ConnectionString & ";Password=YOUR_DB_PASSWORD")
+            dbCon = New SqlClient.SqlConnection(gDBConnection1.ConnectionString & ";Password=YOUR_DB_PASSWORD")
             dbCon.Open()
             globals.SendOffBirthdayTexts(dbCon)
             If Not dbCon Is Nothing Then
@@ -98,6 +99,7 @@ Partial Public Class Main
         Catch ex As Exception
             ' Any failure, including a failed Open, is shown with its full stack trace and not
             ' rethrown.
+            If Not dbCon Is Nothing Then dbCon.Dispose()
             MessageBox.Show(ex.ToString)
         End Try
     End Sub
@@ -109,8 +111,9 @@ Partial Public Class Main
             MsgBox("SendConfirmationText is currently running")
             Return
         End If
+        Dim dbCon As SqlClient.SqlConnection = Nothing
         Try
-            Dim dbCon As New SqlClient.SqlConnection(gDBConnection1.ConnectionString & ";Password=YOUR_DB_PASSWORD")
+            dbCon = New SqlClient.SqlConnection(gDBConnection1.ConnectionString & ";Password=YOUR_DB_PASSWORD")
             dbCon.Open()
             globals.SendTwilioConfirmationRequest(dbCon)
             If Not dbCon Is Nothing Then
@@ -119,6 +122,7 @@ Partial Public Class Main
                 dbCon = Nothing
             End If
         Catch ex As Exception
+            If Not dbCon Is Nothing Then dbCon.Dispose()
             MessageBox.Show(ex.ToString)
         End Try
     End Sub
@@ -129,8 +133,9 @@ Partial Public Class Main
             MsgBox("GetConfirmationReplies is currently running")
             Return
         End If
+        Dim dbCon As SqlClient.SqlConnection = Nothing
         Try
-            Dim dbCon As New SqlClient.SqlConnection(gDBConnection1.ConnectionString & ";Password=YOUR_DB_PASSWORD")
+            dbCon = New SqlClient.SqlConnection(gDBConnection1.ConnectionString & ";Password=YOUR_DB_PASSWORD")
             dbCon.Open()
             globals.GetConfirmationRequestResponse(dbCon)
             If Not dbCon Is Nothing Then
@@ -139,6 +144,7 @@ Partial Public Class Main
                 dbCon = Nothing
             End If
         Catch ex As Exception
+            If Not dbCon Is Nothing Then dbCon.Dispose()
             MessageBox.Show(ex.ToString)
         End Try
     End Sub
