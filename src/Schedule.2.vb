@@ -409,7 +409,7 @@ Partial Public Class Schedule
             ' Example: break 12:00–13:00 blocks starts at 12:00 or 12:30, but allows 11:45 and
             ' 13:00. With hours 08:00–17:00, a 17:00 start is blocked. A blocked slot just returns
             ' with no message.
-            If (CDate(C1Schedule1.SelectedInterval.Start).TimeOfDay >= evBreakStart And CDate(C1Schedule1.SelectedInterval.Start).TimeOfDay < evBreakEnd) Or (CDate(C1Schedule1.SelectedInterval.Start).TimeOfDay < EmpStartTime) Or (CDate(C1Schedule1.SelectedInterval.Start).TimeOfDay >= EmpEndTime) Then Exit Sub
+            If (Not bNoBreak And CDate(C1Schedule1.SelectedInterval.Start).TimeOfDay >= evBreakStart And CDate(C1Schedule1.SelectedInterval.Start).TimeOfDay < evBreakEnd) Or (CDate(C1Schedule1.SelectedInterval.Start).TimeOfDay < EmpStartTime) Or (CDate(C1Schedule1.SelectedInterval.Start).TimeOfDay >= EmpEndTime) Then Exit Sub
 
             ' Holidays are checked only inside this block. When gAllowApptDuringBreak is True,
             ' both the holiday check and the working-hours check are skipped.

@@ -66,6 +66,18 @@ Public Class AppointmentTests
         Finally
             SchedulerGlobals.globals.gCalendarHolidays.Remove(holiday)
         End Try
+        SchedulerGlobals.globals.gMondayNoBreak = True
+        Try
+            Dim opened As New List(Of String)
+            sched.GoToDate(RunningProgram.Day)
+            Answering(Sub() ClickSlot(sched, "Morgan, Alex", RunningProgram.Day.AddHours(12.25), twice:=True), other:=Sub(f)
+                                                                                                                        opened.Add(f.Name)
+                                                                                                                        f.Close()
+                                                                                                                    End Sub)
+            Assert.NotEmpty(opened)
+        Finally
+            SchedulerGlobals.globals.gMondayNoBreak = False
+        End Try
     End Sub
 
     <Fact> Public Sub DoubleClickOnAnAppointmentEditsItsTimeAndMovesIt()
