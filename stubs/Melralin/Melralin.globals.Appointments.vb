@@ -32,7 +32,7 @@ Namespace Global.Melralin.Solutions.globals
             If startDt <> "" Then sql &= " and payment_dt >= @s"
             If endDt <> "" Then sql &= " and payment_dt < @e"
             If Not includeVoided Then sql &= " and " & NotVoided
-            amount = decNullToZero(Scalar(sql, "@p", patientId, "@c", caseId, "@s", If(startDt = "", Nothing, CDate(startDt)), "@e", If(endDt = "", Nothing, CDate(endDt).AddDays(1))))
+            amount = decNullToZero(Scalar(sql, "@p", patientId, "@c", caseId, "@s", If(startDt = "", Nothing, CObj(CDate(startDt))), "@e", If(endDt = "", Nothing, CObj(CDate(endDt).AddDays(1)))))
         End Sub
 
         ''' <summary>Paid less charged over the patient's payments: above zero a credit, below zero due.</summary>
