@@ -18,7 +18,7 @@ Public MustInherit Class OnTheSchedule
     End Sub
 End Class
 
-' The Schedule tab's appointment jobs (jobs.md section 2) on the running program.
+' The Schedule tab's appointment jobs on the running program.
 <Collection("Program")>
 Public Class AppointmentTests
     Inherits OnTheSchedule

@@ -3,7 +3,7 @@ Imports C1.C1Schedule
 Imports Melralin.Solutions.globals
 Imports RenlaRex
 
-' The schedule's right-click menu (jobs.md section 3): opened as the Schedule opens it on the clicked appointment or slot.
+' The schedule's right-click menu: opened as the Schedule opens it on the clicked appointment or slot.
 <Collection("Program")>
 Public Class PopupMenuTests
     Inherits OnTheSchedule

@@ -3,7 +3,7 @@ Imports Xunit
 Imports Melralin.Solutions.globals
 Imports RenlaRex
 
-' Schedule Settings (jobs.md section 4), opened from the running Main's Administration > Schedule > Settings.
+' Schedule Settings, opened from the running Main's Administration > Schedule > Settings.
 ' Each test puts office 1's settings row back as it found it and has the Schedule read it again.
 <Collection("Program")>
 Public Class ScheduleSettingsTests
