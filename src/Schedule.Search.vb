@@ -13,7 +13,7 @@ Partial Public Class Schedule
             find.txtSearch.Text = txtSearch.Text
             find.StartPosition = FormStartPosition.CenterScreen
             AddHandler find.GoToNextAppointment, AddressOf FindAppointment_GoToNextAppointment
-            AddHandler find.PopulateFindAppiontmentSearchBox, Sub(text As String) txtSearch.Text = text
+            AddHandler find.PopulateFindAppiontmentSearchBox, AddressOf FindAppointment_PopulateFindAppiontmentSearchBox
             find.ShowDialog()
         End If
     End Sub
@@ -21,5 +21,10 @@ Partial Public Class Schedule
     ' The found appointment is selected in the schedule: fill the patient panel for it.
     Private Sub FindAppointment_GoToNextAppointment()
         C1Schedule1_SelectedAppointmentsChanged(C1Schedule1, New C1.Win.C1Schedule.SelectedAppointmentsChangedEventArgs(C1Schedule1.SelectedAppointments.ToArray()))
+    End Sub
+
+    ' The searched text goes into the search box, so pressing the button again finds the next match.
+    Private Sub FindAppointment_PopulateFindAppiontmentSearchBox(ByVal text As String)
+        txtSearch.Text = text
     End Sub
 End Class
