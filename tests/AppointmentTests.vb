@@ -18,7 +18,7 @@ Public MustInherit Class OnTheSchedule
     End Sub
 End Class
 
-' The Schedule tab's appointment jobs (jobs.md section 2) on the running program.
+' The Schedule tab's appointment jobs on the running program.
 <Collection("Program")>
 Public Class AppointmentTests
     Inherits OnTheSchedule
@@ -65,6 +65,18 @@ Public Class AppointmentTests
             Next
         Finally
             SchedulerGlobals.globals.gCalendarHolidays.Remove(holiday)
+        End Try
+        SchedulerGlobals.globals.gMondayNoBreak = True
+        Try
+            Dim opened As New List(Of String)
+            sched.GoToDate(RunningProgram.Day)
+            Answering(Sub() ClickSlot(sched, "Morgan, Alex", RunningProgram.Day.AddHours(12.25), twice:=True), other:=Sub(f)
+                                                                                                                        opened.Add(f.Name)
+                                                                                                                        f.Close()
+                                                                                                                    End Sub)
+            Assert.NotEmpty(opened)
+        Finally
+            SchedulerGlobals.globals.gMondayNoBreak = False
         End Try
     End Sub
 
@@ -216,6 +228,22 @@ Public Class AppointmentTests
         Assert.Equal(902, swglobals.gnCurrentPatientId)
         search.PerformClick()
         Assert.Same(theirs(1), sched.SelectedAppointments(0))
+    End Sub
+
+    <Fact> Public Sub APatientIdSearchThatIsNoWholeNumberSearchesNothing()
+        Dim search As Button = Find(Of Button)(run.Schedule, "btnSearch")
+        search.Visible = True
+        Find(Of TextBox)(run.Schedule, "txtSearch").Text = ""
+        Dim stillOpen As Boolean
+        Answering(Sub() search.PerformClick(), other:=Sub(f)
+                                                             Find(Of RadioButton)(f, "rbPatientId").Checked = True
+                                                             Find(Of TextBox)(f, "txtSearch").Text = "12345678901"
+                                                             Click(f, "btnFind")
+                                                             stillOpen = f.Visible
+                                                             f.Close()
+                                                         End Sub)
+        Assert.True(stillOpen)
+        Assert.Equal("", Find(Of TextBox)(run.Schedule, "txtSearch").Text)
     End Sub
 
     <Fact> Public Sub TheStatusBarCountsTodaysMissedAppointmentsAndCanLeaveOutCancelledOnes()
