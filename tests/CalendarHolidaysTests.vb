@@ -1,7 +1,7 @@
 Imports Xunit
 Imports C1.Win.C1FlexGrid
 
-' Administration > Calendar Holidays (main.4.vb): the list and its edit dialog on the test database.
+' Administration > Calendar Holidays (Main.ScheduleAndDebugMenus.vb): the list and its edit dialog on the test database.
 <Collection("Program")>
 Public Class CalendarHolidaysTests
     Public Sub New()

@@ -1,7 +1,7 @@
 Imports Xunit
 Imports C1.Win.C1FlexGrid
 
-' Billing > Clearing Houses (Main.3.vb): the clearinghouse list and its edit dialog.
+' Billing > Clearing Houses (Main.Menus.vb): the clearinghouse list and its edit dialog.
 <Collection("Program")>
 Public Class ClearinghousesTests
     Public Sub New()

@@ -1,6 +1,6 @@
 Imports Xunit
 
-' Administration > eNotify (Main.3.vb): registering the office's e-Notify account with the partner service.
+' Administration > eNotify (Main.Menus.vb): registering the office's e-Notify account with the partner service.
 <Collection("Program")>
 Public Class ENotifyRegisterTests
     Public Sub New()

@@ -1,6 +1,6 @@
 Imports Xunit
 
-' Administration > Forms (Main.3.vb): the print-form list and its modeless editor.
+' Administration > Forms (Main.Menus.vb): the print-form list and its modeless editor.
 <Collection("Program")>
 Public Class GridFormsTests
     Public Sub New()

@@ -1,7 +1,7 @@
 Imports Xunit
 Imports Melralin.Solutions.globals
 
-' The office sign-in choice Schedule shows at start when multi-office is on (Schedule.2.vb).
+' The office sign-in choice Schedule shows at start when multi-office is on (Schedule.FormAndToolbar.vb).
 <Collection("Program")>
 Public Class LocationSelectTests
     Public Sub New()

@@ -1,6 +1,6 @@
 Imports Xunit
 
-' Administration > Memberships (Main.3.vb): the plan list and its modeless editor.
+' Administration > Memberships (Main.Menus.vb): the plan list and its modeless editor.
 <Collection("Program")>
 Public Class MembershipTests
     Private ReadOnly cptCodeId As Integer

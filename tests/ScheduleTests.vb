@@ -24,7 +24,7 @@ Public Class TodaysAppointments
     End Function
 End Class
 
-' The Schedule tab's load, patient panel, navigation, views, grouping and provider filter (Schedule.2/3/4/9.vb).
+' The Schedule tab's load, patient panel, navigation, views, grouping and provider filter (Schedule.FormAndToolbar/PatientPanel/CalendarEvents/LoadAppointments.vb).
 <Collection("Program")>
 Public Class ScheduleTests
     Implements IClassFixture(Of TodaysAppointments)

@@ -1,6 +1,6 @@
 Imports Xunit
 
-' Administration > To Do List (Main.3.vb): e-Notify tasks, filtered by status, and their update sent to the partner service.
+' Administration > To Do List (Main.Menus.vb): e-Notify tasks, filtered by status, and their update sent to the partner service.
 <Collection("Program")>
 Public Class TasksTests
     Private ReadOnly pending As String = Unique("Call back: reschedule")

@@ -2,7 +2,7 @@ Imports Xunit
 Imports C1.Win.C1FlexGrid
 Imports Melralin.Solutions.swColorPicker
 
-' Administration > Custom Time Blocks (main.4.vb): the block list and its editor, on a schedule of 30-minute steps.
+' Administration > Custom Time Blocks (Main.ScheduleAndDebugMenus.vb): the block list and its editor, on a schedule of 30-minute steps.
 <Collection("Program")>
 Public Class TimeBlocksTests
     Public Sub New()

@@ -1,6 +1,6 @@
 Imports Xunit
 
-' Administration > Wish List (Main.3.vb): the waiting list, its edit dialog and the patient search it uses.
+' Administration > Wish List (Main.Menus.vb): the waiting list, its edit dialog and the patient search it uses.
 <Collection("Program")>
 Public Class WaitingListTests
     Private ReadOnly patientId As Integer

@@ -278,7 +278,7 @@ CREATE TABLE offices (
   email_address varchar(100) NULL
 )
 GO
--- day columns: ordinals 5,10,...,35 of Schedule.7.vb's select; times are 'hh:mm tt' text
+-- day columns: ordinals 5,10,...,35 of Schedule.ProvidersAndTypes.vb's select; times are 'hh:mm tt' text
 CREATE TABLE providers (
   provider_id int NOT NULL PRIMARY KEY,
   first_name varchar(50) NULL,
@@ -352,7 +352,7 @@ CREATE TABLE combobox_static_values (
 GO
 
 -- ---------------------------------------------------------------- scheduler tables
--- Columns 0-159 in the order of ScheduleSettings.4.vb:32-62 (IsDBNull ordinals 11..101 rest on it); the rest after.
+-- Columns 0-159 in the order of ScheduleSettings.Populate.vb:32-62 (IsDBNull ordinals 11..101 rest on it); the rest after.
 CREATE TABLE scheduler_settings (
   groupby_size int NULL,
   groupby varchar(20) NULL,
@@ -500,7 +500,7 @@ CREATE TABLE scheduler_settings (
   visits_left_in_panel char(1) NULL
 )
 GO
--- col_name holds a scheduler_settings column name (Schedule.10.vb:117)
+-- col_name holds a scheduler_settings column name (Schedule.PreferencesAndStatusBar.vb:117)
 CREATE TABLE scheduler_panel_seq (
   col_name varchar(50) NOT NULL PRIMARY KEY,
   description varchar(100) NULL,
@@ -653,7 +653,7 @@ CREATE TABLE online_interfaces (
 GO
 
 -- ---------------------------------------------------------------- system-wide settings and licensing
--- post_procedure_signing is read by ordinal 0 (Schedule.8.vb:245); time_offset is read as text then CInt
+-- post_procedure_signing is read by ordinal 0 (Schedule.LoadSettings.vb:245); time_offset is read as text then CInt
 CREATE TABLE system_settings (
   post_procedure_signing char(1) NULL,
   close_form_on_save char(1) NULL,

@@ -137,7 +137,7 @@ GO
 INSERT INTO vortex_settings (no_future_appt, no_future_appt_days, missed_appt, missed_appt_days, auto_remove_no_future_appt, appt_sweep_days)
 VALUES ('N', 0, 'N', 0, 'N', 0)
 GO
--- paid options 1 Certified, 2 Scheduler, 3 ICD10, 4 Billing: no keys (Schedule.10.vb hides billing for row 4)
+-- paid options 1 Certified, 2 Scheduler, 3 ICD10, 4 Billing: no keys (Schedule.PreferencesAndStatusBar.vb hides billing for row 4)
 INSERT INTO paid_options (paid_option_id, paid_key) VALUES (1, NULL), (2, NULL), (3, NULL), (4, NULL)
 GO
 -- the single licence row, empty: the licence check fails ("Request Demo Key")
