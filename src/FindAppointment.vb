@@ -58,8 +58,6 @@ Public Class FindAppointment
 				'Alert user entry is invalid
 				Me.AddErrorMessage("Enter a valid patient Id before searching for an appointment. ")
 				Return
-			Else
-				vPatientID = Convert.ToInt32(vSearchText)
 			End If
 		End If
 
