@@ -181,30 +181,33 @@ Partial Public Class Schedule
         sql = "select description, week_day, start_time, end_time, color_code from scheduler_time_blocks where status = 'Active' "
         reader = dbHelper.ExecuteReader(gDBConnection1, CommandType.Text, sql)
         Dim tblock As StructCustomTimeBlock
-        While reader.Read
-            tempstr = sNullToEmpty(reader("color_code"))
-            tblock = New StructCustomTimeBlock
-            tblock.Description = sNullToEmpty(reader("description"))
-            tblock.WeekDay = sNullToEmpty(reader("week_day"))
-            If sNullToEmpty(reader("start_time")) <> "" Then
-                ' Only the time of day is kept. For example, "09:30" gives a start of 09:30:00. An
-                ' empty value leaves the field at the structure's default.
-                timedt = CDate("#" & sNullToEmpty(reader("start_time")) & "#")
-                tblock.StartTime = timedt.TimeOfDay
-            End If
-            If sNullToEmpty(reader("end_time")) <> "" Then
-                timedt = CDate("#" & sNullToEmpty(reader("end_time")) & "#")
-                tblock.EndTime = timedt.TimeOfDay
-            End If
-            If tempstr <> "" Then
-                ' Color.FromName does not throw on an unknown name. It returns a color with all
-                ' ARGB parts zero.
-                tblock.Color = Color.FromName(tempstr)
-            End If
-            ' The block is stored under its week day text.
-            SchedulerGlobals.globals.gSchedulerTimeBlocks.Add(tblock.WeekDay, tblock)
-        End While
-        reader.Close()
+        Try
+            While reader.Read
+                tempstr = sNullToEmpty(reader("color_code"))
+                tblock = New StructCustomTimeBlock
+                tblock.Description = sNullToEmpty(reader("description"))
+                tblock.WeekDay = sNullToEmpty(reader("week_day"))
+                If sNullToEmpty(reader("start_time")) <> "" Then
+                    ' Only the time of day is kept. For example, "09:30" gives a start of 09:30:00. An
+                    ' empty value leaves the field at the structure's default.
+                    timedt = CDate("#" & sNullToEmpty(reader("start_time")) & "#")
+                    tblock.StartTime = timedt.TimeOfDay
+                End If
+                If sNullToEmpty(reader("end_time")) <> "" Then
+                    timedt = CDate("#" & sNullToEmpty(reader("end_time")) & "#")
+                    tblock.EndTime = timedt.TimeOfDay
+                End If
+                If tempstr <> "" Then
+                    ' Color.FromName does not throw on an unknown name. It returns a color with all
+                    ' ARGB parts zero.
+                    tblock.Color = Color.FromName(tempstr)
+                End If
+                ' The block is stored under its week day text.
+                SchedulerGlobals.globals.gSchedulerTimeBlocks.Add(tblock.WeekDay, tblock)
+            End While
+        Finally
+            reader.Close()
+        End Try
     End Sub
 
     Private Sub InitReportSettings()
