@@ -324,14 +324,14 @@ Partial Public Class Schedule
 
         Catch ex As Exception
 
-            ' The Finally block closes the reader too. Errors are shown only when
-            ' gSystemDebugLevel is above 0 and are otherwise swallowed.
+            ' The Finally block closes the reader too. The failure is always shown, since the
+            ' storage is already cleared; its details only when gSystemDebugLevel is above 0.
             If (oDataReader Is Nothing) = False Then
                 If Not oDataReader.IsClosed Then oDataReader.Close()
             End If
 
+            MessageBox.Show("Failed to load appointments into the scheduler.")
             If gSystemDebugLevel > 0 Then
-                MessageBox.Show("Failed to load appointments into the scheduler.")
                 MessageBox.Show(ex.ToString)
             End If
         Finally

@@ -48,6 +48,21 @@ Public Class ScheduleTests
         Assert.Equal(count.ToString(), Find(Of Windows.Forms.Label)(run.Schedule, "lblScheduledCount").Text)
     End Sub
 
+    <Fact> Public Sub ALoadThatFailsSaysSoThoughTheDebugLevelIsZero()
+        Dim level As Integer = swglobals.gSystemDebugLevel
+        swglobals.gSystemDebugLevel = 0
+        swglobals.gDBConnection1.Close()
+        Try
+            Dim texts = Answering(Sub() run.Schedule.LoadAppointments(Today.ToString(), Today.AddDays(1).ToString(), 1))
+            Assert.Equal({"Failed to load appointments into the scheduler."}, texts)
+        Finally
+            swglobals.gSystemDebugLevel = level
+            swglobals.gDBConnection1.Open()
+            run.Schedule.LoadAppointments(Today.ToString(), Today.AddDays(1).ToString(), 1)
+        End Try
+        Assert.NotNull(run.Loaded(run.Today1))
+    End Sub
+
     <Fact> Public Sub SelectingAnAppointmentFillsThePatientPanel()
         sched.GetType().GetMethod("UserSelect", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(sched, {run.Loaded(run.Today1)})
         Assert.Equal("Startfield, Cora", Find(Of TextBox)(run.Schedule, "txtPatientName").Text)
